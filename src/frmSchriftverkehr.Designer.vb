@@ -1,0 +1,256 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmSchriftverkehr
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel
+        Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel
+        Me.mBtnSchliessen = New System.Windows.Forms.Button
+        Me.mBtnSenden = New System.Windows.Forms.Button
+        Me.TableLayoutPanel3 = New System.Windows.Forms.TableLayoutPanel
+        Me.TableLayoutPanel4 = New System.Windows.Forms.TableLayoutPanel
+        Me.mBtnHinzufuegen = New System.Windows.Forms.Button
+        Me.mBtnBearbeiten = New System.Windows.Forms.Button
+        Me.mBtnEntfernen = New System.Windows.Forms.Button
+        Me.mBtnSave = New System.Windows.Forms.Button
+        Me.mBtnOeffnen = New System.Windows.Forms.Button
+        Me.mLvOrder = New System.Windows.Forms.ListView
+        Me.mLvInvoice = New System.Windows.Forms.ListView
+        Me.mWebBrowserSchriftverkehr = New System.Windows.Forms.WebBrowser
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.TableLayoutPanel2.SuspendLayout()
+        Me.TableLayoutPanel3.SuspendLayout()
+        Me.TableLayoutPanel4.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.ColumnCount = 3
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 10.0!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 10.0!))
+        Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel2, 1, 2)
+        Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel3, 1, 1)
+        Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.RowCount = 4
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 10.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 39.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 10.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(762, 572)
+        Me.TableLayoutPanel1.TabIndex = 2
+        '
+        'TableLayoutPanel2
+        '
+        Me.TableLayoutPanel2.ColumnCount = 2
+        Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel2.Controls.Add(Me.mBtnSchliessen, 1, 0)
+        Me.TableLayoutPanel2.Controls.Add(Me.mBtnSenden, 0, 0)
+        Me.TableLayoutPanel2.Dock = System.Windows.Forms.DockStyle.Right
+        Me.TableLayoutPanel2.Location = New System.Drawing.Point(474, 526)
+        Me.TableLayoutPanel2.Name = "TableLayoutPanel2"
+        Me.TableLayoutPanel2.RowCount = 1
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 35.0!))
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 35.0!))
+        Me.TableLayoutPanel2.Size = New System.Drawing.Size(275, 33)
+        Me.TableLayoutPanel2.TabIndex = 0
+        '
+        'mBtnSchliessen
+        '
+        Me.mBtnSchliessen.Dock = System.Windows.Forms.DockStyle.Right
+        Me.mBtnSchliessen.Location = New System.Drawing.Point(143, 3)
+        Me.mBtnSchliessen.Name = "mBtnSchliessen"
+        Me.mBtnSchliessen.Size = New System.Drawing.Size(129, 29)
+        Me.mBtnSchliessen.TabIndex = 0
+        Me.mBtnSchliessen.Text = "Schliessen_"
+        Me.mBtnSchliessen.UseVisualStyleBackColor = True
+        '
+        'mBtnSenden
+        '
+        Me.mBtnSenden.Dock = System.Windows.Forms.DockStyle.Right
+        Me.mBtnSenden.Location = New System.Drawing.Point(24, 3)
+        Me.mBtnSenden.Name = "mBtnSenden"
+        Me.mBtnSenden.Size = New System.Drawing.Size(110, 29)
+        Me.mBtnSenden.TabIndex = 1
+        Me.mBtnSenden.Text = "Senden_"
+        Me.mBtnSenden.UseVisualStyleBackColor = True
+        '
+        'TableLayoutPanel3
+        '
+        Me.TableLayoutPanel3.ColumnCount = 4
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 11.0!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 190.0!))
+        Me.TableLayoutPanel3.Controls.Add(Me.TableLayoutPanel4, 3, 1)
+        Me.TableLayoutPanel3.Controls.Add(Me.mLvOrder, 0, 1)
+        Me.TableLayoutPanel3.Controls.Add(Me.mLvInvoice, 1, 1)
+        Me.TableLayoutPanel3.Controls.Add(Me.mWebBrowserSchriftverkehr, 0, 2)
+        Me.TableLayoutPanel3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel3.Location = New System.Drawing.Point(13, 13)
+        Me.TableLayoutPanel3.Name = "TableLayoutPanel3"
+        Me.TableLayoutPanel3.RowCount = 3
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 241.0!))
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel3.Size = New System.Drawing.Size(736, 507)
+        Me.TableLayoutPanel3.TabIndex = 1
+        '
+        'TableLayoutPanel4
+        '
+        Me.TableLayoutPanel4.ColumnCount = 1
+        Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel4.Controls.Add(Me.mBtnHinzufuegen, 0, 1)
+        Me.TableLayoutPanel4.Controls.Add(Me.mBtnBearbeiten, 0, 2)
+        Me.TableLayoutPanel4.Controls.Add(Me.mBtnEntfernen, 0, 3)
+        Me.TableLayoutPanel4.Controls.Add(Me.mBtnSave, 0, 5)
+        Me.TableLayoutPanel4.Controls.Add(Me.mBtnOeffnen, 0, 4)
+        Me.TableLayoutPanel4.Dock = System.Windows.Forms.DockStyle.Top
+        Me.TableLayoutPanel4.Location = New System.Drawing.Point(548, 23)
+        Me.TableLayoutPanel4.Name = "TableLayoutPanel4"
+        Me.TableLayoutPanel4.RowCount = 6
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 35.0!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 35.0!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 35.0!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 35.0!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 35.0!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 35.0!))
+        Me.TableLayoutPanel4.Size = New System.Drawing.Size(185, 216)
+        Me.TableLayoutPanel4.TabIndex = 2
+        '
+        'mBtnHinzufuegen
+        '
+        Me.mBtnHinzufuegen.Dock = System.Windows.Forms.DockStyle.Top
+        Me.mBtnHinzufuegen.Location = New System.Drawing.Point(3, 38)
+        Me.mBtnHinzufuegen.Name = "mBtnHinzufuegen"
+        Me.mBtnHinzufuegen.Size = New System.Drawing.Size(179, 29)
+        Me.mBtnHinzufuegen.TabIndex = 0
+        Me.mBtnHinzufuegen.Text = "Hinzufügen_"
+        Me.mBtnHinzufuegen.UseVisualStyleBackColor = True
+        '
+        'mBtnBearbeiten
+        '
+        Me.mBtnBearbeiten.Dock = System.Windows.Forms.DockStyle.Top
+        Me.mBtnBearbeiten.Location = New System.Drawing.Point(3, 73)
+        Me.mBtnBearbeiten.Name = "mBtnBearbeiten"
+        Me.mBtnBearbeiten.Size = New System.Drawing.Size(179, 29)
+        Me.mBtnBearbeiten.TabIndex = 1
+        Me.mBtnBearbeiten.Text = "Ändern_"
+        Me.mBtnBearbeiten.UseVisualStyleBackColor = True
+        '
+        'mBtnEntfernen
+        '
+        Me.mBtnEntfernen.Dock = System.Windows.Forms.DockStyle.Top
+        Me.mBtnEntfernen.Location = New System.Drawing.Point(3, 108)
+        Me.mBtnEntfernen.Name = "mBtnEntfernen"
+        Me.mBtnEntfernen.Size = New System.Drawing.Size(179, 29)
+        Me.mBtnEntfernen.TabIndex = 2
+        Me.mBtnEntfernen.Text = "Entfernen_"
+        Me.mBtnEntfernen.UseVisualStyleBackColor = True
+        '
+        'mBtnSave
+        '
+        Me.mBtnSave.Dock = System.Windows.Forms.DockStyle.Top
+        Me.mBtnSave.Location = New System.Drawing.Point(3, 178)
+        Me.mBtnSave.Name = "mBtnSave"
+        Me.mBtnSave.Size = New System.Drawing.Size(179, 29)
+        Me.mBtnSave.TabIndex = 3
+        Me.mBtnSave.Text = "Speichern_"
+        Me.mBtnSave.UseVisualStyleBackColor = True
+        '
+        'mBtnOeffnen
+        '
+        Me.mBtnOeffnen.Dock = System.Windows.Forms.DockStyle.Top
+        Me.mBtnOeffnen.Location = New System.Drawing.Point(3, 143)
+        Me.mBtnOeffnen.Name = "mBtnOeffnen"
+        Me.mBtnOeffnen.Size = New System.Drawing.Size(179, 29)
+        Me.mBtnOeffnen.TabIndex = 4
+        Me.mBtnOeffnen.Text = "Öffnen_"
+        Me.mBtnOeffnen.UseVisualStyleBackColor = True
+        '
+        'mLvOrder
+        '
+        Me.mLvOrder.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.mLvOrder.FullRowSelect = True
+        Me.mLvOrder.Location = New System.Drawing.Point(3, 23)
+        Me.mLvOrder.MultiSelect = False
+        Me.mLvOrder.Name = "mLvOrder"
+        Me.mLvOrder.Size = New System.Drawing.Size(261, 235)
+        Me.mLvOrder.TabIndex = 3
+        Me.mLvOrder.UseCompatibleStateImageBehavior = False
+        Me.mLvOrder.View = System.Windows.Forms.View.Details
+        '
+        'mLvInvoice
+        '
+        Me.mLvInvoice.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.mLvInvoice.FullRowSelect = True
+        Me.mLvInvoice.Location = New System.Drawing.Point(270, 23)
+        Me.mLvInvoice.Name = "mLvInvoice"
+        Me.mLvInvoice.Size = New System.Drawing.Size(261, 235)
+        Me.mLvInvoice.TabIndex = 4
+        Me.mLvInvoice.UseCompatibleStateImageBehavior = False
+        Me.mLvInvoice.View = System.Windows.Forms.View.Details
+        '
+        'mWebBrowserSchriftverkehr
+        '
+        Me.TableLayoutPanel3.SetColumnSpan(Me.mWebBrowserSchriftverkehr, 2)
+        Me.mWebBrowserSchriftverkehr.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.mWebBrowserSchriftverkehr.IsWebBrowserContextMenuEnabled = False
+        Me.mWebBrowserSchriftverkehr.Location = New System.Drawing.Point(3, 264)
+        Me.mWebBrowserSchriftverkehr.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.mWebBrowserSchriftverkehr.Name = "mWebBrowserSchriftverkehr"
+        Me.mWebBrowserSchriftverkehr.Size = New System.Drawing.Size(528, 240)
+        Me.mWebBrowserSchriftverkehr.TabIndex = 5
+        Me.mWebBrowserSchriftverkehr.WebBrowserShortcutsEnabled = False
+        '
+        'frmSchriftverkehr
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(762, 572)
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.KeyPreview = True
+        Me.Name = "frmSchriftverkehr"
+        Me.Text = "frmSchriftverkehr"
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.TableLayoutPanel2.ResumeLayout(False)
+        Me.TableLayoutPanel3.ResumeLayout(False)
+        Me.TableLayoutPanel4.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents mBtnSchliessen As System.Windows.Forms.Button
+    Friend WithEvents mBtnSenden As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents mBtnHinzufuegen As System.Windows.Forms.Button
+    Friend WithEvents mBtnBearbeiten As System.Windows.Forms.Button
+    Friend WithEvents mBtnEntfernen As System.Windows.Forms.Button
+    Friend WithEvents mBtnSave As System.Windows.Forms.Button
+    Friend WithEvents mBtnOeffnen As System.Windows.Forms.Button
+    Friend WithEvents mLvOrder As System.Windows.Forms.ListView
+    Friend WithEvents mLvInvoice As System.Windows.Forms.ListView
+    Friend WithEvents mWebBrowserSchriftverkehr As System.Windows.Forms.WebBrowser
+End Class
