@@ -332,6 +332,7 @@ Public Class MDIMaster
             Case "kundendaten" : Call Call_Kundendaten()
             Case "briefesenden" : Call Call_BriefeSenden()
             Case "briefefaxen" : Call Call_FaxeSenden()
+            Case "buchdruck" : Call Call_PrintBook()
             Case "smssenden" : Call Call_SmsSenden()
             Case "auftragshistorie" : Call Call_Auftragshistorie()
             Case "schriftverkehr" : Call Call_Schriftverkehr()

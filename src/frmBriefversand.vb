@@ -126,7 +126,7 @@ Public Class frmBriefversand
                                                         bItem.PdfPageCounter & ";" & _
                                                         bItem.PdfCreated & ";" & _
                                                         Math.Round(Convert.ToDouble(bItem.PdfSize) * 1, 3) & " KB;" & _
-                                                        bItem.Sendekosten & " EUR;" & _
+                                                        String.Format(My.Resources.Forms.Text_Euroformat, bItem.Sendekosten * 0.01) & ";" & _
                                                         bItem.Message & ";", ";")
 
                     Dim aItem As New ListViewItem(aItemString)
@@ -229,11 +229,6 @@ Public Class frmBriefversand
                 Dim aFiles() As String = mOpenFileDialog.FileNames
 
                 Dim aList As New List(Of Briefversand)
-                If Not clsBrief.BriefOrder Is Nothing Then
-                    For Each bItem As Briefversand In clsBrief.BriefOrder
-                        aList.Add(bItem)
-                    Next
-                End If
 
                 For Each aFile As String In aFiles
                     Dim aFirstItem As New Briefversand
@@ -243,8 +238,8 @@ Public Class frmBriefversand
                     aList.Add(aFirstItem)
                 Next
 
-                ' aList holds the existing entries followed by the new files in that order. The
-                ' result replaces BriefOrder.
+                ' aList holds only the new files. FillDokumente appends them to the existing
+                ' entries, and the result replaces BriefOrder.
                 clsBrief.BriefOrder = clsBrief.FillDokumente(aList, clsBrief.BriefOrder)
 
                 SetAndFillDataGridHeadline()
@@ -323,6 +318,7 @@ Public Class frmBriefversand
 
         Dim aParam As frmBriefversandParameter = New frmBriefversandParameter _
                                                 (pLogin, clsBrief.BriefOrder, clsBrief)
+        clsBrief.ProcessStart = False
         aParam.ShowDialog()
 
         ' Sending goes on only if both flags on clsBrief are True once the parameter dialog has
@@ -391,10 +387,10 @@ Public Class frmBriefversand
 
                 For Each item As Briefversand In clsBrief.BriefOrder
                     Dim aPdf As String = item.FullFile
-                    ' Files that no longer exist are skipped. They get no status, are not counted
-                    ' in the summary, and aCounter does not advance for them. List row aCounter -
-                    ' 1 matches this item only while every earlier file existed, since rows follow
-                    ' BriefOrder order.
+                    ' Files that no longer exist are skipped. They get no status and are not
+                    ' counted in the summary, but aCounter advances for them too, so list row
+                    ' aCounter - 1 always matches this item, since rows follow BriefOrder order.
+                    aCounter += 1
                     If System.IO.File.Exists(aPdf) = True Then
                         Dim file As System.IO.FileStream = New System.IO.FileStream(aPdf _
                                                                                     , System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Read)
@@ -405,7 +401,6 @@ Public Class frmBriefversand
                         Dim fileData(0 To fileSize - 1) As Byte
                         file.Read(fileData, 0, Convert.ToInt32(file.Length))
 
-                        aCounter += 1
                         ' Percent of the whole order, in the 0-100 range set in PrepareGui.
                         ' Example: the 2nd of 3 files gives Round(66.67) = 67.
                         mProgressBar.Value = IIf(aCounter > 0, Math.Round((aCounter / clsBrief.BriefOrder.Count) _
@@ -460,6 +455,7 @@ Public Class frmBriefversand
                                 If clsBrief.Printout Then
                                     mPrintFile = aPdf
                                     Dim aPrintThread As New Threading.Thread(AddressOf PrintoutOnLocalPrinter)
+                                    aPrintThread.Start()
                                 End If
                             Case Else 'Fehler beim senden
                                 mListFiles.Items(aCounter - 1).ForeColor = Color.DarkRed
@@ -599,7 +595,7 @@ Public Class frmBriefversand
             Return True
         End If
 
-        If clsC.IsAktivkunde AndAlso mListFiles.Items.Count > 0 Then
+        If pLogin.IsAktivkunde AndAlso mListFiles.Items.Count > 0 Then
             Dim aButtonResult As DialogResult = MessageBox.Show(String.Format(My.Resources.Messages.SendenNichtStarten_MsgText, Environment.NewLine, clsBrief.BriefOrder.Count), _
                                                                 My.Resources.Messages.Feedback_MsgTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             Return Not aButtonResult.Equals(DialogResult.Yes)

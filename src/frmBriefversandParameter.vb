@@ -114,7 +114,7 @@ Public Class frmBriefversandParameter
 
 
         clsf.SetButtonImage(mCmbStartSendProcess, Send)
-        clsf.SetButtonImage(mCmbAbbrechen, Leave)
+        clsf.SetButtonImage(mCmbAbbrechen, ButtonImages.Leave)
 
 
         ' DataSource and ValueMember must be set before SetSelectedDefaultValue, because

@@ -134,14 +134,14 @@ Public Class frmBriefversandSerial
         '--- gegebenenfalls: Office-Version feststellen
         Dim currentOffice As Common.Enumeration.MSOfficeVersion = clsf.GetInstallOfficeVersion
 
-        ' Only the versions listed here up to Office_2007 disable the job. Every other value of
+        ' Only the versions listed here up to Office2007 disable the job. Every other value of
         ' the enumeration counts as a usable Word.
         Select Case currentOffice
-            Case Common.Enumeration.MSOfficeVersion.Office_95, _
-                 Common.Enumeration.MSOfficeVersion.Office_97, _
-                 Common.Enumeration.MSOfficeVersion.Office_2000, _
-                 Common.Enumeration.MSOfficeVersion.Office_2003, _
-                 Common.Enumeration.MSOfficeVersion.Office_2007
+            Case Common.Enumeration.MSOfficeVersion.Office95, _
+                 Common.Enumeration.MSOfficeVersion.Office97, _
+                 Common.Enumeration.MSOfficeVersion.Office2000, _
+                 Common.Enumeration.MSOfficeVersion.Office2003, _
+                 Common.Enumeration.MSOfficeVersion.Office2007
 
                 mHasAllParameterToStartJob = False
                 mOfficeVersionOk = False

@@ -57,7 +57,7 @@ Public Class frmFaxnummer
 #Region "private Sub's/Functions"
 
     Private Sub StartHelper()
-        Dim hlp As New Helper(HelpPage.Smssenden)
+        Dim hlp As New Helper(HelpPage.Faxsenden)
     End Sub
 
     Private Sub PrepareGui()

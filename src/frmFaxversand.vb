@@ -119,7 +119,7 @@ Public Class frmFaxversand
                                                 + CStr(tFax.PdfPageCounter) + ";" _
                                                 + CStr(tFax.PdfCreated) + ";" _
                                                 + CStr(Math.Round(Convert.ToDouble(tFax.PdfSize) * 1.0, 3)) + " KB;" _
-                                                + tFax.Sendekosten.ToString("N2") + " EUR;" _
+                                                + String.Format(My.Resources.Forms.Text_Euroformat, tFax.Sendekosten * 0.01) + ";" _
                                                 + tFax.Message + ";", ";")
                     Dim ItemAddress As New ListViewItem(lItem)
                     ItemAddress.ToolTipText = tFax.Pdf
@@ -198,7 +198,7 @@ Public Class frmFaxversand
     End Sub
 
     Private Sub StartHelper()
-        Dim tHandModul As New Standard.Helper(Enumeration.HelpPage.Briefsenden)
+        Dim tHandModul As New Standard.Helper(Enumeration.HelpPage.Faxsenden)
     End Sub
 
     Private Sub FormKeyboard_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -243,6 +243,49 @@ Public Class frmFaxversand
             End If
         End With
     End Sub
+
+    Private Sub mListFiles_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles mListFiles.DragOver
+        ' Accepts any dropped files. FillDokumente skips files in which it finds no page.
+        If e.Data.GetDataPresent("FileDrop") Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
+    End Sub
+
+    Private Sub mListFiles_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles mListFiles.DragDrop
+        If e.Data.GetDataPresent("FileDrop") Then
+            Dim fn As String() = CType(e.Data.GetData("FileDrop", True), String())
+
+            clsFax.FaxOrder = clsFax.FillDokumente(GetFaxList(fn), clsFax.FaxOrder)
+            SetAndFillDataGridHeadline()
+            ActivateButton()
+
+            e.Effect = DragDropEffects.None
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Dropped or merged files get their fax number as in mCmbOpenFile_Click: all of them share one
+    ''' number, and without a number the returned list is empty.
+    ''' </summary>
+    Private Function GetFaxList(ByVal aFiles As String()) As List(Of Faxversand)
+        Dim tFaxList As New List(Of Faxversand)
+
+        Dim tFaxnummer As String = GetFaxnummer(String.Empty)
+        If Not IsNothing(tFaxnummer) AndAlso tFaxnummer.Length > 0 Then
+            For Each tfilename As String In aFiles
+                Dim tFax As New Faxversand
+                With tFax
+                    .FullFile = tfilename
+                    .Faxnummer = tFaxnummer
+                End With
+                tFaxList.Add(tFax)
+            Next
+        End If
+
+        Return tFaxList
+    End Function
 
     Private Sub mListFiles_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mListFiles.DoubleClick
         EditItem()
@@ -325,7 +368,7 @@ Public Class frmFaxversand
         If mJobPostIsRunning Then
             MessageBox.Show(String.Format("{1}{0}{2}", Environment.NewLine, My.Resources.Messages.SendeVorgang_MsgText, My.Resources.Messages.BitteWartenBisJobEnde_MsgText), My.Resources.Messages.JobIsRunning_MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return True
-        ElseIf clsC.IsAktivkunde AndAlso mListFiles.Items.Count > 0 Then
+        ElseIf pLogin.IsAktivkunde AndAlso mListFiles.Items.Count > 0 Then
             Dim rc As DialogResult = MessageBox.Show(String.Format(My.Resources.Messages.SendenNichtStarten_MsgText, Environment.NewLine, clsFax.FaxOrder.Count), My.Resources.Messages.Feedback_MsgTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             Return Not rc.Equals(DialogResult.Yes)
         Else
@@ -424,7 +467,7 @@ Public Class frmFaxversand
                 Select Case rc
                     Case DialogResult.Yes
                         SetFormSendProcessAvailable(False)
-                        Dim thJobSendFax As New Thread(AddressOf JobSendFaxRunning)
+                        JobSendFaxRunning()
                     Case DialogResult.No
                         Exit Sub
                 End Select
@@ -450,11 +493,14 @@ Public Class frmFaxversand
         Dim lSuccessCounter As Integer = 0
         Dim lUnsuccessCounter As Integer = 0
         Try
-            Dim ws As New WebServiceFaxversand
+            Dim ws As New WebserviceFaxVersand.WebServiceFaxversand
             ws.Url = clsf.SetWebServiceUrl(Enumeration.WebService.Faxversand)
 
             For Each tofrp As Faxversand In clsFax.FaxOrder
                 Dim tfullfilename As String = tofrp.FullFile
+                ' Counted for every entry, so row lCounter - 1 stays the row of this entry even
+                ' after a missing file.
+                lCounter += 1
 
                 ' Files that no longer exist are skipped without a message and are counted neither
                 ' as sent nor as failed in the summary.
@@ -467,7 +513,6 @@ Public Class frmFaxversand
                     Dim Success As Integer
 
                     fs.Read(m_bytes, 0, Convert.ToInt32(fs.Length))
-                    lCounter += 1
                     ' Worked example: the second of three files gives 2 / 3 * 100 = 66.67, which
                     ' rounds to 67.
                     mProgressBar.Value = IIf(lCounter > 0, Math.Round((lCounter / clsFax.FaxOrder.Count) * 100, 0), 0)
@@ -585,6 +630,85 @@ Public Class frmFaxversand
                 mListFiles.Enabled = True
         End Select
     End Function
+
+    Private Sub mCmbAbbrechen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mCmbAbbrechen.Click
+        Close()
+    End Sub
+
+    Private Sub mBtnEntfernen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnEntfernen.Click
+        DeleteItems()
+    End Sub
+
+    Private Sub mCbListViewStyle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mCbListViewStyle.SelectedIndexChanged
+        Select Case mCbListViewStyle.SelectedIndex
+            Case 0
+                mListFiles.View = View.LargeIcon
+            Case 1
+                mListFiles.View = View.Details
+        End Select
+
+        ListViewResize()
+    End Sub
+
+    ''' <summary>
+    ''' The Word mail merge of the letters makes one PDF per record. They are added to the order
+    ''' with one fax number asked as in mCmbOpenFile_Click.
+    ''' </summary>
+    Private Sub mCmbSerialPrintPreparer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mCmbSerialPrintPreparer.Click
+        Dim tSerienListe As New AppService.Forms.Briefversand.Transporter.SerienbriefListe
+        Dim tFrmSerialPrint As New frmBriefversandSerial(pLogin, tSerienListe)
+        tFrmSerialPrint.ShowDialog()
+
+        If Not IsNothing(tSerienListe.AllSerienbriefe) AndAlso tSerienListe.AllSerienbriefe.Count > 0 Then
+            Dim tFiles As New List(Of String)
+            For Each tBrief As AppService.Data.Briefversand In tSerienListe.AllSerienbriefe
+                tFiles.Add(tBrief.FullFile)
+            Next
+
+            clsFax.FaxOrder = clsFax.FillDokumente(GetFaxList(tFiles.ToArray), clsFax.FaxOrder)
+            SetAndFillDataGridHeadline()
+            ActivateButton()
+        End If
+    End Sub
+
+    Private Sub mBtnExportieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnExportieren.Click
+        Dim tRowHeader() As String = Split(String.Format("{0};{1};{2};{3};{4};{5};{6};{7}" _
+                                                         , My.Resources.Forms.frmPrepare_AbsoluterPfad _
+                                                         , My.Resources.Forms.frmPrepare_Pdf _
+                                                         , My.Resources.Forms.frmPrepare_Faxnummer _
+                                                         , My.Resources.Forms.frmPrepare_PdfPages _
+                                                         , My.Resources.Forms.frmPrepare_PdfCreated _
+                                                         , My.Resources.Forms.frmPrepare_PdfSize _
+                                                         , My.Resources.Forms.frmPrepare_Sendekosten _
+                                                         , My.Resources.Forms.frmPrepare_SendeStatus), ";")
+        Dim tHeaderList As New List(Of String)(tRowHeader)
+
+        ' Pairs of column number and format for frmExport: the size is column 6 and the costs
+        ' column 7. They must be renumbered if the header order above changes.
+        Dim tFormatList As New List(Of String)
+        tFormatList.Add(String.Format("{0};{1}", 6, My.Resources.Forms.Text_Format_KB))
+        tFormatList.Add(String.Format("{0};{1}", 7, My.Resources.Forms.Text_Format_Euro))
+
+        Dim tDataTable As DataTable = clsFax.ExportDatatable
+        If Not IsNothing(clsFax.FaxOrder) Then
+            For Each tFax As Faxversand In clsFax.FaxOrder
+                Dim tRow As DataRow = tDataTable.NewRow
+                tRow.Item("fullfile") = tFax.FullFile
+                tRow.Item("Pdf") = tFax.Pdf
+                tRow.Item("Faxnummer") = tFax.Faxnummer
+                tRow.Item("PdfPageCounter") = tFax.PdfPageCounter
+                tRow.Item("PdfCreated") = tFax.PdfCreated
+                tRow.Item("PdfSize") = tFax.PdfSize
+                ' The export writes euros rounded to two decimals. Example: 145 cents gives 1.45.
+                tRow.Item("Sendekosten") = Math.Round(tFax.Sendekosten * 0.01, 2)
+                tRow.Item("Message") = tFax.Message
+                tDataTable.Rows.Add(tRow)
+            Next
+        End If
+
+        Dim tFrmExport As New frmExport(pLogin, tDataTable, tHeaderList, tFormatList, Enumeration.Exporttyp.Excel)
+        tFrmExport.ShowDialog()
+    End Sub
 
     Private Sub PrintoutOnLocalPrinter()
         Dim tPrinter As New PrintProcessClass

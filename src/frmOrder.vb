@@ -74,7 +74,7 @@ Public Class frmOrder
    ''' Start the help file
    ''' </summary>
    Private Sub StartHelper()
-      Dim myHelper As New Standard.Helper(HelpPage.Smssenden)
+      Dim myHelper As New Standard.Helper(HelpPage.Budget)
    End Sub
 
    ''' <summary>

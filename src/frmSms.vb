@@ -269,13 +269,12 @@ Public Class frmSms
         'Report darueber informieren, wieviele Empfaenger bereits eingetragen sind!
         Dim _countRecipients As String = String.Empty
         Dim _recipients As String = String.Empty
-        ' The recipient count in the report label comes from mRecipient, not from SmsOrder.
-        Dim _totCount As Integer = mRecipient.Rows.Count()
+        Dim _totCount As Integer = Me.clsSms.SmsOrder.Count()
         If _totCount = 0 Then
             _countRecipients = "noch keine"
             _recipients = "Empfänger"
         Else
-            _countRecipients = CStr(mRecipient.Rows.Count())
+            _countRecipients = CStr(Me.clsSms.SmsOrder.Count())
             _recipients = "Empfänger"
         End If
         mLblReportInfo.Text = String.Format(My.Resources.Forms.frmSms_EmfpaengerInfo, _countRecipients, _recipients)
@@ -668,7 +667,7 @@ Public Class frmSms
         hServ.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.SmsVersand)
         ' The schedule goes to the service as the pickers' display text, so its format follows the
         ' current culture.
-        Dim hNode As Xml.XmlElement = hServ.SendSms(pLogin.Username, pLogin.Password, pLogin.Username, _recipients.ToString(), mTxtMessagebox.Text, Convert.ToInt32(mCbSmstyp.SelectedValue), mDtpShedulerDate.Text & " " & mDtpShedulerTime.Text, 0)
+        Dim hNode As Xml.XmlElement = hServ.SendSms(pLogin.Username, pLogin.Password, mCbAbsender.SelectedValue.ToString(), _recipients.ToString(), mTxtMessagebox.Text, Convert.ToInt32(mCbSmstyp.SelectedValue), mDtpShedulerDate.Text & " " & mDtpShedulerTime.Text, 0)
 
         Dim _recipient As String = String.Empty
         Dim _transfersuccess As String = String.Empty
@@ -691,9 +690,8 @@ Public Class frmSms
                     ' The service reports the cost in hundredths, so 9 becomes 0.09. The list then
                     ' shows it rounded to two places with " EUR".
                     s.RecListSendekosten = CDbl(_sendcosts) * 0.01
-                    ' The entry's Messagebody takes the service's Message attribute, replacing the
-                    ' text copied from the form.
-                    s.Messagebody = _message
+                    ' The service's Message attribute is the status shown in the list.
+                    s.RecListMessage = _message
                     s.RecListSuccessfully = _transfersuccess
                     Exit For
                 End If

@@ -27,7 +27,7 @@ Public Class frmSmsVersandHandyNummer
         pLogin = clsL
 
         ' The caller's instance is kept by reference, not copied, so SetHandynummer changes the
-        ' caller's object. It must not be Nothing, because PrepareGui reads ZurBIHandy on load.
+        ' caller's object. It must not be Nothing, because PrepareGui reads Recipients on load.
         mHandynr = aHandynr
         ' Dieser Aufruf ist für den Windows Form-Designer erforderlich.
         InitializeComponent()
@@ -93,7 +93,7 @@ Public Class frmSmsVersandHandyNummer
         ' MaxLength limits typing only. The preset number assigned on the next line is not cut to
         ' 20 characters.
         mTxtHandynummer.MaxLength = 20
-        mTxtHandynummer.Text = mHandynr.ZurBIHandy
+        mTxtHandynummer.Text = mHandynr.Recipients
 
         '' Images
         clsf.SetButtonImage(mBtnSchliessen, Enumeration.ButtonImages.Leave)
@@ -137,7 +137,7 @@ Public Class frmSmsVersandHandyNummer
 
         ' No DialogResult is set, so a caller can tell accepting from cancelling only by comparing
         ' the number.
-        mHandynr.ZurBIHandy = mTxtHandynummer.Text
+        mHandynr.Recipients = mTxtHandynummer.Text
         Me.Close()
 
     End Sub

@@ -46,6 +46,15 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Produktiv")>  _
+        Public ReadOnly Property ApplicationEnvironment() As Global.ClientTerminal.Common.Enumeration.ApplicationEnvironment
+            Get
+                Return CType(Me("ApplicationEnvironment"),Global.ClientTerminal.Common.Enumeration.ApplicationEnvironment)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:2842/WebServiceBriefpost/webservice/webserviceadministration.asmx"),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl)>  _
         Public ReadOnly Property AppBriefpost_WebServiceAdministration_WebServiceAdministration() As String

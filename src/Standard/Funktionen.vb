@@ -7,7 +7,7 @@ Public Class Funktionen
 
 #Region "Kapselung"
 
-    Private CurrentApplicationEnvironment As Common.Enumeration.ApplicationEnvironment = Common.Enumeration.ApplicationEnvironment.Produktiv
+    Private CurrentApplicationEnvironment As Common.Enumeration.ApplicationEnvironment = My.Settings.ApplicationEnvironment
 
 #End Region
 

@@ -422,4 +422,33 @@ Namespace WebServiceAdministration
         End Function
     End Class
     
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetPartnerCollectionCompletedEventHandler(ByVal sender As Object, ByVal e As GetPartnerCollectionCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetCurrentApplicationVersionCompletedEventHandler(ByVal sender As Object, ByVal e As GetCurrentApplicationVersionCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub DownloadCurrentApplicationVersionCompletedEventHandler(ByVal sender As Object, ByVal e As DownloadCurrentApplicationVersionCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetNewSeriennummerCompletedEventHandler(ByVal sender As Object, ByVal e As GetNewSeriennummerCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub AutomaticInvoiceCreatorCompletedEventHandler(ByVal sender As Object, ByVal e As AutomaticInvoiceCreatorCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetBankverbindungCompletedEventHandler(ByVal sender As Object, ByVal e As GetBankverbindungCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetBestellungenNichtBezahltCompletedEventHandler(ByVal sender As Object, ByVal e As GetBestellungenNichtBezahltCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub SetZahlungseingangCompletedEventHandler(ByVal sender As Object, ByVal e As SetZahlungseingangCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetPartnerDetailAdminCompletedEventHandler(ByVal sender As Object, ByVal e As GetPartnerDetailAdminCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub PartnerAdminManagerCompletedEventHandler(ByVal sender As Object, ByVal e As PartnerAdminManagerCompletedEventArgs)
 End Namespace

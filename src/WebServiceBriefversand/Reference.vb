@@ -211,4 +211,9 @@ Namespace WebServiceBriefversand
         End Property
     End Class
     
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub SendFileCompletedEventHandler(ByVal sender As Object, ByVal e As SendFileCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub TestePostVersendenBdzCompletedEventHandler(ByVal sender As Object, ByVal e As TestePostVersendenBdzCompletedEventArgs)
 End Namespace

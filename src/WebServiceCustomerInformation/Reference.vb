@@ -391,4 +391,63 @@ Namespace WebServiceCustomerInformation
         End Property
     End Class
     
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class GetInvoicePdfCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As Byte()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),Byte())
+            End Get
+        End Property
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.3053"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://terminal.daltarex.de/")>  _
+    Public Enum SendenParameter
+        Papier = 0
+        Kuvert
+        Region
+        Druckart
+        Druckmodus
+        Test
+    End Enum
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub CustomerLoginCompletedEventHandler(ByVal sender As Object, ByVal e As CustomerLoginCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub CustomerAdressUpdateCompletedEventHandler(ByVal sender As Object, ByVal e As CustomerAdressUpdateCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetParameterSendenCompletedEventHandler(ByVal sender As Object, ByVal e As GetParameterSendenCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetCustomerAuftragshistorieCompletedEventHandler(ByVal sender As Object, ByVal e As GetCustomerAuftragshistorieCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetCustomerBudgetCompletedEventHandler(ByVal sender As Object, ByVal e As GetCustomerBudgetCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub CreateInvoiceCompletedEventHandler(ByVal sender As Object, ByVal e As CreateInvoiceCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetInvoicePdfCompletedEventHandler(ByVal sender As Object, ByVal e As GetInvoicePdfCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetInvoiceVerzugCompletedEventHandler(ByVal sender As Object, ByVal e As GetInvoiceVerzugCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetSchriftverkehrCompletedEventHandler(ByVal sender As Object, ByVal e As GetSchriftverkehrCompletedEventArgs)
 End Namespace

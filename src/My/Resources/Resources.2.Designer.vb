@@ -76,6 +76,16 @@ Namespace My.Resources
         End Property
         
         '<summary>
+        '  Looks up a localized resource of type Drawing.Icon.
+        '</summary>
+        Friend Shared ReadOnly Property PrinorioIcon() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("PrinorioIcon", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '<summary>
         '  Looks up a localized resource of type Drawing.Bitmap.
         '</summary>
         Friend Shared ReadOnly Property Buch() As System.Drawing.Bitmap

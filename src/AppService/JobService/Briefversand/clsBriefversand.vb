@@ -121,8 +121,8 @@ Namespace AppService.JobService.Briefversand
                     briefversand.PdfPageCounter = String.Format("{0}", mpageno)
                     briefversand.PdfCreated = String.Format("{0}", File.GetLastWriteTime(kvp.FullFile))
                     ' Rounded to three decimals, then formatted and parsed back with the current
-                    ' culture: 10,000 bytes give 10.24.
-                    briefversand.PdfSize = CType(String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(kvp.FullFile).Length * 0.001024, 3)), Double)
+                    ' culture: 10,000 bytes give 9.766.
+                    briefversand.PdfSize = CType(String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(kvp.FullFile).Length / 1024, 3)), Double)
                     ' Sending costs start at 0 and are not computed here.
                     briefversand.Sendekosten = CType(String.Format("{0}", 0D), Double)
                     briefversand.Message = String.Format(" -")

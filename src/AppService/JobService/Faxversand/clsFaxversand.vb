@@ -76,6 +76,7 @@ Namespace AppService.JobService.Faxversand
             With table
                 .Columns.Add("fullfile")
                 .Columns.Add("Pdf")
+                .Columns.Add("Faxnummer")
                 .Columns.Add("PdfPageCounter")
                 .Columns.Add("PdfCreated")
                 .Columns.Add("PdfSize")
@@ -123,8 +124,8 @@ Namespace AppService.JobService.Faxversand
                     faxversand.PdfPageCounter = String.Format("{0}", mpageno)
                     faxversand.PdfCreated = String.Format("{0}", File.GetLastWriteTime(kvp.FullFile))
                     ' Rounded to three decimals, then formatted and parsed back with the current
-                    ' culture: 10,000 bytes give 10.24.
-                    faxversand.PdfSize = CType(String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(kvp.FullFile).Length * 0.001024, 3)), Double)
+                    ' culture: 10,000 bytes give 9.766.
+                    faxversand.PdfSize = CType(String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(kvp.FullFile).Length / 1024, 3)), Double)
                     faxversand.Sendekosten = CType(String.Format("{0}", 0D), Double)
                     faxversand.Message = String.Format(" -")
 

@@ -173,13 +173,13 @@ Namespace AppService.JobService.Sms
         End Function
 
         ''' <summary>
-        ''' Returns the budget of the first node for BriefOnlineSenden, or 0 if the reply contains
+        ''' Returns the budget of the first node for SmsOnlineSenden, or 0 if the reply contains
         ''' none.
         ''' </summary>
         Public Function GetCurrentBudget(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin) As Double
             Dim mValue As Double = 0
 
-            Dim xmlBase As XmlElement = clsPartner.GetCurrentBudget(aLogin, Common.Enumeration.Kostenstelle.BriefOnlineSenden)
+            Dim xmlBase As XmlElement = clsPartner.GetCurrentBudget(aLogin, Common.Enumeration.Kostenstelle.SmsOnlineSenden)
 
             Dim Kostenstelle As String
             Dim BudgetWert As Double
@@ -189,7 +189,7 @@ Namespace AppService.JobService.Sms
                 Kostenstelle = xmlnode.Attributes.GetNamedItem("ArtikelBez").InnerText
                 ' Parsed with the current culture and not divided by 100, unlike GetAllBudget.
                 BudgetWert = CDbl(xmlnode.Attributes.GetNamedItem("Budget").InnerText)
-                Dim mCompare = kostenstellenEnumID.Equals(Common.Enumeration.Kostenstelle.BriefOnlineSenden)
+                Dim mCompare = kostenstellenEnumID.Equals(Common.Enumeration.Kostenstelle.SmsOnlineSenden)
                 If mCompare Then
                     mValue = BudgetWert
                     Exit For

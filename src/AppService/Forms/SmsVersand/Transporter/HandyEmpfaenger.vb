@@ -16,7 +16,7 @@ Namespace AppService.Forms.SmsVersand.Transporter
         ''' <summary>
         ''' Handynummer des Empfängers
         ''' </summary>
-        Public Property ZurBIHandy() As String
+        Public Property Recipients() As String
             Get
                 Return mHandyEmpfaenger
             End Get

@@ -545,7 +545,7 @@ Public Class clsPartner
 
     ''' <summary>
     ''' Sends every editable field as a key/value row to the Administration service. The outcome is
-    ''' reported to the user only through a MessageBox.
+    ''' reported to the user through a MessageBox and returned as True on success.
     ''' </summary>
     Public Function SetCustomerByCustomerId(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal aPartnerId As Integer) As Boolean
         Dim bdatasource As System.Data.DataTable
@@ -615,6 +615,7 @@ Public Class clsPartner
             Case Else
                 MessageBox.Show(String.Format("Sorry, während der Transaktion ist ein interner Fehler aufgetreten.{0}Bitte versuchen Sie es später erneut.", Environment.NewLine), "Interner Fehler aufgetreten", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Select
+        Return z = "1"
     End Function
 
     ''' <summary>

@@ -1,0 +1,72 @@
+Imports System.IO
+Imports ClientTerminal.Schnittstelle.WebService.AppService.Login
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Gemeinsame Hilfen der Tests: der Ersatz-Server läuft, Anmeldung, MessageBoxen beantworten.
+''' </summary>
+Public Class Testumgebung
+
+#Region "Server und Anmeldung"
+
+    Private Shared pServer As Process
+
+    ''' <summary>
+    ''' Startet den Ersatz-Server aus stubs/WebService, wenn unter der Test-Adresse keiner antwortet.
+    ''' </summary>
+    Public Shared Sub StelleServerBereit()
+        Dim clsf As New ClientTerminal.Standard.Funktionen
+        Dim lUrl As String = clsf.SetWebServiceUrl(ClientTerminal.Common.Enumeration.WebService.Kundeninformation)
+        If pServer IsNot Nothing OrElse clsf.ExternalUrlIsAlive(lUrl) Then Exit Sub
+
+        Dim lExe As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/WebService/bin/Debug/net48/WebService.exe"))
+        pServer = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}""", lExe)) With {.UseShellExecute = False})
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() pServer.Kill()
+        For lVersuch As Integer = 1 To 50
+            If clsf.ExternalUrlIsAlive(lUrl) Then Exit Sub
+            Threading.Thread.Sleep(200)
+        Next
+        Throw New InvalidOperationException("Der Ersatz-Server antwortet nicht: " & lUrl)
+    End Sub
+
+    Public Shared Function Anmelden(Optional ByVal aUsername As String = "kunde", Optional ByVal aPassword As String = "kunde123") As clsLogin
+        StelleServerBereit()
+        Dim lLogin As New clsLogin
+        lLogin.FirstLogin(aUsername, aPassword)
+        Return lLogin
+    End Function
+
+#End Region
+
+#Region "MessageBoxen"
+
+    ''' <summary>
+    ''' Führt aAktion aus; jede dabei gezeigte MessageBox wird mit der nächsten Antwort aus aAntworten
+    ''' (danach OK) geschlossen. Zurück kommen die Texte der MessageBoxen in ihrer Reihenfolge.
+    ''' </summary>
+    Public Shared Function MitDialogen(ByVal aAktion As Action, ByVal ParamArray aAntworten() As DialogResult) As List(Of String)
+        Dim lTexte As New List(Of String)
+        Dim lTimer As New Timer With {.Interval = 50}
+        AddHandler lTimer.Tick, Sub()
+                                    For Each lForm As Form In Application.OpenForms
+                                        If lForm.GetType.Name <> "MessageBoxForm" Then Continue For
+                                        Dim lFeld = lForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                        lTexte.Add(CStr(lFeld.GetValue(lForm)))
+                                        lForm.DialogResult = If(lTexte.Count <= aAntworten.Length, aAntworten(lTexte.Count - 1), DialogResult.OK)
+                                        Exit For
+                                    Next
+                                End Sub
+        lTimer.Start()
+        Try
+            aAktion()
+        Finally
+            lTimer.Stop()
+            lTimer.Dispose()
+        End Try
+        Return lTexte
+    End Function
+
+#End Region
+
+End Class
