@@ -13,9 +13,13 @@ Public Class Testumgebung
     Private Shared pServer As Process
 
     ''' <summary>
-    ''' Startet den Ersatz-Server aus stubs/WebService, wenn unter der Test-Adresse keiner antwortet.
+    ''' Wählt die Test-Umgebung und startet den Ersatz-Server aus stubs/WebService, wenn unter der
+    ''' Test-Adresse keiner antwortet.
     ''' </summary>
     Public Shared Sub StelleServerBereit()
+        ' Unter Mono liest My.Settings die Konfiguration der startenden exe (xunit.console), nicht die
+        ' der Test-Assembly: die Tests wählen die Test-Umgebung deshalb hier.
+        ClientTerminal.My.MySettings.Default("ApplicationEnvironment") = ClientTerminal.Common.Enumeration.ApplicationEnvironment.Test
         Dim clsf As New ClientTerminal.Standard.Funktionen
         Dim lUrl As String = clsf.SetWebServiceUrl(ClientTerminal.Common.Enumeration.WebService.Kundeninformation)
         If pServer IsNot Nothing OrElse clsf.ExternalUrlIsAlive(lUrl) Then Exit Sub

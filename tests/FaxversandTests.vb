@@ -1,0 +1,371 @@
+Imports System.IO
+Imports System.Reflection
+Imports ClientTerminal.AppService.Forms.FaxVersand.Transporter
+Imports ClientTerminal.AppService.JobService.Faxversand
+
+''' <summary>
+''' Die Aufgaben von frmFaxversand: PDFs mit Faxnummer hinzufügen (frmFaxnummer), Nummer einer Zeile
+''' ändern, Entfernen, Listenansicht, Speichern und Öffnen (.ctmFax), Exportieren, Serienfaxe aus Word,
+''' Ziehen und Ablegen, Senden, Schließen und F1.
+''' </summary>
+Public Class FaxversandTests
+
+#Region "Hilfen"
+
+    Private Const cNummer1 As String = "+49 30 1234567"
+    Private Const cNummer2 As String = "+49 89 7654321"
+    Private ReadOnly mOrdner As String = Path.Combine(Path.GetTempPath(), "FaxversandTests", Guid.NewGuid().ToString("N"))
+
+    ''' <summary>
+    ''' Unter Mono liest My.Settings die Test-Konfiguration im xunit-Lauf nicht (Vorgabe Produktiv).
+    ''' </summary>
+    Sub New()
+        ClientTerminal.My.MySettings.Default("ApplicationEnvironment") = ClientTerminal.Common.Enumeration.ApplicationEnvironment.Test
+        Directory.CreateDirectory(mOrdner)
+    End Sub
+
+    Private Shared Function NeuesFormular() As frmFaxversand
+        Dim lForm As New frmFaxversand(Testumgebung.Anmelden())
+        lForm.Show()
+        Return lForm
+    End Function
+
+    ''' <summary>Schreibt ein PDF mit aSeiten Seiten; Client und Server zählen "/Type /Page".</summary>
+    Private Function Pdf(ByVal aName As String, ByVal aSeiten As Integer) As String
+        Dim lPfad As String = Path.Combine(mOrdner, aName)
+        File.WriteAllText(lPfad, "%PDF-1.4" & vbLf & String.Concat(Enumerable.Repeat("<< /Type /Page >>" & vbLf, aSeiten)) & "%%EOF" & vbLf)
+        Return lPfad
+    End Function
+
+    ''' <summary>Führt aAktion aus und gibt in jedem dabei geöffneten frmFaxnummer aNummer ein.</summary>
+    Private Shared Sub MitFaxnummer(ByVal aNummer As String, ByVal aAktion As Action)
+        Dim lTimer As New Timer With {.Interval = 50}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lDialog = Application.OpenForms.OfType(Of frmFaxnummer)().FirstOrDefault(Function(f) f.Visible)
+                                    If lDialog Is Nothing Then Exit Sub
+                                    lDialog.mTxtFaxnummer.Text = aNummer
+                                    lDialog.mBtnUebernehmen.PerformClick()
+                                End Sub
+        lTimer.Start()
+        Try
+            aAktion()
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>Beantwortet den (Mono-)Dateidialog aDialog mit aText, während aAktion läuft; gibt die MessageBox-Texte zurück.</summary>
+    Private Shared Function MitDatei(ByVal aDialog As FileDialog, ByVal aText As String, ByVal aAktion As Action) As List(Of String)
+        Dim lFeld = Function(aName As String) GetType(FileDialog).GetField(aName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(aDialog)
+        Dim lTimer As New Timer With {.Interval = 50}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lForm = TryCast(lFeld("form"), Form)
+                                    If lForm Is Nothing OrElse Not lForm.Visible Then Exit Sub
+                                    lTimer.Stop()
+                                    CType(lFeld("fileNameComboBox"), ComboBox).Text = aText
+                                    CType(lFeld("openSaveButton"), Button).PerformClick()
+                                End Sub
+        lTimer.Start()
+        Try
+            Return Testumgebung.MitDialogen(aAktion)
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Function
+
+    ''' <summary>"PDF hinzufügen": die Dateien aPfade in einem Dateidialog, alle mit der Faxnummer aNummer.</summary>
+    Private Shared Sub Hinzufuegen(ByVal aForm As frmFaxversand, ByVal aNummer As String, ByVal ParamArray aPfade() As String)
+        MitFaxnummer(aNummer, Sub() MitDatei(aForm.mOpenFileDialog, String.Join(" ", aPfade.Select(Function(p) """" & p & """")), Sub() aForm.mCmbOpenFile.PerformClick()))
+    End Sub
+
+    Private Shared Function Spalte(ByVal aForm As frmFaxversand, ByVal aSpalte As Integer) As String()
+        Return aForm.mListFiles.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(aSpalte).Text).ToArray()
+    End Function
+
+    Private Shared Function Anzahl(ByVal aAnzahl As String, ByVal aWort As String) As String
+        Return String.Format(ClientTerminal.My.Resources.Forms.frmPrepare_LblFileReportInfo, aAnzahl, aWort)
+    End Function
+
+    ''' <summary>Eine Taste, wie sie das markierte Steuerelement aControl bekommt (KeyPreview reicht sie ans Formular).</summary>
+    Private Shared Sub Taste(ByVal aControl As Control, ByVal aTaste As Keys)
+        Dim lMeldung As Message = Message.Create(aControl.Handle, &H100, New IntPtr(aTaste), IntPtr.Zero)
+        GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aControl, New Object() {lMeldung})
+    End Sub
+
+    Private Shared Function FaxGuthaben() As Double
+        Dim lLogin = Testumgebung.Anmelden()
+        Return New clsFaxversand().GetCurrentBudget(lLogin)
+    End Function
+
+#End Region
+
+    <Fact>
+    Public Sub PDFs_hinzufuegen_mit_Faxnummer_je_Dateidialog()
+        Using lForm As frmFaxversand = NeuesFormular()
+            Dim lPdf3 As String = Pdf("drei.pdf", 3)
+            Hinzufuegen(lForm, cNummer1, Pdf("eins.pdf", 1), lPdf3)
+            Hinzufuegen(lForm, cNummer2, Pdf("zwei.pdf", 1))
+
+            Assert.Equal({"eins.pdf", "drei.pdf", "zwei.pdf"}, Spalte(lForm, 1))
+            Assert.Equal({cNummer1, cNummer1, cNummer2}, Spalte(lForm, 2))
+            Assert.Equal({"1 Seite", "3 Seiten", "1 Seite"}, Spalte(lForm, 3))
+            Assert.Equal(Math.Round(New FileInfo(lPdf3).Length / 1024, 3) & " KB", Spalte(lForm, 5)(1))
+            Assert.Equal(Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Assert.True(lForm.mCmbStartSendProcess.Enabled)
+        End Using
+    End Sub
+
+    ''' <summary>frmFaxnummer hält bei einer ungültigen Nummer still offen und übernimmt nur eine gültige.</summary>
+    <Fact>
+    Public Sub Falsche_Faxnummer_wird_abgewiesen()
+        Dim lEmpfaenger As New FaxEmpfaenger
+        Using lDialog As New frmFaxnummer(Testumgebung.Anmelden(), lEmpfaenger)
+            lDialog.Show()
+            For Each lFalsch As String In {"030 1234567", "+49 030 1234567", "+49301234567", "x"}
+                lDialog.mTxtFaxnummer.Text = lFalsch
+                lDialog.mBtnUebernehmen.PerformClick()
+                Assert.True(lDialog.Visible, lFalsch)
+                Assert.Null(lEmpfaenger.FaxnummerEmpfaenger)
+            Next
+            lDialog.mTxtFaxnummer.Text = cNummer1
+            lDialog.mBtnUebernehmen.PerformClick()
+            Assert.False(lDialog.Visible)
+            Assert.Equal(cNummer1, lEmpfaenger.FaxnummerEmpfaenger)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Doppelklick_aendert_die_Faxnummer_der_Zeile()
+        Using lForm As frmFaxversand = NeuesFormular()
+            Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1), Pdf("b.pdf", 1))
+            lForm.mListFiles.Items(1).Selected = True
+            MitFaxnummer(cNummer2, Sub() GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mListFiles, {EventArgs.Empty}))
+            Assert.Equal({cNummer1, cNummer2}, Spalte(lForm, 2))
+        End Using
+    End Sub
+
+    ''' <summary>Entfernen und die Entf-Taste fragen nach und nehmen die markierten Zeilen aus dem Auftrag.</summary>
+    <Fact>
+    Public Sub Entfernen_nimmt_markierte_Zeilen_aus_dem_Auftrag()
+        Using lForm As frmFaxversand = NeuesFormular()
+            Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1), Pdf("b.pdf", 1), Pdf("c.pdf", 1), Pdf("d.pdf", 1))
+            lForm.mListFiles.Items(0).Selected = True
+            lForm.mListFiles.Items(2).Selected = True
+            Assert.Equal({ClientTerminal.My.Resources.Messages.Entfernen_MsgText}, Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes))
+            Assert.Equal({"b.pdf", "d.pdf"}, Spalte(lForm, 1))
+
+            lForm.mListFiles.Items(1).Selected = True
+            Testumgebung.MitDialogen(Sub() Taste(lForm.mListFiles, Keys.Delete), DialogResult.No)
+            Assert.Equal({"b.pdf", "d.pdf"}, Spalte(lForm, 1))
+            Testumgebung.MitDialogen(Sub() Taste(lForm.mListFiles, Keys.Delete), DialogResult.Yes)
+            Assert.Equal({"b.pdf"}, Spalte(lForm, 1))
+            Assert.Equal(Anzahl("1", "Dokument"), lForm.mLblFileReportInfo.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Listenansicht_wechselt_zwischen_Icons_und_Details()
+        Using lForm As frmFaxversand = NeuesFormular()
+            Assert.Equal(View.Details, lForm.mListFiles.View)
+            lForm.mCbListViewStyle.SelectedIndex = 0
+            Assert.Equal(View.LargeIcon, lForm.mListFiles.View)
+            lForm.mCbListViewStyle.SelectedIndex = 1
+            Assert.Equal(View.Details, lForm.mListFiles.View)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Gespeicherter_Auftrag_laedt_mit_Dateien_und_Faxnummern()
+        Dim lPfad As String = Path.Combine(mOrdner, "auftrag.ctmFax")
+        Using lForm As frmFaxversand = NeuesFormular()
+            Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1))
+            Hinzufuegen(lForm, cNummer2, Pdf("b.pdf", 3))
+            Assert.Equal({"Fax-Auftrag erfolgreich gespeichert."}, MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick()))
+        End Using
+
+        Using lForm As frmFaxversand = NeuesFormular()
+            MitDatei(lForm.mOpenFileDialog, lPfad, Sub() lForm.mBtnOeffnen.PerformClick())
+            Assert.Equal({"a.pdf", "b.pdf"}, Spalte(lForm, 1))
+            Assert.Equal({cNummer1, cNummer2}, Spalte(lForm, 2))
+            Assert.Equal({"1 Seite", "3 Seiten"}, Spalte(lForm, 3))
+            Assert.True(lForm.mCmbStartSendProcess.Enabled)
+        End Using
+    End Sub
+
+    ''' <summary>Der Office-Ersatz schreibt die Excel-Tabelle als CSV in den Dokumente-Ordner.</summary>
+    <Fact>
+    Public Sub Export_traegt_die_Faxnummer()
+        Dim lDokumente As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+        Dim lSeit As Date = Now.AddSeconds(-1)
+        Using lForm As frmFaxversand = NeuesFormular()
+            Dim lPdf As String = Pdf("export.pdf", 3)
+            Hinzufuegen(lForm, cNummer2, lPdf)
+            Dim lTimer As New Timer With {.Interval = 50}
+            AddHandler lTimer.Tick, Sub()
+                                        Dim lExport = Application.OpenForms.OfType(Of frmExport)().FirstOrDefault(Function(f) f.Visible)
+                                        If lExport Is Nothing Then Exit Sub
+                                        lTimer.Stop()
+                                        lExport.mcbExportFormat.SelectedValue = CInt(ClientTerminal.Common.Enumeration.Exporttyp.Excel)
+                                        lExport.mBtnExportieren.PerformClick()
+                                        lExport.Close()
+                                    End Sub
+            lTimer.Start()
+            lForm.mBtnExportieren.PerformClick()
+            lTimer.Dispose()
+
+            Dim lCsv As String = New DirectoryInfo(lDokumente).GetFiles("Report vom*.csv").Where(Function(f) f.LastWriteTime >= lSeit).Single().FullName
+            Dim lZeilen() As String = File.ReadAllLines(lCsv)
+            Assert.Equal(String.Join(";", {ClientTerminal.My.Resources.Forms.frmPrepare_AbsoluterPfad, ClientTerminal.My.Resources.Forms.frmPrepare_Pdf, ClientTerminal.My.Resources.Forms.frmPrepare_Faxnummer,
+                                           ClientTerminal.My.Resources.Forms.frmPrepare_PdfPages, ClientTerminal.My.Resources.Forms.frmPrepare_PdfCreated, ClientTerminal.My.Resources.Forms.frmPrepare_PdfSize,
+                                           ClientTerminal.My.Resources.Forms.frmPrepare_Sendekosten, ClientTerminal.My.Resources.Forms.frmPrepare_SendeStatus}), lZeilen(0).TrimStart(ChrW(&HFEFF)))
+            Assert.StartsWith(String.Join(";", {lPdf, "export.pdf", cNummer2, "3 Seiten"}) & ";", lZeilen(1))
+            Assert.Equal(2, lZeilen.Length)
+            File.Delete(lCsv)
+        End Using
+    End Sub
+
+    ''' <summary>Die Serienbrief-Vorbereitung macht je Datensatz ein PDF; alle bekommen eine erfragte Faxnummer.</summary>
+    <Fact>
+    Public Sub Serienfaxe_aus_Word_kommen_mit_Faxnummer_in_den_Auftrag()
+        Dim lVorlage As String = Path.Combine(mOrdner, "vorlage.docx")
+        Dim lTabelle As String = Path.Combine(mOrdner, "adressen.xlsx")
+        Zip(lVorlage, "word/document.xml", "<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t xml:space=""preserve"">Fax an </w:t></w:r><w:fldSimple w:instr="" MERGEFIELD Name ""><w:r><w:t>Name</w:t></w:r></w:fldSimple></w:p></w:body></w:document>")
+        Zip(lTabelle, "xl/workbook.xml", "<workbook xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main"" xmlns:r=""http://schemas.openxmlformats.org/officeDocument/2006/relationships""><sheets><sheet name=""Tabelle1"" sheetId=""1"" r:id=""rId1""/></sheets></workbook>",
+            "xl/_rels/workbook.xml.rels", "<Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>",
+            "xl/worksheets/sheet1.xml", "<worksheet xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main""><sheetData>" &
+                String.Concat({"Name", "Meier", "Schulze"}.Select(Function(n, i) String.Format("<row r=""{0}""><c r=""A{0}"" t=""inlineStr""><is><t>{1}</t></is></c></row>", i + 1, n))) & "</sheetData></worksheet>")
+
+        Using lForm As frmFaxversand = NeuesFormular()
+            Hinzufuegen(lForm, cNummer1, Pdf("vorher.pdf", 1))
+            Dim lTimer As New Timer With {.Interval = 50}
+            AddHandler lTimer.Tick, Sub()
+                                        Dim lSerie = Application.OpenForms.OfType(Of frmBriefversandSerial)().FirstOrDefault(Function(f) f.Visible)
+                                        If lSerie Is Nothing Then Exit Sub
+                                        lTimer.Stop()
+                                        lSerie.mTxtWordvorlage.Text = lVorlage
+                                        lSerie.mTxtReference.Text = lTabelle
+                                        lSerie.mTxtReferenceTable.Text = "Tabelle1"
+                                        lSerie.mCmbPreparePdf.PerformClick()
+                                    End Sub
+            lTimer.Start()
+            MitFaxnummer(cNummer2, Sub() Testumgebung.MitDialogen(Sub() lForm.mCmbSerialPrintPreparer.PerformClick(), DialogResult.Yes, DialogResult.OK))
+            lTimer.Dispose()
+
+            Assert.Equal("vorher.pdf", Spalte(lForm, 1)(0))
+            Assert.Equal({"0.pdf", "1.pdf"}, Spalte(lForm, 1).Skip(1).OrderBy(Function(s) s).ToArray())
+            Assert.Equal({cNummer1, cNummer2, cNummer2}, Spalte(lForm, 2))
+            Assert.Equal(Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
+        End Using
+    End Sub
+
+    Private Shared Sub Zip(ByVal aZiel As String, ByVal ParamArray aEintraege() As String)
+        Dim lOrdner As String = aZiel & ".inhalt"
+        For i As Integer = 0 To aEintraege.Length - 1 Step 2
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(lOrdner, aEintraege(i))))
+            File.WriteAllText(Path.Combine(lOrdner, aEintraege(i)), aEintraege(i + 1))
+        Next
+        Type.GetType("System.IO.Compression.ZipFile, System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089") _
+            .GetMethod("CreateFromDirectory", {GetType(String), GetType(String)}).Invoke(Nothing, {lOrdner, aZiel})
+    End Sub
+
+    <Fact>
+    Public Sub Abgelegte_Dateien_kommen_mit_Faxnummer_in_den_Auftrag()
+        Using lForm As frmFaxversand = NeuesFormular()
+            Dim lDaten As New DataObject(DataFormats.FileDrop, {Pdf("a.pdf", 1), Pdf("b.pdf", 3)})
+            Dim lZiehen As New DragEventArgs(lDaten, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+            GetType(Control).GetMethod("OnDragOver", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mListFiles, {lZiehen})
+            Assert.Equal(DragDropEffects.Copy, lZiehen.Effect)
+
+            MitFaxnummer(cNummer2, Sub() GetType(Control).GetMethod("OnDragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mListFiles, {lZiehen}))
+            Assert.Equal({"a.pdf", "b.pdf"}, Spalte(lForm, 1))
+            Assert.Equal({cNummer2, cNummer2}, Spalte(lForm, 2))
+            Assert.True(lForm.mCmbStartSendProcess.Enabled)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Vier Faxe an zwei Nummern: nach der Rückfrage zum langen Auftrag werden alle gesendet; Zeilen,
+    ''' Kosten, Zusammenfassung, Auftragswert und neues Guthaben stimmen, auch nach einem Neuaufbau der Liste.
+    ''' </summary>
+    <Fact>
+    Public Sub Vier_Faxe_an_zwei_Nummern_werden_gesendet()
+        Dim lVorher As Double = FaxGuthaben()
+        Using lForm As frmFaxversand = NeuesFormular()
+            Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1), Pdf("b.pdf", 3))
+            Hinzufuegen(lForm, cNummer2, Pdf("c.pdf", 1), Pdf("d.pdf", 3))
+
+            Dim lTexte = Testumgebung.MitDialogen(Sub() lForm.mCmbStartSendProcess.PerformClick(), DialogResult.Yes)
+
+            Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.LangerJob_MsgText, Environment.NewLine, 4),
+                          String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteVersendet_MsgText, 4) & Environment.NewLine &
+                          String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteDavonUebermittelt, 4)}, lTexte)
+            Assert.All(lForm.mListFiles.Items.Cast(Of ListViewItem), Sub(i) Assert.Equal(Drawing.Color.DarkGreen, i.ForeColor))
+            Assert.Equal({"1 Seite übermittelt an " & cNummer1, "3 Seiten übermittelt an " & cNummer1, "1 Seite übermittelt an " & cNummer2, "3 Seiten übermittelt an " & cNummer2}, Spalte(lForm, 7))
+            Dim lKosten() As Double = Spalte(lForm, 6).Select(Function(k) CDbl(k.Replace("€", ""))).ToArray()
+            Assert.Equal(lKosten(0) * 3, lKosten(1), 6)
+            Dim lSumme As Double = lKosten.Sum()
+            Assert.Equal(lVorher - lSumme * 100, FaxGuthaben(), 6)
+            Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmPrepareOrder_Auftragswert, lSumme.ToString("0.00")), lForm.mlblGesamtVersandkosten.Text)
+            Assert.Contains(String.Format(ClientTerminal.My.Resources.Forms.Text_Euroformat, ((lVorher - lSumme * 100) * 0.01).ToString("N2")), lForm.mLblGuthaben.Text)
+
+            Dim lSpalte6() As String = Spalte(lForm, 6)
+            lForm.mListFiles.Items(3).Selected = True
+            Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes)
+            Assert.Equal(lSpalte6.Take(3).ToArray(), Spalte(lForm, 6))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Eine fehlende Datei wird übersprungen, eine vom Dienst abgelehnte rot gezeigt: jedes Ergebnis steht
+    ''' in der Zeile seiner Datei, gezählt und berechnet werden nur die übermittelten.
+    ''' </summary>
+    <Fact>
+    Public Sub Fehlende_und_abgelehnte_Datei_stehen_in_ihrer_Zeile()
+        Dim lVorher As Double = FaxGuthaben()
+        Using lForm As frmFaxversand = NeuesFormular()
+            Dim lFehlt As String = Pdf("fehlt.pdf", 1)
+            Dim lKaputt As String = Pdf("kaputt.pdf", 1)
+            Hinzufuegen(lForm, cNummer1, lFehlt, lKaputt, Pdf("gut.pdf", 3))
+            File.Delete(lFehlt)
+            File.WriteAllText(lKaputt, "kein PDF")
+
+            Dim lTexte = Testumgebung.MitDialogen(Sub() lForm.mCmbStartSendProcess.PerformClick())
+
+            Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteVersendet_MsgText, 2) & Environment.NewLine &
+                          ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonUebermittelt & Environment.NewLine &
+                          ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonNichtUebermittelt}, lTexte)
+            Assert.Equal({" -", "Die Datei enthält keine erkennbaren PDF-Seiten.", "3 Seiten übermittelt an " & cNummer1}, Spalte(lForm, 7))
+            Assert.Equal({Drawing.Color.DarkRed, Drawing.Color.DarkGreen}, lForm.mListFiles.Items.Cast(Of ListViewItem).Skip(1).Select(Function(i) i.ForeColor).ToArray())
+            Dim lKosten As Double = CDbl(Spalte(lForm, 6)(2).Replace("€", ""))
+            Assert.Equal(lVorher - lKosten * 100, FaxGuthaben(), 6)
+        End Using
+    End Sub
+
+    ''' <summary>Schließen fragt bei Zeilen in der Liste nach; Nein lässt das Formular offen.</summary>
+    <Fact>
+    Public Sub Schliessen_fragt_bei_offenem_Auftrag_nach()
+        Using lForm As frmFaxversand = NeuesFormular()
+            Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1))
+            Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.SendenNichtStarten_MsgText, Environment.NewLine, 1)},
+                         Testumgebung.MitDialogen(Sub() lForm.mCmbAbbrechen.PerformClick(), DialogResult.No))
+            Assert.True(lForm.Visible)
+            Testumgebung.MitDialogen(Sub() lForm.mCmbAbbrechen.PerformClick(), DialogResult.Yes)
+            Assert.False(lForm.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F1_zeigt_die_Fax_Hilfe()
+        Dim lThema = GetType(frmHelper).GetField("mRequestedHelpPageEnum", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Using lForm As frmFaxversand = NeuesFormular(), lDialog As New frmFaxnummer(Testumgebung.Anmelden(), New FaxEmpfaenger)
+            lDialog.Show()
+            For Each lControl As Control In {lForm.mListFiles, lDialog.mTxtFaxnummer}
+                Taste(lControl, Keys.F1)
+                Dim lHilfe As frmHelper = Application.OpenForms.OfType(Of frmHelper)().Single()
+                Assert.Equal(ClientTerminal.Common.Enumeration.HelpPage.Faxsenden, lThema.GetValue(lHilfe))
+                lHilfe.Close()
+            Next
+        End Using
+    End Sub
+
+End Class
