@@ -37,25 +37,6 @@ Public Class SmsTests
         lTimer.Dispose()
     End Sub
 
-    ''' <summary>Beantwortet den (Mono-)Dateidialog aDialog mit aPfad, während aAktion läuft.</summary>
-    Private Shared Function MitDatei(ByVal aDialog As FileDialog, ByVal aPfad As String, ByVal aAktion As Action) As List(Of String)
-        Dim lFeld = Function(aName As String) GetType(FileDialog).GetField(aName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(aDialog)
-        Dim lTimer As New Timer With {.Interval = 50}
-        AddHandler lTimer.Tick, Sub()
-                                    Dim lForm = TryCast(lFeld("form"), Form)
-                                    If lForm Is Nothing OrElse Not lForm.Visible Then Exit Sub
-                                    lTimer.Stop()
-                                    CType(lFeld("fileNameComboBox"), ComboBox).Text = aPfad
-                                    CType(lFeld("openSaveButton"), Button).PerformClick()
-                                End Sub
-        lTimer.Start()
-        Try
-            Return Testumgebung.MitDialogen(aAktion)
-        Finally
-            lTimer.Dispose()
-        End Try
-    End Function
-
     ''' <summary>Schneidet die SOAP-Anfragen an den SMS-Dienst mit und reicht sie unverändert weiter.</summary>
     Private Class Mitschnitt
         Inherits WebRequest
@@ -228,11 +209,11 @@ Public Class SmsTests
                 lForm.mTxtMessagebox.Text = "Bitte zurückrufen"
                 Empfaenger(lForm, "+491511111111")
                 Empfaenger(lForm, "+491722222222")
-                Assert.Equal({"SMS-Auftrag erfolgreich gespeichert."}, MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick()))
+                Assert.Equal({"SMS-Auftrag erfolgreich gespeichert."}, Testumgebung.MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick()))
             End Using
 
             Using lForm As frmSms = NeuesFormular()
-                MitDatei(lForm.mOpenFileDialog, lPfad, Sub() lForm.mBtnOeffnen.PerformClick())
+                Testumgebung.MitDatei(lForm.mOpenFileDialog, lPfad, Sub() lForm.mBtnOeffnen.PerformClick())
                 Assert.Equal(lForm.mCbAbsender.Items.Count - 1, lForm.mCbAbsender.SelectedIndex)
                 Assert.Equal("2", lForm.mCbSmstyp.SelectedValue)
                 Assert.Equal("Bitte zurückrufen", lForm.mTxtMessagebox.Text)

@@ -71,6 +71,25 @@ Public Class Testumgebung
         Return lTexte
     End Function
 
+    ''' <summary>Beantwortet den (Mono-)Dateidialog aDialog mit aPfad, während aAktion läuft.</summary>
+    Public Shared Function MitDatei(ByVal aDialog As FileDialog, ByVal aPfad As String, ByVal aAktion As Action) As List(Of String)
+        Dim lFeld = Function(aName As String) GetType(FileDialog).GetField(aName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(aDialog)
+        Dim lTimer As New Timer With {.Interval = 50}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lForm = TryCast(lFeld("form"), Form)
+                                    If lForm Is Nothing OrElse Not lForm.Visible Then Exit Sub
+                                    lTimer.Stop()
+                                    CType(lFeld("fileNameComboBox"), ComboBox).Text = aPfad
+                                    CType(lFeld("openSaveButton"), Button).PerformClick()
+                                End Sub
+        lTimer.Start()
+        Try
+            Return MitDialogen(aAktion)
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Function
+
 #End Region
 
 End Class
