@@ -1,0 +1,449 @@
+Imports System.IO
+Imports System.Reflection
+Imports ClientTerminal.AppService.JobService.Briefversand
+
+''' <summary>
+''' Die Aufgaben von frmBriefversand: PDFs hinzufügen (Dateidialog, Ziehen und Ablegen), Öffnen per
+''' Doppelklick, Entfernen (Knopf, Entf), Listenansicht, Speichern und Öffnen (.ctmLetter), Exportieren
+''' (Excel, XML), Serienbriefe aus Word, Senden mit frmBriefversandParameter und lokalem Druck, Schließen.
+''' </summary>
+Public Class BriefversandTests
+
+#Region "Hilfen"
+
+    Private ReadOnly mOrdner As String = Path.Combine(Path.GetTempPath(), "BriefversandTests", Guid.NewGuid().ToString("N"))
+
+    Sub New()
+        ClientTerminal.My.MySettings.Default("ApplicationEnvironment") = ClientTerminal.Common.Enumeration.ApplicationEnvironment.Test
+        Directory.CreateDirectory(mOrdner)
+    End Sub
+
+    Private Shared Function NeuesFormular() As frmBriefversand
+        Dim lForm As New frmBriefversand(Testumgebung.Anmelden())
+        lForm.Show()
+        Return lForm
+    End Function
+
+    ''' <summary>Schreibt ein PDF mit aSeiten Seiten; Client und Server zählen "/Type /Page".</summary>
+    Private Function Pdf(ByVal aName As String, ByVal aSeiten As Integer) As String
+        Dim lPfad As String = Path.Combine(mOrdner, aName)
+        File.WriteAllText(lPfad, "%PDF-1.4" & vbLf & String.Concat(Enumerable.Repeat("<< /Type /Page >>" & vbLf, aSeiten)) & "%%EOF" & vbLf)
+        Return lPfad
+    End Function
+
+    ''' <summary>"PDF hinzufügen": die Dateien aPfade in einem Dateidialog; gibt die MessageBox-Texte zurück.</summary>
+    Private Shared Function Hinzufuegen(ByVal aForm As frmBriefversand, ByVal ParamArray aPfade() As String) As List(Of String)
+        Return Testumgebung.MitDatei(aForm.mOpenFileDialog, String.Join(" ", aPfade.Select(Function(p) """" & p & """")), Sub() aForm.mCmbOpenFile.PerformClick())
+    End Function
+
+    Private Shared Function Spalte(ByVal aForm As frmBriefversand, ByVal aSpalte As Integer) As String()
+        Return aForm.mListFiles.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(aSpalte).Text).ToArray()
+    End Function
+
+    Private Shared Function Anzahl(ByVal aAnzahl As String, ByVal aWort As String) As String
+        Return String.Format(ClientTerminal.My.Resources.Forms.frmPrepare_LblFileReportInfo, aAnzahl, aWort)
+    End Function
+
+    Private Shared Function KB(ByVal aPfad As String) As String
+        Return Math.Round(New FileInfo(aPfad).Length / 1024, 3) & " KB"
+    End Function
+
+    Private Shared Function Euro(ByVal aText As String) As Double
+        Return CDbl(aText.Replace("€", ""))
+    End Function
+
+    ''' <summary>Eine Taste, wie sie das markierte Steuerelement aControl bekommt (KeyPreview reicht sie ans Formular).</summary>
+    Private Shared Sub Taste(ByVal aControl As Control, ByVal aTaste As Keys)
+        Dim lMeldung As Message = Message.Create(aControl.Handle, &H100, New IntPtr(aTaste), IntPtr.Zero)
+        GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aControl, New Object() {lMeldung})
+    End Sub
+
+    Private Shared Sub Ereignis(ByVal aControl As Control, ByVal aName As String, ByVal aArgs As EventArgs)
+        GetType(Control).GetMethod(aName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aControl, {aArgs})
+    End Sub
+
+    ''' <summary>
+    ''' "Senden": im Dialog frmBriefversandParameter wird lokales Drucken gesetzt und gesendet, oder mit
+    ''' aAbbrechen geschlossen. aAntworten beantworten die MessageBoxen; zurück kommen deren Texte.
+    ''' </summary>
+    Private Shared Function Senden(ByVal aForm As frmBriefversand, ByVal aLokalDrucken As Boolean, ByVal aAbbrechen As Boolean, ByVal ParamArray aAntworten() As DialogResult) As List(Of String)
+        Dim lTimer As New Timer With {.Interval = 50}
+        AddHandler lTimer.Tick, Sub()
+                                    Dim lDialog = Application.OpenForms.OfType(Of frmBriefversandParameter)().FirstOrDefault(Function(f) f.Visible)
+                                    If lDialog Is Nothing Then Exit Sub
+                                    lTimer.Stop()
+                                    lDialog.mChkLokalPrint.Checked = aLokalDrucken
+                                    If aAbbrechen Then lDialog.mCmbAbbrechen.PerformClick() Else lDialog.mCmbStartSendProcess.PerformClick()
+                                End Sub
+        lTimer.Start()
+        Try
+            Return Testumgebung.MitDialogen(Sub() aForm.mCmbStartSendProcess.PerformClick(), aAntworten)
+        Finally
+            lTimer.Dispose()
+        End Try
+    End Function
+
+    Private Shared Function BriefGuthaben() As Double
+        Return New clsBriefversand().GetCurrentBudget(Testumgebung.Anmelden())
+    End Function
+
+    ''' <summary>Ein Skript aName in mOrdner, das seine Argumente an aName.log anhängt (Ersatz für lp).</summary>
+    Private Function Skript(ByVal aName As String, ByVal aInhalt As String) As String
+        Dim lPfad As String = Path.Combine(mOrdner, aName)
+        File.WriteAllText(lPfad, "#!/bin/sh" & vbLf & aInhalt & vbLf)
+        Process.Start(New ProcessStartInfo("chmod", String.Format("+x ""{0}""", lPfad)) With {.UseShellExecute = False}).WaitForExit()
+        Return lPfad
+    End Function
+
+    Private Shared Function Warte(ByVal aBedingung As Func(Of Boolean)) As Boolean
+        For lVersuch As Integer = 1 To 100
+            If aBedingung() Then Return True
+            Threading.Thread.Sleep(50)
+        Next
+        Return aBedingung()
+    End Function
+
+#End Region
+
+#Region "Auftrag zusammenstellen"
+
+    ''' <summary>Ein zweiter Dateidialog hängt seine Dateien hinter die vorhandenen, ohne diese zu wiederholen.</summary>
+    <Fact>
+    Public Sub PDFs_hinzufuegen_haengt_neue_Dateien_an_die_vorhandenen()
+        Using lForm As frmBriefversand = NeuesFormular()
+            Dim lPdf3 As String = Pdf("drei.pdf", 3)
+            Hinzufuegen(lForm, Pdf("eins.pdf", 1), lPdf3)
+            Hinzufuegen(lForm, Pdf("zwei.pdf", 2))
+
+            Assert.Equal({"eins.pdf", "drei.pdf", "zwei.pdf"}, Spalte(lForm, 1))
+            Assert.Equal({"1 Seite", "3 Seiten", "2 Seiten"}, Spalte(lForm, 2))
+            Assert.Equal(KB(lPdf3), Spalte(lForm, 4)(1))
+            Assert.Equal(lPdf3, lForm.mListFiles.Items(1).Text)
+            Assert.Equal(Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Assert.True(lForm.mCmbStartSendProcess.Enabled)
+        End Using
+    End Sub
+
+    ''' <summary>Eine Datei ohne Seiten kommt nicht in den Auftrag; ein abgebrochener Dateidialog ändert nichts.</summary>
+    <Fact>
+    Public Sub Datei_ohne_Seiten_und_abgebrochener_Dialog_aendern_nichts()
+        Using lForm As frmBriefversand = NeuesFormular()
+            Hinzufuegen(lForm, Pdf("leer.pdf", 0))
+            Assert.Empty(Spalte(lForm, 1))
+            Assert.Equal(Anzahl("noch keine", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Assert.False(lForm.mCmbStartSendProcess.Enabled)
+
+            Hinzufuegen(lForm, Pdf("a.pdf", 1))
+            Dim lFeld = Function(aName As String) GetType(FileDialog).GetField(aName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lForm.mOpenFileDialog)
+            Dim lTimer As New Timer With {.Interval = 50}
+            AddHandler lTimer.Tick, Sub()
+                                        Dim lDialog = TryCast(lFeld("form"), Form)
+                                        If lDialog Is Nothing OrElse Not lDialog.Visible Then Exit Sub
+                                        lTimer.Stop()
+                                        CType(lFeld("fileNameComboBox"), ComboBox).Text = """" & Pdf("b.pdf", 1) & """"
+                                        CType(lFeld("cancelButton"), Button).PerformClick()
+                                    End Sub
+            lTimer.Start()
+            lForm.mCmbOpenFile.PerformClick()
+            lTimer.Dispose()
+            Assert.Equal({"a.pdf"}, Spalte(lForm, 1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Abgelegte_Dateien_kommen_hinter_die_vorhandenen()
+        Using lForm As frmBriefversand = NeuesFormular()
+            Hinzufuegen(lForm, Pdf("vorher.pdf", 1))
+            Dim lDaten As New DataObject(DataFormats.FileDrop, {Pdf("a.pdf", 1), Pdf("b.pdf", 3)})
+            Dim lZiehen As New DragEventArgs(lDaten, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+            Ereignis(lForm.mListFiles, "OnDragOver", lZiehen)
+            Assert.Equal(DragDropEffects.Copy, lZiehen.Effect)
+
+            Ereignis(lForm.mListFiles, "OnDragDrop", lZiehen)
+            Assert.Equal({"vorher.pdf", "a.pdf", "b.pdf"}, Spalte(lForm, 1))
+            Assert.Equal({"1 Seite", "1 Seite", "3 Seiten"}, Spalte(lForm, 2))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Der Doppelklick startet die Datei der markierten Zeile. Unter Mono ohne PDF-Programm wird eine
+    ''' ausführbare Datei direkt gestartet: das "PDF" hier ist ein Skript, das eine Marke schreibt.
+    ''' </summary>
+    <Fact>
+    Public Sub Doppelklick_oeffnet_die_Datei_der_Zeile()
+        Dim lMarke As String = Path.Combine(mOrdner, "geoeffnet.txt")
+        Using lForm As frmBriefversand = NeuesFormular()
+            Hinzufuegen(lForm, Pdf("a.pdf", 1), Skript("b.pdf", "# << /Type /Page >>" & vbLf & "echo ""$0"" > """ & lMarke & """"))
+            lForm.mListFiles.Items(1).Selected = True
+            Ereignis(lForm.mListFiles, "OnDoubleClick", EventArgs.Empty)
+            Assert.True(Warte(Function() File.Exists(lMarke) AndAlso File.ReadAllText(lMarke).Trim().Length > 0))
+            Assert.Equal(Path.Combine(mOrdner, "b.pdf"), File.ReadAllText(lMarke).Trim())
+        End Using
+    End Sub
+
+    ''' <summary>Entfernen und die Entf-Taste fragen nach und nehmen die markierten Zeilen aus dem Auftrag; ohne Markierung geschieht nichts.</summary>
+    <Fact>
+    Public Sub Entfernen_nimmt_markierte_Zeilen_aus_dem_Auftrag()
+        Using lForm As frmBriefversand = NeuesFormular()
+            Hinzufuegen(lForm, Pdf("a.pdf", 1), Pdf("b.pdf", 1), Pdf("c.pdf", 1), Pdf("d.pdf", 1))
+            Assert.Empty(Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick()))
+            Assert.Equal(4, lForm.mListFiles.Items.Count)
+
+            lForm.mListFiles.Items(0).Selected = True
+            lForm.mListFiles.Items(2).Selected = True
+            Assert.Equal({ClientTerminal.My.Resources.Messages.Entfernen_MsgText}, Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes))
+            Assert.Equal({"b.pdf", "d.pdf"}, Spalte(lForm, 1))
+
+            lForm.mListFiles.Items(1).Selected = True
+            Testumgebung.MitDialogen(Sub() Taste(lForm.mListFiles, Keys.Delete), DialogResult.No)
+            Assert.Equal({"b.pdf", "d.pdf"}, Spalte(lForm, 1))
+            Testumgebung.MitDialogen(Sub() Taste(lForm.mListFiles, Keys.Delete), DialogResult.Yes)
+            Assert.Equal({"b.pdf"}, Spalte(lForm, 1))
+            Assert.Equal(Anzahl("1", "Dokument"), lForm.mLblFileReportInfo.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Listenansicht_wechselt_zwischen_Icons_und_Details()
+        Using lForm As frmBriefversand = NeuesFormular()
+            Assert.Equal(View.Details, lForm.mListFiles.View)
+            lForm.mCbListViewStyle.SelectedIndex = 0
+            Assert.Equal(View.LargeIcon, lForm.mListFiles.View)
+            lForm.mCbListViewStyle.SelectedIndex = 1
+            Assert.Equal(View.Details, lForm.mListFiles.View)
+        End Using
+    End Sub
+
+    ''' <summary>Ein leerer Auftrag wird nicht gespeichert; ein gespeicherter lädt mit allen Zeilen wieder.</summary>
+    <Fact>
+    Public Sub Gespeicherter_Auftrag_laedt_wieder()
+        Dim lPfad As String = Path.Combine(mOrdner, "auftrag.ctmLetter")
+        Using lForm As frmBriefversand = NeuesFormular()
+            Assert.Equal({String.Format("{1}{0}{2}", Environment.NewLine, ClientTerminal.My.Resources.Messages.BriefAuftragVervollstaendigen_MsgText, ClientTerminal.My.Resources.Messages.JobErneutStarten_MsgText)},
+                         Testumgebung.MitDialogen(Sub() lForm.mBtnSave.PerformClick()))
+            Hinzufuegen(lForm, Pdf("a.pdf", 1), Pdf("b.pdf", 3))
+            Assert.Equal({"Brief-Auftrag erfolgreich gespeichert."}, Testumgebung.MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick()))
+        End Using
+
+        Using lForm As frmBriefversand = NeuesFormular()
+            Testumgebung.MitDatei(lForm.mOpenFileDialog, lPfad, Sub() lForm.mBtnOeffnen.PerformClick())
+            Assert.Equal({"a.pdf", "b.pdf"}, Spalte(lForm, 1))
+            Assert.Equal({"1 Seite", "3 Seiten"}, Spalte(lForm, 2))
+            Assert.Equal(Anzahl("2", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Assert.True(lForm.mCmbStartSendProcess.Enabled)
+        End Using
+    End Sub
+
+#End Region
+
+#Region "Export und Serienbriefe"
+
+    ''' <summary>
+    ''' Exportieren über frmExport: Excel (der Office-Ersatz schreibt die Tabelle als CSV in den
+    ''' Dokumente-Ordner) und XML; die Größe steht in KB, die Kosten in Euro.
+    ''' </summary>
+    <Fact>
+    Public Sub Export_als_Excel_und_XML()
+        Dim lDokumente As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+        Dim lXml As String = Path.Combine(mOrdner, "export.xml")
+        Dim lSeit As Date = Now.AddSeconds(-1)
+        Using lForm As frmBriefversand = NeuesFormular()
+            Dim lPdf As String = Pdf("export.pdf", 3)
+            Hinzufuegen(lForm, lPdf)
+            For Each lTyp In {ClientTerminal.Common.Enumeration.Exporttyp.Excel, ClientTerminal.Common.Enumeration.Exporttyp.XML}
+                Dim lTimer As New Timer With {.Interval = 50}
+                AddHandler lTimer.Tick, Sub()
+                                            Dim lExport = Application.OpenForms.OfType(Of frmExport)().FirstOrDefault(Function(f) f.Visible)
+                                            If lExport Is Nothing Then Exit Sub
+                                            lTimer.Stop()
+                                            lExport.mcbExportFormat.SelectedValue = CInt(lTyp)
+                                            Testumgebung.MitDatei(lExport.mSaveFileDialog, lXml, Sub() lExport.mBtnExportieren.PerformClick())
+                                            lExport.Close()
+                                        End Sub
+                lTimer.Start()
+                lForm.mBtnExportieren.PerformClick()
+                lTimer.Dispose()
+            Next
+
+            Dim lCsv As String = New DirectoryInfo(lDokumente).GetFiles("Report vom*.csv").Where(Function(f) f.LastWriteTime >= lSeit AndAlso File.ReadAllText(f.FullName).Contains(lPdf)).Single().FullName
+            Dim lZeilen() As String = File.ReadAllLines(lCsv)
+            File.Delete(lCsv)
+            Assert.Equal(String.Join(";", {ClientTerminal.My.Resources.Forms.frmPrepare_AbsoluterPfad, ClientTerminal.My.Resources.Forms.frmPrepare_Pdf, ClientTerminal.My.Resources.Forms.frmPrepare_PdfPages,
+                                           ClientTerminal.My.Resources.Forms.frmPrepare_PdfCreated, ClientTerminal.My.Resources.Forms.frmPrepare_PdfSize,
+                                           ClientTerminal.My.Resources.Forms.frmPrepare_Sendekosten, ClientTerminal.My.Resources.Forms.frmPrepare_SendeStatus}), lZeilen(0).TrimStart(ChrW(&HFEFF)))
+            Dim lGroesse As String = Math.Round(New FileInfo(lPdf).Length / 1024, 3).ToString()
+            Assert.Equal(String.Join(";", {lPdf, "export.pdf", "3 Seiten", File.GetLastWriteTime(lPdf).ToString(), lGroesse, "0", " -"}), lZeilen(1))
+            Assert.Equal(2, lZeilen.Length)
+
+            Dim lZeile = Xml.Linq.XDocument.Load(lXml).Root.Elements().Single()
+            Assert.Equal(lPdf, lZeile.Attribute("fullfile").Value)
+            Assert.Equal("3 Seiten", lZeile.Attribute("PdfPageCounter").Value)
+            Assert.Equal(lGroesse, lZeile.Attribute("PdfSize").Value)
+        End Using
+    End Sub
+
+    ''' <summary>Die Serienbrief-Vorbereitung macht je Datensatz der Tabelle ein PDF mit den eingesetzten Feldern.</summary>
+    <Fact>
+    Public Sub Serienbriefe_aus_Word_kommen_in_den_Auftrag()
+        Dim lVorlage As String = Path.Combine(mOrdner, "vorlage.docx")
+        Dim lTabelle As String = Path.Combine(mOrdner, "adressen.xlsx")
+        Dim lNamen() As String = {"Meier", "Schulze", "Wagner"}
+        Zip(lVorlage, "word/document.xml", "<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t xml:space=""preserve"">Brief an </w:t></w:r><w:fldSimple w:instr="" MERGEFIELD Name ""><w:r><w:t>Name</w:t></w:r></w:fldSimple></w:p></w:body></w:document>")
+        Zip(lTabelle, "xl/workbook.xml", "<workbook xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main"" xmlns:r=""http://schemas.openxmlformats.org/officeDocument/2006/relationships""><sheets><sheet name=""Adressen"" sheetId=""1"" r:id=""rId1""/></sheets></workbook>",
+            "xl/_rels/workbook.xml.rels", "<Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>",
+            "xl/worksheets/sheet1.xml", "<worksheet xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main""><sheetData>" &
+                String.Concat({"Name"}.Concat(lNamen).Select(Function(n, i) String.Format("<row r=""{0}""><c r=""A{0}"" t=""inlineStr""><is><t>{1}</t></is></c></row>", i + 1, n))) & "</sheetData></worksheet>")
+
+        Using lForm As frmBriefversand = NeuesFormular()
+            Dim lTimer As New Timer With {.Interval = 50}
+            AddHandler lTimer.Tick, Sub()
+                                        Dim lSerie = Application.OpenForms.OfType(Of frmBriefversandSerial)().FirstOrDefault(Function(f) f.Visible)
+                                        If lSerie Is Nothing Then Exit Sub
+                                        lTimer.Stop()
+                                        lSerie.mTxtWordvorlage.Text = lVorlage
+                                        lSerie.mTxtReference.Text = lTabelle
+                                        lSerie.mTxtReferenceTable.Text = "Adressen"
+                                        lSerie.mCmbPreparePdf.PerformClick()
+                                    End Sub
+            lTimer.Start()
+            Testumgebung.MitDialogen(Sub() lForm.mCmbSerialPrintPreparer.PerformClick(), DialogResult.Yes, DialogResult.OK)
+            lTimer.Dispose()
+
+            Assert.Equal({"0.pdf", "1.pdf", "2.pdf"}, Spalte(lForm, 1).OrderBy(Function(s) s).ToArray())
+            Assert.Equal({"1 Seite", "1 Seite", "1 Seite"}, Spalte(lForm, 2))
+            Dim lTexte = lForm.mListFiles.Items.Cast(Of ListViewItem).OrderBy(Function(i) i.SubItems(1).Text).Select(Function(i) File.ReadAllText(i.Text)).ToArray()
+            For i As Integer = 0 To lNamen.Length - 1
+                Assert.Contains("(Brief an " & lNamen(i) & ")", lTexte(i))
+            Next
+            Assert.Equal(Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Assert.True(lForm.mCmbStartSendProcess.Enabled)
+        End Using
+    End Sub
+
+    Private Shared Sub Zip(ByVal aZiel As String, ByVal ParamArray aEintraege() As String)
+        Dim lOrdner As String = aZiel & ".inhalt"
+        For i As Integer = 0 To aEintraege.Length - 1 Step 2
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(lOrdner, aEintraege(i))))
+            File.WriteAllText(Path.Combine(lOrdner, aEintraege(i)), aEintraege(i + 1))
+        Next
+        Type.GetType("System.IO.Compression.ZipFile, System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089") _
+            .GetMethod("CreateFromDirectory", {GetType(String), GetType(String)}).Invoke(Nothing, {lOrdner, aZiel})
+    End Sub
+
+#End Region
+
+#Region "Senden und Schließen"
+
+    ''' <summary>
+    ''' Drei Briefe (1, 3 und 2 Seiten) mit lokalem Druck: Zeilen, Kosten, Meldungen, Zusammenfassung,
+    ''' Auftragswert und neues Guthaben stimmen, auch nach einem Neuaufbau der Liste; der Drucker (ein lp
+    ''' vorn im PATH) bekommt jeden gesendeten Brief.
+    ''' </summary>
+    <Fact>
+    Public Sub Drei_Briefe_werden_gesendet_und_lokal_gedruckt()
+        Dim lProtokoll As String = Path.Combine(mOrdner, "lp.log")
+        Skript("lp", "echo ""$@"" >> """ & lProtokoll & """")
+        Dim lPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", mOrdner & Path.PathSeparator & lPath)
+        Dim lVorher As Double = BriefGuthaben()
+        Try
+            Using lForm As frmBriefversand = NeuesFormular()
+                Dim lPdfs() As String = {Pdf("a.pdf", 1), Pdf("b.pdf", 3), Pdf("c.pdf", 2)}
+                Hinzufuegen(lForm, lPdfs)
+
+                Dim lTexte = Senden(lForm, True, False)
+
+                Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteVersendet_MsgText, 3) & Environment.NewLine &
+                              String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteDavonUebermittelt, 3)}, lTexte)
+                Assert.All(lForm.mListFiles.Items.Cast(Of ListViewItem), Sub(i) Assert.Equal(Drawing.Color.DarkGreen, i.ForeColor))
+                Assert.Equal({"1 Seite übermittelt", "3 Seiten übermittelt", "2 Seiten übermittelt"}, Spalte(lForm, 6))
+                Dim lSpalte5() As String = Spalte(lForm, 5)
+                Dim lSumme As Double = lSpalte5.Sum(Function(k) Euro(k))
+                Assert.True(Euro(lSpalte5(1)) > Euro(lSpalte5(2)) AndAlso Euro(lSpalte5(2)) > Euro(lSpalte5(0)))
+                Dim lNachher As Double = BriefGuthaben()
+                Assert.Equal(lVorher - lSumme * 100, lNachher, 6)
+                Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmPrepareOrder_Auftragswert, lSumme.ToString("0.00")), lForm.mlblGesamtVersandkosten.Text)
+                Assert.Contains(String.Format(ClientTerminal.My.Resources.Forms.Text_Euroformat, (lNachher * 0.01).ToString("N2")), lForm.mLblGuthaben.Text)
+
+                lForm.Width += 20
+                Assert.Equal(lSpalte5, Spalte(lForm, 5))
+
+                Assert.True(Warte(Function() File.Exists(lProtokoll) AndAlso File.ReadAllLines(lProtokoll).Length >= 3))
+                Assert.Equal(lPdfs.OrderBy(Function(p) p), File.ReadAllLines(lProtokoll).OrderBy(Function(p) p))
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("PATH", lPath)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Eine fehlende Datei wird übersprungen, eine vom Dienst abgelehnte (ohne Seiten) rot gezeigt: jedes
+    ''' Ergebnis steht in der Zeile seiner Datei, berechnet wird nur die übermittelte.
+    ''' </summary>
+    <Fact>
+    Public Sub Fehlende_und_abgelehnte_Datei_stehen_in_ihrer_Zeile()
+        Dim lVorher As Double = BriefGuthaben()
+        Using lForm As frmBriefversand = NeuesFormular()
+            Dim lFehlt As String = Pdf("fehlt.pdf", 1)
+            Dim lOhneSeiten As String = Pdf("ohneseiten.pdf", 1)
+            Hinzufuegen(lForm, lFehlt, lOhneSeiten, Pdf("gut.pdf", 3))
+            File.Delete(lFehlt)
+            Pdf("ohneseiten.pdf", 0)
+
+            Dim lTexte = Senden(lForm, False, False)
+
+            Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteVersendet_MsgText, 2) & Environment.NewLine &
+                          ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonUebermittelt & Environment.NewLine &
+                          ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonNichtUebermittelt}, lTexte)
+            Assert.Equal({" -", "Die Datei enthält keine erkennbaren PDF-Seiten.", "3 Seiten übermittelt"}, Spalte(lForm, 6))
+            Assert.Equal({Drawing.Color.DarkRed, Drawing.Color.DarkGreen}, lForm.mListFiles.Items.Cast(Of ListViewItem).Skip(1).Select(Function(i) i.ForeColor).ToArray())
+            Dim lKosten As Double = Euro(Spalte(lForm, 5)(2))
+            Assert.Equal(lVorher - lKosten * 100, BriefGuthaben(), 6)
+            Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmPrepareOrder_Auftragswert, lKosten.ToString("0.00")), lForm.mlblGesamtVersandkosten.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ein geschlossener Parameterdialog sendet nichts, auch nach einem Versand; ebenso ein Nein auf die
+    ''' Rückfrage bei mehr als drei Briefen.
+    ''' </summary>
+    <Fact>
+    Public Sub Abgebrochener_Versand_sendet_nichts()
+        Dim lAbbruch As String = "Das vorbereitende Sendevorgang wird abgebrochen." & Environment.NewLine & "Wollen Sie den Vorgang abbrechen und zurückkehren?"
+        Using lForm As frmBriefversand = NeuesFormular()
+            Hinzufuegen(lForm, Pdf("a.pdf", 1))
+            Assert.Equal({lAbbruch}, Senden(lForm, False, True, DialogResult.Yes))
+            Assert.Equal({" -"}, Spalte(lForm, 6))
+
+            Assert.Equal({ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentVersendet_MsgText & Environment.NewLine &
+                          ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonUebermittelt}, Senden(lForm, False, False))
+            Dim lGesendet As Double = BriefGuthaben()
+            Dim lZeile() As String = {Spalte(lForm, 5)(0), Spalte(lForm, 6)(0)}
+
+            Assert.Equal({lAbbruch}, Senden(lForm, False, True, DialogResult.Yes))
+            Assert.Equal(lGesendet, BriefGuthaben())
+
+            Hinzufuegen(lForm, Pdf("b.pdf", 1), Pdf("c.pdf", 1), Pdf("d.pdf", 1))
+            Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.LangerJob_MsgText, Environment.NewLine, 4)}, Senden(lForm, False, False, DialogResult.No))
+            Assert.Equal(lGesendet, BriefGuthaben())
+            Assert.Equal(lZeile, {Spalte(lForm, 5)(0), Spalte(lForm, 6)(0)})
+            Assert.Equal({lZeile(1), " -", " -", " -"}, Spalte(lForm, 6))
+        End Using
+    End Sub
+
+    ''' <summary>Schließen fragt bei Zeilen in der Liste nach; Nein lässt das Formular offen.</summary>
+    <Fact>
+    Public Sub Schliessen_fragt_bei_offenem_Auftrag_nach()
+        Using lForm As frmBriefversand = NeuesFormular()
+            Hinzufuegen(lForm, Pdf("a.pdf", 1))
+            Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.SendenNichtStarten_MsgText, Environment.NewLine, 1)},
+                         Testumgebung.MitDialogen(Sub() lForm.mCmbAbbrechen.PerformClick(), DialogResult.No))
+            Assert.True(lForm.Visible)
+            Testumgebung.MitDialogen(Sub() lForm.mCmbAbbrechen.PerformClick(), DialogResult.Yes)
+            Assert.False(lForm.Visible)
+        End Using
+    End Sub
+
+#End Region
+
+End Class
