@@ -25,7 +25,7 @@ Public Class MDIMaster
     End Sub
 
     Private Sub ExitToolsStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
-        Application.Exit()
+        Me.Close()
     End Sub
 
     Private Sub CutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CutToolStripMenuItem.Click
@@ -101,7 +101,7 @@ Public Class MDIMaster
             For Each r As DataRow In dt.Rows
                 ' The due date is cut to the first ten characters of its string form, so that
                 ' string must be at least ten characters long or Substring throws.
-                clsList.AppendLine(r.Item("schriftverkehrnummer") & " in Höhe von " & String.Format(My.Resources.Forms.Text_Euroformat, r.Item("schriftbrutto")) & " vom " & r.Item("faelligam").ToString.Substring(0, 10))
+                clsList.AppendLine(r.Item("schriftverkehrnummer") & " in Höhe von " & String.Format(My.Resources.Forms.Text_Euroformat, CDbl(r.Item("schriftbrutto"))) & " vom " & r.Item("faelligam").ToString.Substring(0, 10))
                 ' At most five invoices are listed. An ellipsis line follows the fifth entry
                 ' whether or not more rows exist. For example, eight rows give five lines plus
                 ' "...".

@@ -222,7 +222,7 @@ Public Class frmAuftragsHistorie
     Private Sub mBtnExportieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnExportieren.Click
         Dim frmExport As frmExport
 
-        Dim mySubItems As Array = Split(String.Format("{0};{1};{2};{3};{4}", "Auftragstermin", "Auftragsart", "Betrag Netto", "MwSt", "Betrg inkl. MwSt"), ";")
+        Dim mySubItems As Array = Split(String.Format("{0};{1};{2};{3};{4}", "Auftragstermin", "Auftragsart", "Betrag Netto", "MwSt", "Betrag inkl. MwSt"), ";")
 
         Dim DummyArray() As String = TryCast(mySubItems, String())
 

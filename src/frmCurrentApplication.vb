@@ -71,13 +71,12 @@ Public Class frmCurrentApplication
     End Sub
 
     Private Sub mBtnDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnDownload.Click
-        ' Only a True result closes the dialog and ends the application; on False the dialog stays
-        ' open.
+        ' Only a True result closes the main window (and with it this dialog), which ends the
+        ' application; on False the dialog stays open.
         Dim lngResultUpdateJob As Boolean = mCurrentVersion.DoUpdateJob
 
         If ((lngResultUpdateJob = True)) Then
-            Call Me.Close()
-            Call System.Windows.Forms.Application.Exit()
+            Call Me.MdiParent.Close()
         End If
 
 

@@ -103,7 +103,7 @@ Public Class frmExport
 
         Dim mTble As New DataTable
         With mTble
-            .Columns.Add("value")
+            .Columns.Add("value", GetType(Int32))
             .Columns.Add("text")
         End With
 

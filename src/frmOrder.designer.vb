@@ -293,6 +293,7 @@ Partial Class frmOrder
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(759, 580)
         Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.KeyPreview = True
         Me.Name = "frmOrder"
         Me.Text = "frmOrder"
         Me.TableLayoutPanel1.ResumeLayout(False)

@@ -297,7 +297,8 @@ Public Class frmOrder
    End Sub
 
    Private Sub SetStandards()
-      ' Replaces the grid's data source, so it also serves to reload balances after an order.
+      ' Replaces the grid's data source, so it also serves to reload balances after an order;
+      ' the new columns then need their headline and totals again.
       mBudgetList = clsPartner.GetAllBudget(pLogin)
 
       With mDgvBudget
@@ -379,6 +380,8 @@ Public Class frmOrder
       If mResultDT.Rows.Count >= 1 Then
          ' Refresh Datagrid
          SetStandards()
+         SetAndFillDataGridHeadline()
+         CalculateGrid()
 
          ' Re-evaluated against the freshly loaded balances.
          ActivateButton()

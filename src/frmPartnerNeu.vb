@@ -186,7 +186,7 @@ Public Class frmPartnerNeu
         mTxtBankKontonummer.Text = clsC.BankKontonummer
         mTxtBankkontoinhaber.Text = clsC.BankKontoinhaber
 
-        mCbRechnungsversand.SelectedValue = clsC.RechnungsversandId
+        mCbRechnungsversand.SelectedValue = CStr(clsC.RechnungsversandId)
 
         ' CStr formats with the current culture, the same culture CDbl reads with when saving.
         mTxtZahlungsziel.Text = CStr(clsC.Zahlungsziel)
