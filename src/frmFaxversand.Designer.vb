@@ -251,6 +251,7 @@ Partial Class frmFaxversand
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(940, 553)
         Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.KeyPreview = True
         Me.Name = "frmFaxversand"
         Me.Text = "frmFaxversand"
         Me.TableLayoutPanel1.ResumeLayout(False)

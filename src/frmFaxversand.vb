@@ -78,12 +78,14 @@ Public Class frmFaxversand
 
         Dim lStyleNames() As String = {"Grosse Icons", "Details"}
         mCbListViewStyle.Items.AddRange(lStyleNames)
-        mCbListViewStyle.SelectedIndex = 1
 
         mProgressBar.Minimum = 0
         mProgressBar.Maximum = 100
 
         SetAndFillDataGridHeadline()
+        ' Set once the columns exist: it fires mCbListViewStyle_SelectedIndexChanged, whose
+        ' ListViewResize sizes them.
+        mCbListViewStyle.SelectedIndex = 1
         ActivateButton()
         SetCurrentBudget()
     End Sub

@@ -214,7 +214,10 @@ Public Class BriefversandTests
         End Using
     End Sub
 
-    ''' <summary>Ein leerer Auftrag wird nicht gespeichert; ein gespeicherter lädt mit allen Zeilen wieder.</summary>
+    ''' <summary>
+    ''' Ein leerer Auftrag wird nicht gespeichert; ein gespeicherter lädt mit allen Zeilen wieder, und was
+    ''' nach dem Leeren hinzukommt, bringt keine früheren Zeilen zurück.
+    ''' </summary>
     <Fact>
     Public Sub Gespeicherter_Auftrag_laedt_wieder()
         Dim lPfad As String = Path.Combine(mOrdner, "auftrag.ctmLetter")
@@ -223,14 +226,19 @@ Public Class BriefversandTests
                          Testumgebung.MitDialogen(Sub() lForm.mBtnSave.PerformClick()))
             Hinzufuegen(lForm, Pdf("a.pdf", 1), Pdf("b.pdf", 3))
             Assert.Equal({"Brief-Auftrag erfolgreich gespeichert."}, Testumgebung.MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick()))
-        End Using
+            Hinzufuegen(lForm, Pdf("c.pdf", 1))
 
-        Using lForm As frmBriefversand = NeuesFormular()
             Testumgebung.MitDatei(lForm.mOpenFileDialog, lPfad, Sub() lForm.mBtnOeffnen.PerformClick())
             Assert.Equal({"a.pdf", "b.pdf"}, Spalte(lForm, 1))
             Assert.Equal({"1 Seite", "3 Seiten"}, Spalte(lForm, 2))
             Assert.Equal(Anzahl("2", "Dokumente"), lForm.mLblFileReportInfo.Text)
             Assert.True(lForm.mCmbStartSendProcess.Enabled)
+
+            lForm.mListFiles.Items(0).Selected = True
+            lForm.mListFiles.Items(1).Selected = True
+            Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes)
+            Hinzufuegen(lForm, Pdf("d.pdf", 1))
+            Assert.Equal({"d.pdf"}, Spalte(lForm, 1))
         End Using
     End Sub
 

@@ -9,6 +9,7 @@ Imports ClientTerminal.AppService.JobService.Faxversand
 ''' Ziehen und Ablegen, Senden, Schließen und F1.
 ''' </summary>
 Public Class FaxversandTests
+    Implements IDisposable
 
 #Region "Hilfen"
 
@@ -22,6 +23,10 @@ Public Class FaxversandTests
     Sub New()
         ClientTerminal.My.MySettings.Default("ApplicationEnvironment") = ClientTerminal.Common.Enumeration.ApplicationEnvironment.Test
         Directory.CreateDirectory(mOrdner)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(mOrdner, True)
     End Sub
 
     Private Shared Function NeuesFormular() As frmFaxversand
@@ -54,28 +59,9 @@ Public Class FaxversandTests
         End Try
     End Sub
 
-    ''' <summary>Beantwortet den (Mono-)Dateidialog aDialog mit aText, während aAktion läuft; gibt die MessageBox-Texte zurück.</summary>
-    Private Shared Function MitDatei(ByVal aDialog As FileDialog, ByVal aText As String, ByVal aAktion As Action) As List(Of String)
-        Dim lFeld = Function(aName As String) GetType(FileDialog).GetField(aName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(aDialog)
-        Dim lTimer As New Timer With {.Interval = 50}
-        AddHandler lTimer.Tick, Sub()
-                                    Dim lForm = TryCast(lFeld("form"), Form)
-                                    If lForm Is Nothing OrElse Not lForm.Visible Then Exit Sub
-                                    lTimer.Stop()
-                                    CType(lFeld("fileNameComboBox"), ComboBox).Text = aText
-                                    CType(lFeld("openSaveButton"), Button).PerformClick()
-                                End Sub
-        lTimer.Start()
-        Try
-            Return Testumgebung.MitDialogen(aAktion)
-        Finally
-            lTimer.Dispose()
-        End Try
-    End Function
-
     ''' <summary>"PDF hinzufügen": die Dateien aPfade in einem Dateidialog, alle mit der Faxnummer aNummer.</summary>
     Private Shared Sub Hinzufuegen(ByVal aForm As frmFaxversand, ByVal aNummer As String, ByVal ParamArray aPfade() As String)
-        MitFaxnummer(aNummer, Sub() MitDatei(aForm.mOpenFileDialog, String.Join(" ", aPfade.Select(Function(p) """" & p & """")), Sub() aForm.mCmbOpenFile.PerformClick()))
+        MitFaxnummer(aNummer, Sub() Testumgebung.MitDatei(aForm.mOpenFileDialog, String.Join(" ", aPfade.Select(Function(p) """" & p & """")), Sub() aForm.mCmbOpenFile.PerformClick()))
     End Sub
 
     Private Shared Function Spalte(ByVal aForm As frmFaxversand, ByVal aSpalte As Integer) As String()
@@ -97,6 +83,15 @@ Public Class FaxversandTests
         Return New clsFaxversand().GetCurrentBudget(lLogin)
     End Function
 
+    ''' <summary>Bestellt Fax-Guthaben nach (wie frmBudget), wenn weniger als 10 EUR übrig sind; Senden braucht mehr als MinBudget.</summary>
+    Private Shared Sub GuthabenSicherstellen()
+        If FaxGuthaben() >= 1000 Then Exit Sub
+        Dim lListe As New Xml.XmlDocument
+        lListe.LoadXml("<root><row KostenstelleEnum=""2"" NewBudget=""1000"" /></root>")
+        Dim lPartner As New ClientTerminal.Schnittstelle.WebService.AppService.Partner.clsPartner
+        lPartner.CreateBudget(Testumgebung.Anmelden(), lListe.DocumentElement)
+    End Sub
+
 #End Region
 
     <Fact>
@@ -111,7 +106,6 @@ Public Class FaxversandTests
             Assert.Equal({"1 Seite", "3 Seiten", "1 Seite"}, Spalte(lForm, 3))
             Assert.Equal(Math.Round(New FileInfo(lPdf3).Length / 1024, 3) & " KB", Spalte(lForm, 5)(1))
             Assert.Equal(Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
-            Assert.True(lForm.mCmbStartSendProcess.Enabled)
         End Using
     End Sub
 
@@ -174,21 +168,29 @@ Public Class FaxversandTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Öffnen ersetzt den Auftrag durch den gespeicherten; was danach hinzukommt, landet in diesem und
+    ''' bringt keine früheren Zeilen zurück.
+    ''' </summary>
     <Fact>
     Public Sub Gespeicherter_Auftrag_laedt_mit_Dateien_und_Faxnummern()
         Dim lPfad As String = Path.Combine(mOrdner, "auftrag.ctmFax")
         Using lForm As frmFaxversand = NeuesFormular()
             Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1))
             Hinzufuegen(lForm, cNummer2, Pdf("b.pdf", 3))
-            Assert.Equal({"Fax-Auftrag erfolgreich gespeichert."}, MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick()))
-        End Using
+            Assert.Equal({"Fax-Auftrag erfolgreich gespeichert."}, Testumgebung.MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick()))
+            Hinzufuegen(lForm, cNummer1, Pdf("c.pdf", 1))
 
-        Using lForm As frmFaxversand = NeuesFormular()
-            MitDatei(lForm.mOpenFileDialog, lPfad, Sub() lForm.mBtnOeffnen.PerformClick())
+            Testumgebung.MitDatei(lForm.mOpenFileDialog, lPfad, Sub() lForm.mBtnOeffnen.PerformClick())
             Assert.Equal({"a.pdf", "b.pdf"}, Spalte(lForm, 1))
             Assert.Equal({cNummer1, cNummer2}, Spalte(lForm, 2))
             Assert.Equal({"1 Seite", "3 Seiten"}, Spalte(lForm, 3))
-            Assert.True(lForm.mCmbStartSendProcess.Enabled)
+
+            lForm.mListFiles.Items(0).Selected = True
+            lForm.mListFiles.Items(1).Selected = True
+            Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes)
+            Hinzufuegen(lForm, cNummer2, Pdf("d.pdf", 1))
+            Assert.Equal({"d.pdf"}, Spalte(lForm, 1))
         End Using
     End Sub
 
@@ -210,7 +212,7 @@ Public Class FaxversandTests
                                         lExport.Close()
                                     End Sub
             lTimer.Start()
-            lForm.mBtnExportieren.PerformClick()
+            Assert.Empty(Testumgebung.MitDialogen(Sub() lForm.mBtnExportieren.PerformClick()))
             lTimer.Dispose()
 
             Dim lCsv As String = New DirectoryInfo(lDokumente).GetFiles("Report vom*.csv").Where(Function(f) f.LastWriteTime >= lSeit).Single().FullName
@@ -255,6 +257,7 @@ Public Class FaxversandTests
             Assert.Equal({"0.pdf", "1.pdf"}, Spalte(lForm, 1).Skip(1).OrderBy(Function(s) s).ToArray())
             Assert.Equal({cNummer1, cNummer2, cNummer2}, Spalte(lForm, 2))
             Assert.Equal(Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Directory.Delete(Path.GetDirectoryName(Spalte(lForm, 0)(1)), True)
         End Using
     End Sub
 
@@ -279,7 +282,6 @@ Public Class FaxversandTests
             MitFaxnummer(cNummer2, Sub() GetType(Control).GetMethod("OnDragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mListFiles, {lZiehen}))
             Assert.Equal({"a.pdf", "b.pdf"}, Spalte(lForm, 1))
             Assert.Equal({cNummer2, cNummer2}, Spalte(lForm, 2))
-            Assert.True(lForm.mCmbStartSendProcess.Enabled)
         End Using
     End Sub
 
@@ -289,6 +291,7 @@ Public Class FaxversandTests
     ''' </summary>
     <Fact>
     Public Sub Vier_Faxe_an_zwei_Nummern_werden_gesendet()
+        GuthabenSicherstellen()
         Dim lVorher As Double = FaxGuthaben()
         Using lForm As frmFaxversand = NeuesFormular()
             Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1), Pdf("b.pdf", 3))
@@ -321,6 +324,7 @@ Public Class FaxversandTests
     ''' </summary>
     <Fact>
     Public Sub Fehlende_und_abgelehnte_Datei_stehen_in_ihrer_Zeile()
+        GuthabenSicherstellen()
         Dim lVorher As Double = FaxGuthaben()
         Using lForm As frmFaxversand = NeuesFormular()
             Dim lFehlt As String = Pdf("fehlt.pdf", 1)

@@ -88,14 +88,14 @@ Namespace AppService.JobService.Briefversand
         End Function
 
         ''' <summary>
-        ''' New entries are appended to aFilesBefore when it has items, otherwise to
+        ''' New entries are appended to aFilesBefore when it is given, otherwise to
         ''' mData.BriefOrder. The chosen list is also stored in BriefOrder and returned. Files with
         ''' no detected page are skipped.
         ''' </summary>
         Public Function FillDokumente(ByVal aBriefOrder As List(Of Data.Briefversand), Optional ByVal aFilesBefore As List(Of Data.Briefversand) = Nothing) As List(Of Data.Briefversand)
             Dim theBriefOrder As List(Of Data.Briefversand) = mData.BriefOrder
 
-            If aFilesBefore IsNot Nothing AndAlso aFilesBefore.Count > 0 Then theBriefOrder = aFilesBefore
+            If aFilesBefore IsNot Nothing Then theBriefOrder = aFilesBefore
 
             For Each kvp As Data.Briefversand In aBriefOrder
                 Dim pageno As Integer = clsf.GetSeitenanzahlOfPdfFile(kvp.FullFile)

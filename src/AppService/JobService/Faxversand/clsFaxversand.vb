@@ -88,14 +88,14 @@ Namespace AppService.JobService.Faxversand
         End Function
 
         ''' <summary>
-        ''' New entries are appended to aFilesBefore when it has items, otherwise to mData.FaxOrder.
+        ''' New entries are appended to aFilesBefore when it is given, otherwise to mData.FaxOrder.
         ''' The chosen list is also stored in FaxOrder and returned. Files with no detected page are
         ''' skipped.
         ''' </summary>
         Public Function FillDokumente(ByVal aFaxOrder As List(Of Data.Faxversand), Optional ByVal aFilesBefore As List(Of Data.Faxversand) = Nothing) As List(Of Data.Faxversand)
             Dim theFaxOrder As List(Of Data.Faxversand) = mData.FaxOrder
 
-            If aFilesBefore IsNot Nothing AndAlso aFilesBefore.Count > 0 Then theFaxOrder = aFilesBefore
+            If aFilesBefore IsNot Nothing Then theFaxOrder = aFilesBefore
 
             For Each kvp As Data.Faxversand In aFaxOrder
                 Dim pageno As Integer = clsf.GetSeitenanzahlOfPdfFile(kvp.FullFile)
