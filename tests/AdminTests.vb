@@ -10,9 +10,8 @@ Public Class AdminTests
 
 #Region "Hilfen"
 
-    ''' <summary>Unter Mono liest My.Settings die Test-Konfiguration im xunit-Lauf nicht (Vorgabe Produktiv).</summary>
     Sub New()
-        ClientTerminal.My.MySettings.Default("ApplicationEnvironment") = ApplicationEnvironment.Test
+        Testumgebung.StelleServerBereit()
     End Sub
 
     Private Shared Function Admin() As clsLogin

@@ -14,7 +14,7 @@ Public Class BriefversandTests
     Private ReadOnly mOrdner As String = Path.Combine(Path.GetTempPath(), "BriefversandTests", Guid.NewGuid().ToString("N"))
 
     Sub New()
-        ClientTerminal.My.MySettings.Default("ApplicationEnvironment") = ClientTerminal.Common.Enumeration.ApplicationEnvironment.Test
+        Testumgebung.StelleServerBereit()
         Directory.CreateDirectory(mOrdner)
     End Sub
 
@@ -24,24 +24,9 @@ Public Class BriefversandTests
         Return lForm
     End Function
 
-    ''' <summary>Schreibt ein PDF mit aSeiten Seiten; Client und Server zählen "/Type /Page".</summary>
-    Private Function Pdf(ByVal aName As String, ByVal aSeiten As Integer) As String
-        Dim lPfad As String = Path.Combine(mOrdner, aName)
-        File.WriteAllText(lPfad, "%PDF-1.4" & vbLf & String.Concat(Enumerable.Repeat("<< /Type /Page >>" & vbLf, aSeiten)) & "%%EOF" & vbLf)
-        Return lPfad
-    End Function
-
     ''' <summary>"PDF hinzufügen": die Dateien aPfade in einem Dateidialog; gibt die MessageBox-Texte zurück.</summary>
     Private Shared Function Hinzufuegen(ByVal aForm As frmBriefversand, ByVal ParamArray aPfade() As String) As List(Of String)
         Return Testumgebung.MitDatei(aForm.mOpenFileDialog, String.Join(" ", aPfade.Select(Function(p) """" & p & """")), Sub() aForm.mCmbOpenFile.PerformClick())
-    End Function
-
-    Private Shared Function Spalte(ByVal aForm As frmBriefversand, ByVal aSpalte As Integer) As String()
-        Return aForm.mListFiles.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(aSpalte).Text).ToArray()
-    End Function
-
-    Private Shared Function Anzahl(ByVal aAnzahl As String, ByVal aWort As String) As String
-        Return String.Format(ClientTerminal.My.Resources.Forms.frmPrepare_LblFileReportInfo, aAnzahl, aWort)
     End Function
 
     Private Shared Function KB(ByVal aPfad As String) As String
@@ -51,12 +36,6 @@ Public Class BriefversandTests
     Private Shared Function Euro(ByVal aText As String) As Double
         Return CDbl(aText.Replace("€", ""))
     End Function
-
-    ''' <summary>Eine Taste, wie sie das markierte Steuerelement aControl bekommt (KeyPreview reicht sie ans Formular).</summary>
-    Private Shared Sub Taste(ByVal aControl As Control, ByVal aTaste As Keys)
-        Dim lMeldung As Message = Message.Create(aControl.Handle, &H100, New IntPtr(aTaste), IntPtr.Zero)
-        GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aControl, New Object() {lMeldung})
-    End Sub
 
     Private Shared Sub Ereignis(ByVal aControl As Control, ByVal aName As String, ByVal aArgs As EventArgs)
         GetType(Control).GetMethod(aName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aControl, {aArgs})
@@ -87,7 +66,7 @@ Public Class BriefversandTests
         Return New clsBriefversand().GetCurrentBudget(Testumgebung.Anmelden())
     End Function
 
-    ''' <summary>Ein Skript aName in mOrdner, das seine Argumente an aName.log anhängt (Ersatz für lp).</summary>
+    ''' <summary>Ein ausführbares Skript aName in mOrdner mit dem Inhalt aInhalt.</summary>
     Private Function Skript(ByVal aName As String, ByVal aInhalt As String) As String
         Dim lPfad As String = Path.Combine(mOrdner, aName)
         File.WriteAllText(lPfad, "#!/bin/sh" & vbLf & aInhalt & vbLf)
@@ -111,15 +90,15 @@ Public Class BriefversandTests
     <Fact>
     Public Sub PDFs_hinzufuegen_haengt_neue_Dateien_an_die_vorhandenen()
         Using lForm As frmBriefversand = NeuesFormular()
-            Dim lPdf3 As String = Pdf("drei.pdf", 3)
-            Hinzufuegen(lForm, Pdf("eins.pdf", 1), lPdf3)
-            Hinzufuegen(lForm, Pdf("zwei.pdf", 2))
+            Dim lPdf3 As String = Testumgebung.Pdf(mOrdner, "drei.pdf", 3)
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "eins.pdf", 1), lPdf3)
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "zwei.pdf", 2))
 
-            Assert.Equal({"eins.pdf", "drei.pdf", "zwei.pdf"}, Spalte(lForm, 1))
-            Assert.Equal({"1 Seite", "3 Seiten", "2 Seiten"}, Spalte(lForm, 2))
-            Assert.Equal(KB(lPdf3), Spalte(lForm, 4)(1))
+            Assert.Equal({"eins.pdf", "drei.pdf", "zwei.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
+            Assert.Equal({"1 Seite", "3 Seiten", "2 Seiten"}, Testumgebung.Spalte(lForm.mListFiles, 2))
+            Assert.Equal(KB(lPdf3), Testumgebung.Spalte(lForm.mListFiles, 4)(1))
             Assert.Equal(lPdf3, lForm.mListFiles.Items(1).Text)
-            Assert.Equal(Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Assert.Equal(Testumgebung.Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
             Assert.True(lForm.mCmbStartSendProcess.Enabled)
         End Using
     End Sub
@@ -128,40 +107,40 @@ Public Class BriefversandTests
     <Fact>
     Public Sub Datei_ohne_Seiten_und_abgebrochener_Dialog_aendern_nichts()
         Using lForm As frmBriefversand = NeuesFormular()
-            Hinzufuegen(lForm, Pdf("leer.pdf", 0))
-            Assert.Empty(Spalte(lForm, 1))
-            Assert.Equal(Anzahl("noch keine", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "leer.pdf", 0))
+            Assert.Empty(Testumgebung.Spalte(lForm.mListFiles, 1))
+            Assert.Equal(Testumgebung.Anzahl("noch keine", "Dokumente"), lForm.mLblFileReportInfo.Text)
             Assert.False(lForm.mCmbStartSendProcess.Enabled)
 
-            Hinzufuegen(lForm, Pdf("a.pdf", 1))
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "a.pdf", 1))
             Dim lFeld = Function(aName As String) GetType(FileDialog).GetField(aName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lForm.mOpenFileDialog)
             Dim lTimer As New Timer With {.Interval = 50}
             AddHandler lTimer.Tick, Sub()
                                         Dim lDialog = TryCast(lFeld("form"), Form)
                                         If lDialog Is Nothing OrElse Not lDialog.Visible Then Exit Sub
                                         lTimer.Stop()
-                                        CType(lFeld("fileNameComboBox"), ComboBox).Text = """" & Pdf("b.pdf", 1) & """"
+                                        CType(lFeld("fileNameComboBox"), ComboBox).Text = """" & Testumgebung.Pdf(mOrdner, "b.pdf", 1) & """"
                                         CType(lFeld("cancelButton"), Button).PerformClick()
                                     End Sub
             lTimer.Start()
             lForm.mCmbOpenFile.PerformClick()
             lTimer.Dispose()
-            Assert.Equal({"a.pdf"}, Spalte(lForm, 1))
+            Assert.Equal({"a.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
         End Using
     End Sub
 
     <Fact>
     Public Sub Abgelegte_Dateien_kommen_hinter_die_vorhandenen()
         Using lForm As frmBriefversand = NeuesFormular()
-            Hinzufuegen(lForm, Pdf("vorher.pdf", 1))
-            Dim lDaten As New DataObject(DataFormats.FileDrop, {Pdf("a.pdf", 1), Pdf("b.pdf", 3)})
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "vorher.pdf", 1))
+            Dim lDaten As New DataObject(DataFormats.FileDrop, {Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 3)})
             Dim lZiehen As New DragEventArgs(lDaten, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
             Ereignis(lForm.mListFiles, "OnDragOver", lZiehen)
             Assert.Equal(DragDropEffects.Copy, lZiehen.Effect)
 
             Ereignis(lForm.mListFiles, "OnDragDrop", lZiehen)
-            Assert.Equal({"vorher.pdf", "a.pdf", "b.pdf"}, Spalte(lForm, 1))
-            Assert.Equal({"1 Seite", "1 Seite", "3 Seiten"}, Spalte(lForm, 2))
+            Assert.Equal({"vorher.pdf", "a.pdf", "b.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
+            Assert.Equal({"1 Seite", "1 Seite", "3 Seiten"}, Testumgebung.Spalte(lForm.mListFiles, 2))
         End Using
     End Sub
 
@@ -173,7 +152,7 @@ Public Class BriefversandTests
     Public Sub Doppelklick_oeffnet_die_Datei_der_Zeile()
         Dim lMarke As String = Path.Combine(mOrdner, "geoeffnet.txt")
         Using lForm As frmBriefversand = NeuesFormular()
-            Hinzufuegen(lForm, Pdf("a.pdf", 1), Skript("b.pdf", "# << /Type /Page >>" & vbLf & "echo ""$0"" > """ & lMarke & """"))
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "a.pdf", 1), Skript("b.pdf", "# << /Type /Page >>" & vbLf & "echo ""$0"" > """ & lMarke & """"))
             lForm.mListFiles.Items(1).Selected = True
             Ereignis(lForm.mListFiles, "OnDoubleClick", EventArgs.Empty)
             Assert.True(Warte(Function() File.Exists(lMarke) AndAlso File.ReadAllText(lMarke).Trim().Length > 0))
@@ -185,21 +164,21 @@ Public Class BriefversandTests
     <Fact>
     Public Sub Entfernen_nimmt_markierte_Zeilen_aus_dem_Auftrag()
         Using lForm As frmBriefversand = NeuesFormular()
-            Hinzufuegen(lForm, Pdf("a.pdf", 1), Pdf("b.pdf", 1), Pdf("c.pdf", 1), Pdf("d.pdf", 1))
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 1), Testumgebung.Pdf(mOrdner, "c.pdf", 1), Testumgebung.Pdf(mOrdner, "d.pdf", 1))
             Assert.Empty(Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick()))
             Assert.Equal(4, lForm.mListFiles.Items.Count)
 
             lForm.mListFiles.Items(0).Selected = True
             lForm.mListFiles.Items(2).Selected = True
             Assert.Equal({ClientTerminal.My.Resources.Messages.Entfernen_MsgText}, Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes))
-            Assert.Equal({"b.pdf", "d.pdf"}, Spalte(lForm, 1))
+            Assert.Equal({"b.pdf", "d.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
 
             lForm.mListFiles.Items(1).Selected = True
-            Testumgebung.MitDialogen(Sub() Taste(lForm.mListFiles, Keys.Delete), DialogResult.No)
-            Assert.Equal({"b.pdf", "d.pdf"}, Spalte(lForm, 1))
-            Testumgebung.MitDialogen(Sub() Taste(lForm.mListFiles, Keys.Delete), DialogResult.Yes)
-            Assert.Equal({"b.pdf"}, Spalte(lForm, 1))
-            Assert.Equal(Anzahl("1", "Dokument"), lForm.mLblFileReportInfo.Text)
+            Testumgebung.MitDialogen(Sub() Testumgebung.Taste(lForm.mListFiles, Keys.Delete), DialogResult.No)
+            Assert.Equal({"b.pdf", "d.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
+            Testumgebung.MitDialogen(Sub() Testumgebung.Taste(lForm.mListFiles, Keys.Delete), DialogResult.Yes)
+            Assert.Equal({"b.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
+            Assert.Equal(Testumgebung.Anzahl("1", "Dokument"), lForm.mLblFileReportInfo.Text)
         End Using
     End Sub
 
@@ -224,21 +203,21 @@ Public Class BriefversandTests
         Using lForm As frmBriefversand = NeuesFormular()
             Assert.Equal({String.Format("{1}{0}{2}", Environment.NewLine, ClientTerminal.My.Resources.Messages.BriefAuftragVervollstaendigen_MsgText, ClientTerminal.My.Resources.Messages.JobErneutStarten_MsgText)},
                          Testumgebung.MitDialogen(Sub() lForm.mBtnSave.PerformClick()))
-            Hinzufuegen(lForm, Pdf("a.pdf", 1), Pdf("b.pdf", 3))
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 3))
             Assert.Equal({"Brief-Auftrag erfolgreich gespeichert."}, Testumgebung.MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick()))
-            Hinzufuegen(lForm, Pdf("c.pdf", 1))
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "c.pdf", 1))
 
             Testumgebung.MitDatei(lForm.mOpenFileDialog, lPfad, Sub() lForm.mBtnOeffnen.PerformClick())
-            Assert.Equal({"a.pdf", "b.pdf"}, Spalte(lForm, 1))
-            Assert.Equal({"1 Seite", "3 Seiten"}, Spalte(lForm, 2))
-            Assert.Equal(Anzahl("2", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Assert.Equal({"a.pdf", "b.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
+            Assert.Equal({"1 Seite", "3 Seiten"}, Testumgebung.Spalte(lForm.mListFiles, 2))
+            Assert.Equal(Testumgebung.Anzahl("2", "Dokumente"), lForm.mLblFileReportInfo.Text)
             Assert.True(lForm.mCmbStartSendProcess.Enabled)
 
             lForm.mListFiles.Items(0).Selected = True
             lForm.mListFiles.Items(1).Selected = True
             Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes)
-            Hinzufuegen(lForm, Pdf("d.pdf", 1))
-            Assert.Equal({"d.pdf"}, Spalte(lForm, 1))
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "d.pdf", 1))
+            Assert.Equal({"d.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
         End Using
     End Sub
 
@@ -256,7 +235,7 @@ Public Class BriefversandTests
         Dim lXml As String = Path.Combine(mOrdner, "export.xml")
         Dim lSeit As Date = Now.AddSeconds(-1)
         Using lForm As frmBriefversand = NeuesFormular()
-            Dim lPdf As String = Pdf("export.pdf", 3)
+            Dim lPdf As String = Testumgebung.Pdf(mOrdner, "export.pdf", 3)
             Hinzufuegen(lForm, lPdf)
             For Each lTyp In {ClientTerminal.Common.Enumeration.Exporttyp.Excel, ClientTerminal.Common.Enumeration.Exporttyp.XML}
                 Dim lTimer As New Timer With {.Interval = 50}
@@ -317,13 +296,13 @@ Public Class BriefversandTests
             Testumgebung.MitDialogen(Sub() lForm.mCmbSerialPrintPreparer.PerformClick(), DialogResult.Yes, DialogResult.OK)
             lTimer.Dispose()
 
-            Assert.Equal({"0.pdf", "1.pdf", "2.pdf"}, Spalte(lForm, 1).OrderBy(Function(s) s).ToArray())
-            Assert.Equal({"1 Seite", "1 Seite", "1 Seite"}, Spalte(lForm, 2))
+            Assert.Equal({"0.pdf", "1.pdf", "2.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1).OrderBy(Function(s) s).ToArray())
+            Assert.Equal({"1 Seite", "1 Seite", "1 Seite"}, Testumgebung.Spalte(lForm.mListFiles, 2))
             Dim lTexte = lForm.mListFiles.Items.Cast(Of ListViewItem).OrderBy(Function(i) i.SubItems(1).Text).Select(Function(i) File.ReadAllText(i.Text)).ToArray()
             For i As Integer = 0 To lNamen.Length - 1
                 Assert.Contains("(Brief an " & lNamen(i) & ")", lTexte(i))
             Next
-            Assert.Equal(Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Assert.Equal(Testumgebung.Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
             Assert.True(lForm.mCmbStartSendProcess.Enabled)
         End Using
     End Sub
@@ -344,19 +323,17 @@ Public Class BriefversandTests
 
     ''' <summary>
     ''' Drei Briefe (1, 3 und 2 Seiten) mit lokalem Druck: Zeilen, Kosten, Meldungen, Zusammenfassung,
-    ''' Auftragswert und neues Guthaben stimmen, auch nach einem Neuaufbau der Liste; der Drucker (ein lp
-    ''' vorn im PATH) bekommt jeden gesendeten Brief.
+    ''' Auftragswert und neues Guthaben stimmen, auch nach einem Neuaufbau der Liste; der Drucker-Ersatz
+    ''' (stubs/Printer/lp im PATH) bekommt jeden gesendeten Brief.
     ''' </summary>
     <Fact>
     Public Sub Drei_Briefe_werden_gesendet_und_lokal_gedruckt()
-        Dim lProtokoll As String = Path.Combine(mOrdner, "lp.log")
-        Skript("lp", "echo ""$@"" >> """ & lProtokoll & """")
-        Dim lPath As String = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", mOrdner & Path.PathSeparator & lPath)
+        Dim lProtokoll As String = Path.Combine(mOrdner, "Drucker", "druckprotokoll.txt")
+        Environment.SetEnvironmentVariable("DRUCKER_SPOOL", Path.GetDirectoryName(lProtokoll))
         Dim lVorher As Double = BriefGuthaben()
         Try
             Using lForm As frmBriefversand = NeuesFormular()
-                Dim lPdfs() As String = {Pdf("a.pdf", 1), Pdf("b.pdf", 3), Pdf("c.pdf", 2)}
+                Dim lPdfs() As String = {Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 3), Testumgebung.Pdf(mOrdner, "c.pdf", 2)}
                 Hinzufuegen(lForm, lPdfs)
 
                 Dim lTexte = Senden(lForm, True, False)
@@ -364,8 +341,8 @@ Public Class BriefversandTests
                 Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteVersendet_MsgText, 3) & Environment.NewLine &
                               String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteDavonUebermittelt, 3)}, lTexte)
                 Assert.All(lForm.mListFiles.Items.Cast(Of ListViewItem), Sub(i) Assert.Equal(Drawing.Color.DarkGreen, i.ForeColor))
-                Assert.Equal({"1 Seite übermittelt", "3 Seiten übermittelt", "2 Seiten übermittelt"}, Spalte(lForm, 6))
-                Dim lSpalte5() As String = Spalte(lForm, 5)
+                Assert.Equal({"1 Seite übermittelt", "3 Seiten übermittelt", "2 Seiten übermittelt"}, Testumgebung.Spalte(lForm.mListFiles, 6))
+                Dim lSpalte5() As String = Testumgebung.Spalte(lForm.mListFiles, 5)
                 Dim lSumme As Double = lSpalte5.Sum(Function(k) Euro(k))
                 Assert.True(Euro(lSpalte5(1)) > Euro(lSpalte5(2)) AndAlso Euro(lSpalte5(2)) > Euro(lSpalte5(0)))
                 Dim lNachher As Double = BriefGuthaben()
@@ -374,13 +351,13 @@ Public Class BriefversandTests
                 Assert.Contains(String.Format(ClientTerminal.My.Resources.Forms.Text_Euroformat, (lNachher * 0.01).ToString("N2")), lForm.mLblGuthaben.Text)
 
                 lForm.Width += 20
-                Assert.Equal(lSpalte5, Spalte(lForm, 5))
+                Assert.Equal(lSpalte5, Testumgebung.Spalte(lForm.mListFiles, 5))
 
                 Assert.True(Warte(Function() File.Exists(lProtokoll) AndAlso File.ReadAllLines(lProtokoll).Length >= 3))
-                Assert.Equal(lPdfs.OrderBy(Function(p) p), File.ReadAllLines(lProtokoll).OrderBy(Function(p) p))
+                Assert.Equal(lPdfs.OrderBy(Function(p) p), File.ReadAllLines(lProtokoll).Select(Function(z) z.Substring(z.IndexOf("gedruckt: ") + 10)).OrderBy(Function(p) p))
             End Using
         Finally
-            Environment.SetEnvironmentVariable("PATH", lPath)
+            Environment.SetEnvironmentVariable("DRUCKER_SPOOL", Nothing)
         End Try
     End Sub
 
@@ -392,20 +369,20 @@ Public Class BriefversandTests
     Public Sub Fehlende_und_abgelehnte_Datei_stehen_in_ihrer_Zeile()
         Dim lVorher As Double = BriefGuthaben()
         Using lForm As frmBriefversand = NeuesFormular()
-            Dim lFehlt As String = Pdf("fehlt.pdf", 1)
-            Dim lOhneSeiten As String = Pdf("ohneseiten.pdf", 1)
-            Hinzufuegen(lForm, lFehlt, lOhneSeiten, Pdf("gut.pdf", 3))
+            Dim lFehlt As String = Testumgebung.Pdf(mOrdner, "fehlt.pdf", 1)
+            Dim lOhneSeiten As String = Testumgebung.Pdf(mOrdner, "ohneseiten.pdf", 1)
+            Hinzufuegen(lForm, lFehlt, lOhneSeiten, Testumgebung.Pdf(mOrdner, "gut.pdf", 3))
             File.Delete(lFehlt)
-            Pdf("ohneseiten.pdf", 0)
+            Testumgebung.Pdf(mOrdner, "ohneseiten.pdf", 0)
 
             Dim lTexte = Senden(lForm, False, False)
 
             Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteVersendet_MsgText, 2) & Environment.NewLine &
                           ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonUebermittelt & Environment.NewLine &
                           ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonNichtUebermittelt}, lTexte)
-            Assert.Equal({" -", "Die Datei enthält keine erkennbaren PDF-Seiten.", "3 Seiten übermittelt"}, Spalte(lForm, 6))
+            Assert.Equal({" -", "Die Datei enthält keine erkennbaren PDF-Seiten.", "3 Seiten übermittelt"}, Testumgebung.Spalte(lForm.mListFiles, 6))
             Assert.Equal({Drawing.Color.DarkRed, Drawing.Color.DarkGreen}, lForm.mListFiles.Items.Cast(Of ListViewItem).Skip(1).Select(Function(i) i.ForeColor).ToArray())
-            Dim lKosten As Double = Euro(Spalte(lForm, 5)(2))
+            Dim lKosten As Double = Euro(Testumgebung.Spalte(lForm.mListFiles, 5)(2))
             Assert.Equal(lVorher - lKosten * 100, BriefGuthaben(), 6)
             Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmPrepareOrder_Auftragswert, lKosten.ToString("0.00")), lForm.mlblGesamtVersandkosten.Text)
         End Using
@@ -419,23 +396,23 @@ Public Class BriefversandTests
     Public Sub Abgebrochener_Versand_sendet_nichts()
         Dim lAbbruch As String = "Das vorbereitende Sendevorgang wird abgebrochen." & Environment.NewLine & "Wollen Sie den Vorgang abbrechen und zurückkehren?"
         Using lForm As frmBriefversand = NeuesFormular()
-            Hinzufuegen(lForm, Pdf("a.pdf", 1))
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "a.pdf", 1))
             Assert.Equal({lAbbruch}, Senden(lForm, False, True, DialogResult.Yes))
-            Assert.Equal({" -"}, Spalte(lForm, 6))
+            Assert.Equal({" -"}, Testumgebung.Spalte(lForm.mListFiles, 6))
 
             Assert.Equal({ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentVersendet_MsgText & Environment.NewLine &
                           ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonUebermittelt}, Senden(lForm, False, False))
             Dim lGesendet As Double = BriefGuthaben()
-            Dim lZeile() As String = {Spalte(lForm, 5)(0), Spalte(lForm, 6)(0)}
+            Dim lZeile() As String = {Testumgebung.Spalte(lForm.mListFiles, 5)(0), Testumgebung.Spalte(lForm.mListFiles, 6)(0)}
 
             Assert.Equal({lAbbruch}, Senden(lForm, False, True, DialogResult.Yes))
             Assert.Equal(lGesendet, BriefGuthaben())
 
-            Hinzufuegen(lForm, Pdf("b.pdf", 1), Pdf("c.pdf", 1), Pdf("d.pdf", 1))
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "b.pdf", 1), Testumgebung.Pdf(mOrdner, "c.pdf", 1), Testumgebung.Pdf(mOrdner, "d.pdf", 1))
             Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.LangerJob_MsgText, Environment.NewLine, 4)}, Senden(lForm, False, False, DialogResult.No))
             Assert.Equal(lGesendet, BriefGuthaben())
-            Assert.Equal(lZeile, {Spalte(lForm, 5)(0), Spalte(lForm, 6)(0)})
-            Assert.Equal({lZeile(1), " -", " -", " -"}, Spalte(lForm, 6))
+            Assert.Equal(lZeile, {Testumgebung.Spalte(lForm.mListFiles, 5)(0), Testumgebung.Spalte(lForm.mListFiles, 6)(0)})
+            Assert.Equal({lZeile(1), " -", " -", " -"}, Testumgebung.Spalte(lForm.mListFiles, 6))
         End Using
     End Sub
 
@@ -443,7 +420,7 @@ Public Class BriefversandTests
     <Fact>
     Public Sub Schliessen_fragt_bei_offenem_Auftrag_nach()
         Using lForm As frmBriefversand = NeuesFormular()
-            Hinzufuegen(lForm, Pdf("a.pdf", 1))
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "a.pdf", 1))
             Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.SendenNichtStarten_MsgText, Environment.NewLine, 1)},
                          Testumgebung.MitDialogen(Sub() lForm.mCmbAbbrechen.PerformClick(), DialogResult.No))
             Assert.True(lForm.Visible)

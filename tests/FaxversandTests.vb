@@ -17,11 +17,8 @@ Public Class FaxversandTests
     Private Const cNummer2 As String = "+49 89 7654321"
     Private ReadOnly mOrdner As String = Path.Combine(Path.GetTempPath(), "FaxversandTests", Guid.NewGuid().ToString("N"))
 
-    ''' <summary>
-    ''' Unter Mono liest My.Settings die Test-Konfiguration im xunit-Lauf nicht (Vorgabe Produktiv).
-    ''' </summary>
     Sub New()
-        ClientTerminal.My.MySettings.Default("ApplicationEnvironment") = ClientTerminal.Common.Enumeration.ApplicationEnvironment.Test
+        Testumgebung.StelleServerBereit()
         Directory.CreateDirectory(mOrdner)
     End Sub
 
@@ -33,13 +30,6 @@ Public Class FaxversandTests
         Dim lForm As New frmFaxversand(Testumgebung.Anmelden())
         lForm.Show()
         Return lForm
-    End Function
-
-    ''' <summary>Schreibt ein PDF mit aSeiten Seiten; Client und Server zählen "/Type /Page".</summary>
-    Private Function Pdf(ByVal aName As String, ByVal aSeiten As Integer) As String
-        Dim lPfad As String = Path.Combine(mOrdner, aName)
-        File.WriteAllText(lPfad, "%PDF-1.4" & vbLf & String.Concat(Enumerable.Repeat("<< /Type /Page >>" & vbLf, aSeiten)) & "%%EOF" & vbLf)
-        Return lPfad
     End Function
 
     ''' <summary>Führt aAktion aus und gibt in jedem dabei geöffneten frmFaxnummer aNummer ein.</summary>
@@ -64,20 +54,6 @@ Public Class FaxversandTests
         MitFaxnummer(aNummer, Sub() Testumgebung.MitDatei(aForm.mOpenFileDialog, String.Join(" ", aPfade.Select(Function(p) """" & p & """")), Sub() aForm.mCmbOpenFile.PerformClick()))
     End Sub
 
-    Private Shared Function Spalte(ByVal aForm As frmFaxversand, ByVal aSpalte As Integer) As String()
-        Return aForm.mListFiles.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(aSpalte).Text).ToArray()
-    End Function
-
-    Private Shared Function Anzahl(ByVal aAnzahl As String, ByVal aWort As String) As String
-        Return String.Format(ClientTerminal.My.Resources.Forms.frmPrepare_LblFileReportInfo, aAnzahl, aWort)
-    End Function
-
-    ''' <summary>Eine Taste, wie sie das markierte Steuerelement aControl bekommt (KeyPreview reicht sie ans Formular).</summary>
-    Private Shared Sub Taste(ByVal aControl As Control, ByVal aTaste As Keys)
-        Dim lMeldung As Message = Message.Create(aControl.Handle, &H100, New IntPtr(aTaste), IntPtr.Zero)
-        GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aControl, New Object() {lMeldung})
-    End Sub
-
     Private Shared Function FaxGuthaben() As Double
         Dim lLogin = Testumgebung.Anmelden()
         Return New clsFaxversand().GetCurrentBudget(lLogin)
@@ -97,15 +73,15 @@ Public Class FaxversandTests
     <Fact>
     Public Sub PDFs_hinzufuegen_mit_Faxnummer_je_Dateidialog()
         Using lForm As frmFaxversand = NeuesFormular()
-            Dim lPdf3 As String = Pdf("drei.pdf", 3)
-            Hinzufuegen(lForm, cNummer1, Pdf("eins.pdf", 1), lPdf3)
-            Hinzufuegen(lForm, cNummer2, Pdf("zwei.pdf", 1))
+            Dim lPdf3 As String = Testumgebung.Pdf(mOrdner, "drei.pdf", 3)
+            Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "eins.pdf", 1), lPdf3)
+            Hinzufuegen(lForm, cNummer2, Testumgebung.Pdf(mOrdner, "zwei.pdf", 1))
 
-            Assert.Equal({"eins.pdf", "drei.pdf", "zwei.pdf"}, Spalte(lForm, 1))
-            Assert.Equal({cNummer1, cNummer1, cNummer2}, Spalte(lForm, 2))
-            Assert.Equal({"1 Seite", "3 Seiten", "1 Seite"}, Spalte(lForm, 3))
-            Assert.Equal(Math.Round(New FileInfo(lPdf3).Length / 1024, 3) & " KB", Spalte(lForm, 5)(1))
-            Assert.Equal(Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Assert.Equal({"eins.pdf", "drei.pdf", "zwei.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
+            Assert.Equal({cNummer1, cNummer1, cNummer2}, Testumgebung.Spalte(lForm.mListFiles, 2))
+            Assert.Equal({"1 Seite", "3 Seiten", "1 Seite"}, Testumgebung.Spalte(lForm.mListFiles, 3))
+            Assert.Equal(Math.Round(New FileInfo(lPdf3).Length / 1024, 3) & " KB", Testumgebung.Spalte(lForm.mListFiles, 5)(1))
+            Assert.Equal(Testumgebung.Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
         End Using
     End Sub
 
@@ -131,10 +107,10 @@ Public Class FaxversandTests
     <Fact>
     Public Sub Doppelklick_aendert_die_Faxnummer_der_Zeile()
         Using lForm As frmFaxversand = NeuesFormular()
-            Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1), Pdf("b.pdf", 1))
+            Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 1))
             lForm.mListFiles.Items(1).Selected = True
             MitFaxnummer(cNummer2, Sub() GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mListFiles, {EventArgs.Empty}))
-            Assert.Equal({cNummer1, cNummer2}, Spalte(lForm, 2))
+            Assert.Equal({cNummer1, cNummer2}, Testumgebung.Spalte(lForm.mListFiles, 2))
         End Using
     End Sub
 
@@ -142,18 +118,18 @@ Public Class FaxversandTests
     <Fact>
     Public Sub Entfernen_nimmt_markierte_Zeilen_aus_dem_Auftrag()
         Using lForm As frmFaxversand = NeuesFormular()
-            Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1), Pdf("b.pdf", 1), Pdf("c.pdf", 1), Pdf("d.pdf", 1))
+            Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 1), Testumgebung.Pdf(mOrdner, "c.pdf", 1), Testumgebung.Pdf(mOrdner, "d.pdf", 1))
             lForm.mListFiles.Items(0).Selected = True
             lForm.mListFiles.Items(2).Selected = True
             Assert.Equal({ClientTerminal.My.Resources.Messages.Entfernen_MsgText}, Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes))
-            Assert.Equal({"b.pdf", "d.pdf"}, Spalte(lForm, 1))
+            Assert.Equal({"b.pdf", "d.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
 
             lForm.mListFiles.Items(1).Selected = True
-            Testumgebung.MitDialogen(Sub() Taste(lForm.mListFiles, Keys.Delete), DialogResult.No)
-            Assert.Equal({"b.pdf", "d.pdf"}, Spalte(lForm, 1))
-            Testumgebung.MitDialogen(Sub() Taste(lForm.mListFiles, Keys.Delete), DialogResult.Yes)
-            Assert.Equal({"b.pdf"}, Spalte(lForm, 1))
-            Assert.Equal(Anzahl("1", "Dokument"), lForm.mLblFileReportInfo.Text)
+            Testumgebung.MitDialogen(Sub() Testumgebung.Taste(lForm.mListFiles, Keys.Delete), DialogResult.No)
+            Assert.Equal({"b.pdf", "d.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
+            Testumgebung.MitDialogen(Sub() Testumgebung.Taste(lForm.mListFiles, Keys.Delete), DialogResult.Yes)
+            Assert.Equal({"b.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
+            Assert.Equal(Testumgebung.Anzahl("1", "Dokument"), lForm.mLblFileReportInfo.Text)
         End Using
     End Sub
 
@@ -176,21 +152,21 @@ Public Class FaxversandTests
     Public Sub Gespeicherter_Auftrag_laedt_mit_Dateien_und_Faxnummern()
         Dim lPfad As String = Path.Combine(mOrdner, "auftrag.ctmFax")
         Using lForm As frmFaxversand = NeuesFormular()
-            Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1))
-            Hinzufuegen(lForm, cNummer2, Pdf("b.pdf", 3))
+            Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "a.pdf", 1))
+            Hinzufuegen(lForm, cNummer2, Testumgebung.Pdf(mOrdner, "b.pdf", 3))
             Assert.Equal({"Fax-Auftrag erfolgreich gespeichert."}, Testumgebung.MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick()))
-            Hinzufuegen(lForm, cNummer1, Pdf("c.pdf", 1))
+            Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "c.pdf", 1))
 
             Testumgebung.MitDatei(lForm.mOpenFileDialog, lPfad, Sub() lForm.mBtnOeffnen.PerformClick())
-            Assert.Equal({"a.pdf", "b.pdf"}, Spalte(lForm, 1))
-            Assert.Equal({cNummer1, cNummer2}, Spalte(lForm, 2))
-            Assert.Equal({"1 Seite", "3 Seiten"}, Spalte(lForm, 3))
+            Assert.Equal({"a.pdf", "b.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
+            Assert.Equal({cNummer1, cNummer2}, Testumgebung.Spalte(lForm.mListFiles, 2))
+            Assert.Equal({"1 Seite", "3 Seiten"}, Testumgebung.Spalte(lForm.mListFiles, 3))
 
             lForm.mListFiles.Items(0).Selected = True
             lForm.mListFiles.Items(1).Selected = True
             Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes)
-            Hinzufuegen(lForm, cNummer2, Pdf("d.pdf", 1))
-            Assert.Equal({"d.pdf"}, Spalte(lForm, 1))
+            Hinzufuegen(lForm, cNummer2, Testumgebung.Pdf(mOrdner, "d.pdf", 1))
+            Assert.Equal({"d.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
         End Using
     End Sub
 
@@ -200,7 +176,7 @@ Public Class FaxversandTests
         Dim lDokumente As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         Dim lSeit As Date = Now.AddSeconds(-1)
         Using lForm As frmFaxversand = NeuesFormular()
-            Dim lPdf As String = Pdf("export.pdf", 3)
+            Dim lPdf As String = Testumgebung.Pdf(mOrdner, "export.pdf", 3)
             Hinzufuegen(lForm, cNummer2, lPdf)
             Dim lTimer As New Timer With {.Interval = 50}
             AddHandler lTimer.Tick, Sub()
@@ -238,7 +214,7 @@ Public Class FaxversandTests
                 String.Concat({"Name", "Meier", "Schulze"}.Select(Function(n, i) String.Format("<row r=""{0}""><c r=""A{0}"" t=""inlineStr""><is><t>{1}</t></is></c></row>", i + 1, n))) & "</sheetData></worksheet>")
 
         Using lForm As frmFaxversand = NeuesFormular()
-            Hinzufuegen(lForm, cNummer1, Pdf("vorher.pdf", 1))
+            Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "vorher.pdf", 1))
             Dim lTimer As New Timer With {.Interval = 50}
             AddHandler lTimer.Tick, Sub()
                                         Dim lSerie = Application.OpenForms.OfType(Of frmBriefversandSerial)().FirstOrDefault(Function(f) f.Visible)
@@ -253,11 +229,11 @@ Public Class FaxversandTests
             MitFaxnummer(cNummer2, Sub() Testumgebung.MitDialogen(Sub() lForm.mCmbSerialPrintPreparer.PerformClick(), DialogResult.Yes, DialogResult.OK))
             lTimer.Dispose()
 
-            Assert.Equal("vorher.pdf", Spalte(lForm, 1)(0))
-            Assert.Equal({"0.pdf", "1.pdf"}, Spalte(lForm, 1).Skip(1).OrderBy(Function(s) s).ToArray())
-            Assert.Equal({cNummer1, cNummer2, cNummer2}, Spalte(lForm, 2))
-            Assert.Equal(Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
-            Directory.Delete(Path.GetDirectoryName(Spalte(lForm, 0)(1)), True)
+            Assert.Equal("vorher.pdf", Testumgebung.Spalte(lForm.mListFiles, 1)(0))
+            Assert.Equal({"0.pdf", "1.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1).Skip(1).OrderBy(Function(s) s).ToArray())
+            Assert.Equal({cNummer1, cNummer2, cNummer2}, Testumgebung.Spalte(lForm.mListFiles, 2))
+            Assert.Equal(Testumgebung.Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Directory.Delete(Path.GetDirectoryName(Testumgebung.Spalte(lForm.mListFiles, 0)(1)), True)
         End Using
     End Sub
 
@@ -274,14 +250,14 @@ Public Class FaxversandTests
     <Fact>
     Public Sub Abgelegte_Dateien_kommen_mit_Faxnummer_in_den_Auftrag()
         Using lForm As frmFaxversand = NeuesFormular()
-            Dim lDaten As New DataObject(DataFormats.FileDrop, {Pdf("a.pdf", 1), Pdf("b.pdf", 3)})
+            Dim lDaten As New DataObject(DataFormats.FileDrop, {Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 3)})
             Dim lZiehen As New DragEventArgs(lDaten, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
             GetType(Control).GetMethod("OnDragOver", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mListFiles, {lZiehen})
             Assert.Equal(DragDropEffects.Copy, lZiehen.Effect)
 
             MitFaxnummer(cNummer2, Sub() GetType(Control).GetMethod("OnDragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mListFiles, {lZiehen}))
-            Assert.Equal({"a.pdf", "b.pdf"}, Spalte(lForm, 1))
-            Assert.Equal({cNummer2, cNummer2}, Spalte(lForm, 2))
+            Assert.Equal({"a.pdf", "b.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
+            Assert.Equal({cNummer2, cNummer2}, Testumgebung.Spalte(lForm.mListFiles, 2))
         End Using
     End Sub
 
@@ -294,8 +270,8 @@ Public Class FaxversandTests
         GuthabenSicherstellen()
         Dim lVorher As Double = FaxGuthaben()
         Using lForm As frmFaxversand = NeuesFormular()
-            Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1), Pdf("b.pdf", 3))
-            Hinzufuegen(lForm, cNummer2, Pdf("c.pdf", 1), Pdf("d.pdf", 3))
+            Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 3))
+            Hinzufuegen(lForm, cNummer2, Testumgebung.Pdf(mOrdner, "c.pdf", 1), Testumgebung.Pdf(mOrdner, "d.pdf", 3))
 
             Dim lTexte = Testumgebung.MitDialogen(Sub() lForm.mCmbStartSendProcess.PerformClick(), DialogResult.Yes)
 
@@ -303,18 +279,18 @@ Public Class FaxversandTests
                           String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteVersendet_MsgText, 4) & Environment.NewLine &
                           String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteDavonUebermittelt, 4)}, lTexte)
             Assert.All(lForm.mListFiles.Items.Cast(Of ListViewItem), Sub(i) Assert.Equal(Drawing.Color.DarkGreen, i.ForeColor))
-            Assert.Equal({"1 Seite übermittelt an " & cNummer1, "3 Seiten übermittelt an " & cNummer1, "1 Seite übermittelt an " & cNummer2, "3 Seiten übermittelt an " & cNummer2}, Spalte(lForm, 7))
-            Dim lKosten() As Double = Spalte(lForm, 6).Select(Function(k) CDbl(k.Replace("€", ""))).ToArray()
+            Assert.Equal({"1 Seite übermittelt an " & cNummer1, "3 Seiten übermittelt an " & cNummer1, "1 Seite übermittelt an " & cNummer2, "3 Seiten übermittelt an " & cNummer2}, Testumgebung.Spalte(lForm.mListFiles, 7))
+            Dim lKosten() As Double = Testumgebung.Spalte(lForm.mListFiles, 6).Select(Function(k) CDbl(k.Replace("€", ""))).ToArray()
             Assert.Equal(lKosten(0) * 3, lKosten(1), 6)
             Dim lSumme As Double = lKosten.Sum()
             Assert.Equal(lVorher - lSumme * 100, FaxGuthaben(), 6)
             Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmPrepareOrder_Auftragswert, lSumme.ToString("0.00")), lForm.mlblGesamtVersandkosten.Text)
             Assert.Contains(String.Format(ClientTerminal.My.Resources.Forms.Text_Euroformat, ((lVorher - lSumme * 100) * 0.01).ToString("N2")), lForm.mLblGuthaben.Text)
 
-            Dim lSpalte6() As String = Spalte(lForm, 6)
+            Dim lSpalte6() As String = Testumgebung.Spalte(lForm.mListFiles, 6)
             lForm.mListFiles.Items(3).Selected = True
             Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes)
-            Assert.Equal(lSpalte6.Take(3).ToArray(), Spalte(lForm, 6))
+            Assert.Equal(lSpalte6.Take(3).ToArray(), Testumgebung.Spalte(lForm.mListFiles, 6))
         End Using
     End Sub
 
@@ -327,9 +303,9 @@ Public Class FaxversandTests
         GuthabenSicherstellen()
         Dim lVorher As Double = FaxGuthaben()
         Using lForm As frmFaxversand = NeuesFormular()
-            Dim lFehlt As String = Pdf("fehlt.pdf", 1)
-            Dim lKaputt As String = Pdf("kaputt.pdf", 1)
-            Hinzufuegen(lForm, cNummer1, lFehlt, lKaputt, Pdf("gut.pdf", 3))
+            Dim lFehlt As String = Testumgebung.Pdf(mOrdner, "fehlt.pdf", 1)
+            Dim lKaputt As String = Testumgebung.Pdf(mOrdner, "kaputt.pdf", 1)
+            Hinzufuegen(lForm, cNummer1, lFehlt, lKaputt, Testumgebung.Pdf(mOrdner, "gut.pdf", 3))
             File.Delete(lFehlt)
             File.WriteAllText(lKaputt, "kein PDF")
 
@@ -338,9 +314,9 @@ Public Class FaxversandTests
             Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteVersendet_MsgText, 2) & Environment.NewLine &
                           ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonUebermittelt & Environment.NewLine &
                           ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonNichtUebermittelt}, lTexte)
-            Assert.Equal({" -", "Die Datei enthält keine erkennbaren PDF-Seiten.", "3 Seiten übermittelt an " & cNummer1}, Spalte(lForm, 7))
+            Assert.Equal({" -", "Die Datei enthält keine erkennbaren PDF-Seiten.", "3 Seiten übermittelt an " & cNummer1}, Testumgebung.Spalte(lForm.mListFiles, 7))
             Assert.Equal({Drawing.Color.DarkRed, Drawing.Color.DarkGreen}, lForm.mListFiles.Items.Cast(Of ListViewItem).Skip(1).Select(Function(i) i.ForeColor).ToArray())
-            Dim lKosten As Double = CDbl(Spalte(lForm, 6)(2).Replace("€", ""))
+            Dim lKosten As Double = CDbl(Testumgebung.Spalte(lForm.mListFiles, 6)(2).Replace("€", ""))
             Assert.Equal(lVorher - lKosten * 100, FaxGuthaben(), 6)
         End Using
     End Sub
@@ -349,7 +325,7 @@ Public Class FaxversandTests
     <Fact>
     Public Sub Schliessen_fragt_bei_offenem_Auftrag_nach()
         Using lForm As frmFaxversand = NeuesFormular()
-            Hinzufuegen(lForm, cNummer1, Pdf("a.pdf", 1))
+            Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "a.pdf", 1))
             Assert.Equal({String.Format(ClientTerminal.My.Resources.Messages.SendenNichtStarten_MsgText, Environment.NewLine, 1)},
                          Testumgebung.MitDialogen(Sub() lForm.mCmbAbbrechen.PerformClick(), DialogResult.No))
             Assert.True(lForm.Visible)
@@ -364,7 +340,7 @@ Public Class FaxversandTests
         Using lForm As frmFaxversand = NeuesFormular(), lDialog As New frmFaxnummer(Testumgebung.Anmelden(), New FaxEmpfaenger)
             lDialog.Show()
             For Each lControl As Control In {lForm.mListFiles, lDialog.mTxtFaxnummer}
-                Taste(lControl, Keys.F1)
+                Testumgebung.Taste(lControl, Keys.F1)
                 Dim lHilfe As frmHelper = Application.OpenForms.OfType(Of frmHelper)().Single()
                 Assert.Equal(ClientTerminal.Common.Enumeration.HelpPage.Faxsenden, lThema.GetValue(lHilfe))
                 lHilfe.Close()

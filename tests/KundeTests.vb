@@ -13,9 +13,8 @@ Public Class KundeTests
 
 #Region "Hilfen"
 
-    ''' <summary>Unter Mono liest My.Settings die Test-Konfiguration im xunit-Lauf nicht (Vorgabe Produktiv).</summary>
     Sub New()
-        ClientTerminal.My.MySettings.Default("ApplicationEnvironment") = ApplicationEnvironment.Test
+        Testumgebung.StelleServerBereit()
     End Sub
 
     Friend Shared Function Aufrufen(ByVal aObjekt As Object, ByVal aName As String, ByVal ParamArray aArgumente() As Object) As Object
@@ -57,16 +56,6 @@ Public Class KundeTests
         Dim lOrdner As String = Path.Combine(Path.GetDirectoryName(GetType(MDIMaster).Assembly.Location), "Invoices")
         Return New DirectoryInfo(lOrdner).GetFiles("*.pdf").OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName
     End Function
-
-    Private Shared Function Spalte(ByVal aListe As ListView, ByVal aSpalte As Integer) As String()
-        Return aListe.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(aSpalte).Text).ToArray()
-    End Function
-
-    ''' <summary>Eine Taste, wie sie das markierte Steuerelement aControl bekommt (KeyPreview reicht sie ans Formular).</summary>
-    Private Shared Sub Taste(ByVal aControl As Control, ByVal aTaste As Keys)
-        Dim lMeldung As Message = Message.Create(aControl.Handle, &H100, New IntPtr(aTaste), IntPtr.Zero)
-        GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aControl, New Object() {lMeldung})
-    End Sub
 
     ''' <summary>Die Adresse, die frmHelper seinem WebBrowser gibt, und die Seite, die der Server dafür liefert.</summary>
     Private Shared Function Hilfeseite(ByVal aHelper As frmHelper, ByRef aSeite As String) As String
@@ -335,7 +324,7 @@ Public Class KundeTests
         Dim lSeite As String = Nothing
         Using lForm As New frmOrder(lLogin)
             lForm.Show()
-            Taste(lForm.mDgvBudget, Keys.F1)
+            Testumgebung.Taste(lForm.mDgvBudget, Keys.F1)
             Using lHelper As frmHelper = Application.OpenForms.OfType(Of frmHelper).Last()
                 Assert.EndsWith("/WebServiceBriefpost/Helps/index.aspx?hlpkey=budget", Hilfeseite(lHelper, lSeite))
                 Assert.Contains("<h1>Hilfe: Guthaben</h1>", lSeite)

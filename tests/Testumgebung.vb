@@ -92,4 +92,29 @@ Public Class Testumgebung
 
 #End Region
 
+#Region "Formulare"
+
+    ''' <summary>Schreibt ein PDF mit aSeiten Seiten in aOrdner; Client und Server zählen "/Type /Page".</summary>
+    Public Shared Function Pdf(ByVal aOrdner As String, ByVal aName As String, ByVal aSeiten As Integer) As String
+        Dim lPfad As String = Path.Combine(aOrdner, aName)
+        File.WriteAllText(lPfad, "%PDF-1.4" & vbLf & String.Concat(Enumerable.Repeat("<< /Type /Page >>" & vbLf, aSeiten)) & "%%EOF" & vbLf)
+        Return lPfad
+    End Function
+
+    Public Shared Function Spalte(ByVal aListe As ListView, ByVal aSpalte As Integer) As String()
+        Return aListe.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(aSpalte).Text).ToArray()
+    End Function
+
+    Public Shared Function Anzahl(ByVal aAnzahl As String, ByVal aWort As String) As String
+        Return String.Format(ClientTerminal.My.Resources.Forms.frmPrepare_LblFileReportInfo, aAnzahl, aWort)
+    End Function
+
+    ''' <summary>Eine Taste, wie sie das markierte Steuerelement aControl bekommt (KeyPreview reicht sie ans Formular).</summary>
+    Public Shared Sub Taste(ByVal aControl As Control, ByVal aTaste As Keys)
+        Dim lMeldung As Message = Message.Create(aControl.Handle, &H100, New IntPtr(aTaste), IntPtr.Zero)
+        GetType(Control).GetMethod("ProcessKeyMessage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(aControl, New Object() {lMeldung})
+    End Sub
+
+#End Region
+
 End Class
