@@ -1,5 +1,5 @@
 ' Stand-in für das Back-End der ASMX-Dienste des Versanddienstleisters: die Operationen, die der
-' Client aufruft (siehe /work/shared/CONTRACT.md). Jede Operation liefert den Inhalt von <OpResult>
+' Client aufruft (wie die Proxys in src/WebService* sie erwarten). Jede Operation liefert den Inhalt von <OpResult>
 ' (eine <root> mit einer <row> je Datensatz, Base64-Text) oder Nothing für ein fehlendes Ergebnis.
 Option Strict On
 Option Explicit On
