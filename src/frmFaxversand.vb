@@ -221,23 +221,8 @@ Public Class frmFaxversand
 
             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Dim fn As String() = mOpenFileDialog.FileNames
-                Dim tFaxList As New List(Of Faxversand)
 
-                ' All files chosen in one dialog share a single fax number. If no number is
-                ' entered, an empty list is passed on to FillDokumente.
-                Dim tFaxnummer As String = GetFaxnummer(String.Empty)
-                If Not IsNothing(tFaxnummer) AndAlso tFaxnummer.Length > 0 Then
-                    For Each tfilename As String In fn
-                        Dim tFax As New Faxversand
-                        With tFax
-                            .FullFile = tfilename
-                            .Faxnummer = tFaxnummer
-                        End With
-                        tFaxList.Add(tFax)
-                    Next
-                End If
-
-                clsFax.FaxOrder = clsFax.FillDokumente(tFaxList, clsFax.FaxOrder)
+                clsFax.FaxOrder = clsFax.FillDokumente(GetFaxList(fn), clsFax.FaxOrder)
                 SetAndFillDataGridHeadline()
                 ActivateButton()
                 ' This counts file dialogs confirmed with OK, not the number of files added.
@@ -268,12 +253,13 @@ Public Class frmFaxversand
     End Sub
 
     ''' <summary>
-    ''' Dropped or merged files get their fax number as in mCmbOpenFile_Click: all of them share one
-    ''' number, and without a number the returned list is empty.
+    ''' Chosen, dropped or merged files get their fax number here.
     ''' </summary>
     Private Function GetFaxList(ByVal aFiles As String()) As List(Of Faxversand)
         Dim tFaxList As New List(Of Faxversand)
 
+        ' All files chosen in one dialog share a single fax number. If no number is
+        ' entered, an empty list is passed on to FillDokumente.
         Dim tFaxnummer As String = GetFaxnummer(String.Empty)
         If Not IsNothing(tFaxnummer) AndAlso tFaxnummer.Length > 0 Then
             For Each tfilename As String In aFiles
