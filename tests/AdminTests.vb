@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports ClientTerminal.Common.Enumeration
 Imports ClientTerminal.Schnittstelle.WebService.AppService.Login
 
@@ -138,10 +137,10 @@ Public Class AdminTests
     <Fact>
     Public Sub Zahlungseingang_ohne_Bestellung_speichert_nichts()
         Using lForm As frmPartner = Zahlungsformular()
-            Assert.True(CBool(KundeTests.Aufrufen(lForm, "CheckData")))
+            Assert.True(CBool(Testumgebung.Aufrufen(lForm, "CheckData")))
             lForm.mCbOrder.SelectedIndex = -1
             Dim lListe As Object = lForm.mCbOrder.DataSource
-            Assert.False(CBool(KundeTests.Aufrufen(lForm, "CheckData")))
+            Assert.False(CBool(Testumgebung.Aufrufen(lForm, "CheckData")))
             lForm.mBtnSaveZahlungseingang.PerformClick()
             Assert.Same(lListe, lForm.mCbOrder.DataSource)
         End Using

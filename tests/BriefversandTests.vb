@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports ClientTerminal.AppService.JobService.Briefversand
 
 ''' <summary>
@@ -33,33 +32,18 @@ Public Class BriefversandTests
         Return Math.Round(New FileInfo(aPfad).Length / 1024, 3) & " KB"
     End Function
 
-    Private Shared Function Euro(ByVal aText As String) As Double
-        Return CDbl(aText.Replace("€", ""))
-    End Function
-
-    Private Shared Sub Ereignis(ByVal aControl As Control, ByVal aName As String, ByVal aArgs As EventArgs)
-        GetType(Control).GetMethod(aName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aControl, {aArgs})
-    End Sub
-
     ''' <summary>
     ''' "Senden": im Dialog frmBriefversandParameter wird lokales Drucken gesetzt und gesendet, oder mit
     ''' aAbbrechen geschlossen. aAntworten beantworten die MessageBoxen; zurück kommen deren Texte.
     ''' </summary>
     Private Shared Function Senden(ByVal aForm As frmBriefversand, ByVal aLokalDrucken As Boolean, ByVal aAbbrechen As Boolean, ByVal ParamArray aAntworten() As DialogResult) As List(Of String)
-        Dim lTimer As New Timer With {.Interval = 50}
-        AddHandler lTimer.Tick, Sub()
-                                    Dim lDialog = Application.OpenForms.OfType(Of frmBriefversandParameter)().FirstOrDefault(Function(f) f.Visible)
-                                    If lDialog Is Nothing Then Exit Sub
-                                    lTimer.Stop()
-                                    lDialog.mChkLokalPrint.Checked = aLokalDrucken
-                                    If aAbbrechen Then lDialog.mCmbAbbrechen.PerformClick() Else lDialog.mCmbStartSendProcess.PerformClick()
-                                End Sub
-        lTimer.Start()
-        Try
-            Return Testumgebung.MitDialogen(Sub() aForm.mCmbStartSendProcess.PerformClick(), aAntworten)
-        Finally
-            lTimer.Dispose()
-        End Try
+        Dim lTexte As List(Of String) = Nothing
+        Testumgebung.MitFormular(Of frmBriefversandParameter)(Sub(aDialog)
+                                                                  aDialog.mChkLokalPrint.Checked = aLokalDrucken
+                                                                  If aAbbrechen Then aDialog.mCmbAbbrechen.PerformClick() Else aDialog.mCmbStartSendProcess.PerformClick()
+                                                              End Sub,
+                                                              Sub() lTexte = Testumgebung.MitDialogen(Sub() aForm.mCmbStartSendProcess.PerformClick(), aAntworten))
+        Return lTexte
     End Function
 
     Private Shared Function BriefGuthaben() As Double
@@ -113,18 +97,7 @@ Public Class BriefversandTests
             Assert.False(lForm.mCmbStartSendProcess.Enabled)
 
             Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "a.pdf", 1))
-            Dim lFeld = Function(aName As String) GetType(FileDialog).GetField(aName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lForm.mOpenFileDialog)
-            Dim lTimer As New Timer With {.Interval = 50}
-            AddHandler lTimer.Tick, Sub()
-                                        Dim lDialog = TryCast(lFeld("form"), Form)
-                                        If lDialog Is Nothing OrElse Not lDialog.Visible Then Exit Sub
-                                        lTimer.Stop()
-                                        CType(lFeld("fileNameComboBox"), ComboBox).Text = """" & Testumgebung.Pdf(mOrdner, "b.pdf", 1) & """"
-                                        CType(lFeld("cancelButton"), Button).PerformClick()
-                                    End Sub
-            lTimer.Start()
-            lForm.mCmbOpenFile.PerformClick()
-            lTimer.Dispose()
+            Testumgebung.MitDatei(lForm.mOpenFileDialog, """" & Testumgebung.Pdf(mOrdner, "b.pdf", 1) & """", Sub() lForm.mCmbOpenFile.PerformClick(), True)
             Assert.Equal({"a.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
         End Using
     End Sub
@@ -135,10 +108,10 @@ Public Class BriefversandTests
             Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "vorher.pdf", 1))
             Dim lDaten As New DataObject(DataFormats.FileDrop, {Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 3)})
             Dim lZiehen As New DragEventArgs(lDaten, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
-            Ereignis(lForm.mListFiles, "OnDragOver", lZiehen)
+            Testumgebung.Aufrufen(lForm.mListFiles, "OnDragOver", lZiehen)
             Assert.Equal(DragDropEffects.Copy, lZiehen.Effect)
 
-            Ereignis(lForm.mListFiles, "OnDragDrop", lZiehen)
+            Testumgebung.Aufrufen(lForm.mListFiles, "OnDragDrop", lZiehen)
             Assert.Equal({"vorher.pdf", "a.pdf", "b.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
             Assert.Equal({"1 Seite", "1 Seite", "3 Seiten"}, Testumgebung.Spalte(lForm.mListFiles, 2))
         End Using
@@ -154,7 +127,7 @@ Public Class BriefversandTests
         Using lForm As frmBriefversand = NeuesFormular()
             Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "a.pdf", 1), Skript("b.pdf", "# << /Type /Page >>" & vbLf & "echo ""$0"" > """ & lMarke & """"))
             lForm.mListFiles.Items(1).Selected = True
-            Ereignis(lForm.mListFiles, "OnDoubleClick", EventArgs.Empty)
+            Testumgebung.Aufrufen(lForm.mListFiles, "OnDoubleClick", EventArgs.Empty)
             Assert.True(Warte(Function() File.Exists(lMarke) AndAlso File.ReadAllText(lMarke).Trim().Length > 0))
             Assert.Equal(Path.Combine(mOrdner, "b.pdf"), File.ReadAllText(lMarke).Trim())
         End Using
@@ -167,29 +140,14 @@ Public Class BriefversandTests
             Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 1), Testumgebung.Pdf(mOrdner, "c.pdf", 1), Testumgebung.Pdf(mOrdner, "d.pdf", 1))
             Assert.Empty(Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick()))
             Assert.Equal(4, lForm.mListFiles.Items.Count)
-
-            lForm.mListFiles.Items(0).Selected = True
-            lForm.mListFiles.Items(2).Selected = True
-            Assert.Equal({ClientTerminal.My.Resources.Messages.Entfernen_MsgText}, Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes))
-            Assert.Equal({"b.pdf", "d.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
-
-            lForm.mListFiles.Items(1).Selected = True
-            Testumgebung.MitDialogen(Sub() Testumgebung.Taste(lForm.mListFiles, Keys.Delete), DialogResult.No)
-            Assert.Equal({"b.pdf", "d.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
-            Testumgebung.MitDialogen(Sub() Testumgebung.Taste(lForm.mListFiles, Keys.Delete), DialogResult.Yes)
-            Assert.Equal({"b.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
-            Assert.Equal(Testumgebung.Anzahl("1", "Dokument"), lForm.mLblFileReportInfo.Text)
+            Testumgebung.PruefeEntfernen(lForm.mListFiles, lForm.mBtnEntfernen, lForm.mLblFileReportInfo)
         End Using
     End Sub
 
     <Fact>
     Public Sub Listenansicht_wechselt_zwischen_Icons_und_Details()
         Using lForm As frmBriefversand = NeuesFormular()
-            Assert.Equal(View.Details, lForm.mListFiles.View)
-            lForm.mCbListViewStyle.SelectedIndex = 0
-            Assert.Equal(View.LargeIcon, lForm.mListFiles.View)
-            lForm.mCbListViewStyle.SelectedIndex = 1
-            Assert.Equal(View.Details, lForm.mListFiles.View)
+            Testumgebung.PruefeListenansicht(lForm.mListFiles, lForm.mCbListViewStyle)
         End Using
     End Sub
 
@@ -238,18 +196,11 @@ Public Class BriefversandTests
             Dim lPdf As String = Testumgebung.Pdf(mOrdner, "export.pdf", 3)
             Hinzufuegen(lForm, lPdf)
             For Each lTyp In {ClientTerminal.Common.Enumeration.Exporttyp.Excel, ClientTerminal.Common.Enumeration.Exporttyp.XML}
-                Dim lTimer As New Timer With {.Interval = 50}
-                AddHandler lTimer.Tick, Sub()
-                                            Dim lExport = Application.OpenForms.OfType(Of frmExport)().FirstOrDefault(Function(f) f.Visible)
-                                            If lExport Is Nothing Then Exit Sub
-                                            lTimer.Stop()
-                                            lExport.mcbExportFormat.SelectedValue = CInt(lTyp)
-                                            Testumgebung.MitDatei(lExport.mSaveFileDialog, lXml, Sub() lExport.mBtnExportieren.PerformClick())
-                                            lExport.Close()
-                                        End Sub
-                lTimer.Start()
-                lForm.mBtnExportieren.PerformClick()
-                lTimer.Dispose()
+                Testumgebung.MitFormular(Of frmExport)(Sub(aExport)
+                                                           aExport.mcbExportFormat.SelectedValue = CInt(lTyp)
+                                                           Testumgebung.MitDatei(aExport.mSaveFileDialog, lXml, Sub() aExport.mBtnExportieren.PerformClick())
+                                                           aExport.Close()
+                                                       End Sub, Sub() lForm.mBtnExportieren.PerformClick())
             Next
 
             Dim lCsv As String = New DirectoryInfo(lDokumente).GetFiles("Report vom*.csv").Where(Function(f) f.LastWriteTime >= lSeit AndAlso File.ReadAllText(f.FullName).Contains(lPdf)).Single().FullName
@@ -272,29 +223,9 @@ Public Class BriefversandTests
     ''' <summary>Die Serienbrief-Vorbereitung macht je Datensatz der Tabelle ein PDF mit den eingesetzten Feldern.</summary>
     <Fact>
     Public Sub Serienbriefe_aus_Word_kommen_in_den_Auftrag()
-        Dim lVorlage As String = Path.Combine(mOrdner, "vorlage.docx")
-        Dim lTabelle As String = Path.Combine(mOrdner, "adressen.xlsx")
         Dim lNamen() As String = {"Meier", "Schulze", "Wagner"}
-        Zip(lVorlage, "word/document.xml", "<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t xml:space=""preserve"">Brief an </w:t></w:r><w:fldSimple w:instr="" MERGEFIELD Name ""><w:r><w:t>Name</w:t></w:r></w:fldSimple></w:p></w:body></w:document>")
-        Zip(lTabelle, "xl/workbook.xml", "<workbook xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main"" xmlns:r=""http://schemas.openxmlformats.org/officeDocument/2006/relationships""><sheets><sheet name=""Adressen"" sheetId=""1"" r:id=""rId1""/></sheets></workbook>",
-            "xl/_rels/workbook.xml.rels", "<Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>",
-            "xl/worksheets/sheet1.xml", "<worksheet xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main""><sheetData>" &
-                String.Concat({"Name"}.Concat(lNamen).Select(Function(n, i) String.Format("<row r=""{0}""><c r=""A{0}"" t=""inlineStr""><is><t>{1}</t></is></c></row>", i + 1, n))) & "</sheetData></worksheet>")
-
         Using lForm As frmBriefversand = NeuesFormular()
-            Dim lTimer As New Timer With {.Interval = 50}
-            AddHandler lTimer.Tick, Sub()
-                                        Dim lSerie = Application.OpenForms.OfType(Of frmBriefversandSerial)().FirstOrDefault(Function(f) f.Visible)
-                                        If lSerie Is Nothing Then Exit Sub
-                                        lTimer.Stop()
-                                        lSerie.mTxtWordvorlage.Text = lVorlage
-                                        lSerie.mTxtReference.Text = lTabelle
-                                        lSerie.mTxtReferenceTable.Text = "Adressen"
-                                        lSerie.mCmbPreparePdf.PerformClick()
-                                    End Sub
-            lTimer.Start()
-            Testumgebung.MitDialogen(Sub() lForm.mCmbSerialPrintPreparer.PerformClick(), DialogResult.Yes, DialogResult.OK)
-            lTimer.Dispose()
+            Testumgebung.MitSerienbrief(mOrdner, "Brief an ", lNamen, Sub() Testumgebung.MitDialogen(Sub() lForm.mCmbSerialPrintPreparer.PerformClick(), DialogResult.Yes, DialogResult.OK))
 
             Assert.Equal({"0.pdf", "1.pdf", "2.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1).OrderBy(Function(s) s).ToArray())
             Assert.Equal({"1 Seite", "1 Seite", "1 Seite"}, Testumgebung.Spalte(lForm.mListFiles, 2))
@@ -305,16 +236,6 @@ Public Class BriefversandTests
             Assert.Equal(Testumgebung.Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
             Assert.True(lForm.mCmbStartSendProcess.Enabled)
         End Using
-    End Sub
-
-    Private Shared Sub Zip(ByVal aZiel As String, ByVal ParamArray aEintraege() As String)
-        Dim lOrdner As String = aZiel & ".inhalt"
-        For i As Integer = 0 To aEintraege.Length - 1 Step 2
-            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(lOrdner, aEintraege(i))))
-            File.WriteAllText(Path.Combine(lOrdner, aEintraege(i)), aEintraege(i + 1))
-        Next
-        Type.GetType("System.IO.Compression.ZipFile, System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089") _
-            .GetMethod("CreateFromDirectory", {GetType(String), GetType(String)}).Invoke(Nothing, {lOrdner, aZiel})
     End Sub
 
 #End Region
@@ -343,8 +264,8 @@ Public Class BriefversandTests
                 Assert.All(lForm.mListFiles.Items.Cast(Of ListViewItem), Sub(i) Assert.Equal(Drawing.Color.DarkGreen, i.ForeColor))
                 Assert.Equal({"1 Seite übermittelt", "3 Seiten übermittelt", "2 Seiten übermittelt"}, Testumgebung.Spalte(lForm.mListFiles, 6))
                 Dim lSpalte5() As String = Testumgebung.Spalte(lForm.mListFiles, 5)
-                Dim lSumme As Double = lSpalte5.Sum(Function(k) Euro(k))
-                Assert.True(Euro(lSpalte5(1)) > Euro(lSpalte5(2)) AndAlso Euro(lSpalte5(2)) > Euro(lSpalte5(0)))
+                Dim lSumme As Double = lSpalte5.Sum(Function(k) Testumgebung.Euro(k))
+                Assert.True(Testumgebung.Euro(lSpalte5(1)) > Testumgebung.Euro(lSpalte5(2)) AndAlso Testumgebung.Euro(lSpalte5(2)) > Testumgebung.Euro(lSpalte5(0)))
                 Dim lNachher As Double = BriefGuthaben()
                 Assert.Equal(lVorher - lSumme * 100, lNachher, 6)
                 Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmPrepareOrder_Auftragswert, lSumme.ToString("0.00")), lForm.mlblGesamtVersandkosten.Text)
@@ -382,7 +303,7 @@ Public Class BriefversandTests
                           ClientTerminal.My.Resources.Messages.Briefversand_EinDokumentDavonNichtUebermittelt}, lTexte)
             Assert.Equal({" -", "Die Datei enthält keine erkennbaren PDF-Seiten.", "3 Seiten übermittelt"}, Testumgebung.Spalte(lForm.mListFiles, 6))
             Assert.Equal({Drawing.Color.DarkRed, Drawing.Color.DarkGreen}, lForm.mListFiles.Items.Cast(Of ListViewItem).Skip(1).Select(Function(i) i.ForeColor).ToArray())
-            Dim lKosten As Double = Euro(Testumgebung.Spalte(lForm.mListFiles, 5)(2))
+            Dim lKosten As Double = Testumgebung.Euro(Testumgebung.Spalte(lForm.mListFiles, 5)(2))
             Assert.Equal(lVorher - lKosten * 100, BriefGuthaben(), 6)
             Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmPrepareOrder_Auftragswert, lKosten.ToString("0.00")), lForm.mlblGesamtVersandkosten.Text)
         End Using

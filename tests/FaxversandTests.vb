@@ -34,19 +34,10 @@ Public Class FaxversandTests
 
     ''' <summary>Führt aAktion aus und gibt in jedem dabei geöffneten frmFaxnummer aNummer ein.</summary>
     Private Shared Sub MitFaxnummer(ByVal aNummer As String, ByVal aAktion As Action)
-        Dim lTimer As New Timer With {.Interval = 50}
-        AddHandler lTimer.Tick, Sub()
-                                    Dim lDialog = Application.OpenForms.OfType(Of frmFaxnummer)().FirstOrDefault(Function(f) f.Visible)
-                                    If lDialog Is Nothing Then Exit Sub
-                                    lDialog.mTxtFaxnummer.Text = aNummer
-                                    lDialog.mBtnUebernehmen.PerformClick()
-                                End Sub
-        lTimer.Start()
-        Try
-            aAktion()
-        Finally
-            lTimer.Dispose()
-        End Try
+        Testumgebung.MitFormular(Of frmFaxnummer)(Sub(aDialog)
+                                                      aDialog.mTxtFaxnummer.Text = aNummer
+                                                      aDialog.mBtnUebernehmen.PerformClick()
+                                                  End Sub, aAktion, True)
     End Sub
 
     ''' <summary>"PDF hinzufügen": die Dateien aPfade in einem Dateidialog, alle mit der Faxnummer aNummer.</summary>
@@ -109,7 +100,7 @@ Public Class FaxversandTests
         Using lForm As frmFaxversand = NeuesFormular()
             Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 1))
             lForm.mListFiles.Items(1).Selected = True
-            MitFaxnummer(cNummer2, Sub() GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mListFiles, {EventArgs.Empty}))
+            MitFaxnummer(cNummer2, Sub() Testumgebung.Aufrufen(lForm.mListFiles, "OnDoubleClick", EventArgs.Empty))
             Assert.Equal({cNummer1, cNummer2}, Testumgebung.Spalte(lForm.mListFiles, 2))
         End Using
     End Sub
@@ -119,28 +110,14 @@ Public Class FaxversandTests
     Public Sub Entfernen_nimmt_markierte_Zeilen_aus_dem_Auftrag()
         Using lForm As frmFaxversand = NeuesFormular()
             Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 1), Testumgebung.Pdf(mOrdner, "c.pdf", 1), Testumgebung.Pdf(mOrdner, "d.pdf", 1))
-            lForm.mListFiles.Items(0).Selected = True
-            lForm.mListFiles.Items(2).Selected = True
-            Assert.Equal({ClientTerminal.My.Resources.Messages.Entfernen_MsgText}, Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes))
-            Assert.Equal({"b.pdf", "d.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
-
-            lForm.mListFiles.Items(1).Selected = True
-            Testumgebung.MitDialogen(Sub() Testumgebung.Taste(lForm.mListFiles, Keys.Delete), DialogResult.No)
-            Assert.Equal({"b.pdf", "d.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
-            Testumgebung.MitDialogen(Sub() Testumgebung.Taste(lForm.mListFiles, Keys.Delete), DialogResult.Yes)
-            Assert.Equal({"b.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
-            Assert.Equal(Testumgebung.Anzahl("1", "Dokument"), lForm.mLblFileReportInfo.Text)
+            Testumgebung.PruefeEntfernen(lForm.mListFiles, lForm.mBtnEntfernen, lForm.mLblFileReportInfo)
         End Using
     End Sub
 
     <Fact>
     Public Sub Listenansicht_wechselt_zwischen_Icons_und_Details()
         Using lForm As frmFaxversand = NeuesFormular()
-            Assert.Equal(View.Details, lForm.mListFiles.View)
-            lForm.mCbListViewStyle.SelectedIndex = 0
-            Assert.Equal(View.LargeIcon, lForm.mListFiles.View)
-            lForm.mCbListViewStyle.SelectedIndex = 1
-            Assert.Equal(View.Details, lForm.mListFiles.View)
+            Testumgebung.PruefeListenansicht(lForm.mListFiles, lForm.mCbListViewStyle)
         End Using
     End Sub
 
@@ -178,18 +155,11 @@ Public Class FaxversandTests
         Using lForm As frmFaxversand = NeuesFormular()
             Dim lPdf As String = Testumgebung.Pdf(mOrdner, "export.pdf", 3)
             Hinzufuegen(lForm, cNummer2, lPdf)
-            Dim lTimer As New Timer With {.Interval = 50}
-            AddHandler lTimer.Tick, Sub()
-                                        Dim lExport = Application.OpenForms.OfType(Of frmExport)().FirstOrDefault(Function(f) f.Visible)
-                                        If lExport Is Nothing Then Exit Sub
-                                        lTimer.Stop()
-                                        lExport.mcbExportFormat.SelectedValue = CInt(ClientTerminal.Common.Enumeration.Exporttyp.Excel)
-                                        lExport.mBtnExportieren.PerformClick()
-                                        lExport.Close()
-                                    End Sub
-            lTimer.Start()
-            Assert.Empty(Testumgebung.MitDialogen(Sub() lForm.mBtnExportieren.PerformClick()))
-            lTimer.Dispose()
+            Testumgebung.MitFormular(Of frmExport)(Sub(aExport)
+                                                       aExport.mcbExportFormat.SelectedValue = CInt(ClientTerminal.Common.Enumeration.Exporttyp.Excel)
+                                                       aExport.mBtnExportieren.PerformClick()
+                                                       aExport.Close()
+                                                   End Sub, Sub() Assert.Empty(Testumgebung.MitDialogen(Sub() lForm.mBtnExportieren.PerformClick())))
 
             Dim lCsv As String = New DirectoryInfo(lDokumente).GetFiles("Report vom*.csv").Where(Function(f) f.LastWriteTime >= lSeit).Single().FullName
             Dim lZeilen() As String = File.ReadAllLines(lCsv)
@@ -205,29 +175,9 @@ Public Class FaxversandTests
     ''' <summary>Die Serienbrief-Vorbereitung macht je Datensatz ein PDF; alle bekommen eine erfragte Faxnummer.</summary>
     <Fact>
     Public Sub Serienfaxe_aus_Word_kommen_mit_Faxnummer_in_den_Auftrag()
-        Dim lVorlage As String = Path.Combine(mOrdner, "vorlage.docx")
-        Dim lTabelle As String = Path.Combine(mOrdner, "adressen.xlsx")
-        Zip(lVorlage, "word/document.xml", "<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t xml:space=""preserve"">Fax an </w:t></w:r><w:fldSimple w:instr="" MERGEFIELD Name ""><w:r><w:t>Name</w:t></w:r></w:fldSimple></w:p></w:body></w:document>")
-        Zip(lTabelle, "xl/workbook.xml", "<workbook xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main"" xmlns:r=""http://schemas.openxmlformats.org/officeDocument/2006/relationships""><sheets><sheet name=""Tabelle1"" sheetId=""1"" r:id=""rId1""/></sheets></workbook>",
-            "xl/_rels/workbook.xml.rels", "<Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>",
-            "xl/worksheets/sheet1.xml", "<worksheet xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main""><sheetData>" &
-                String.Concat({"Name", "Meier", "Schulze"}.Select(Function(n, i) String.Format("<row r=""{0}""><c r=""A{0}"" t=""inlineStr""><is><t>{1}</t></is></c></row>", i + 1, n))) & "</sheetData></worksheet>")
-
         Using lForm As frmFaxversand = NeuesFormular()
             Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "vorher.pdf", 1))
-            Dim lTimer As New Timer With {.Interval = 50}
-            AddHandler lTimer.Tick, Sub()
-                                        Dim lSerie = Application.OpenForms.OfType(Of frmBriefversandSerial)().FirstOrDefault(Function(f) f.Visible)
-                                        If lSerie Is Nothing Then Exit Sub
-                                        lTimer.Stop()
-                                        lSerie.mTxtWordvorlage.Text = lVorlage
-                                        lSerie.mTxtReference.Text = lTabelle
-                                        lSerie.mTxtReferenceTable.Text = "Tabelle1"
-                                        lSerie.mCmbPreparePdf.PerformClick()
-                                    End Sub
-            lTimer.Start()
-            MitFaxnummer(cNummer2, Sub() Testumgebung.MitDialogen(Sub() lForm.mCmbSerialPrintPreparer.PerformClick(), DialogResult.Yes, DialogResult.OK))
-            lTimer.Dispose()
+            Testumgebung.MitSerienbrief(mOrdner, "Fax an ", {"Meier", "Schulze"}, Sub() MitFaxnummer(cNummer2, Sub() Testumgebung.MitDialogen(Sub() lForm.mCmbSerialPrintPreparer.PerformClick(), DialogResult.Yes, DialogResult.OK)))
 
             Assert.Equal("vorher.pdf", Testumgebung.Spalte(lForm.mListFiles, 1)(0))
             Assert.Equal({"0.pdf", "1.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1).Skip(1).OrderBy(Function(s) s).ToArray())
@@ -237,25 +187,15 @@ Public Class FaxversandTests
         End Using
     End Sub
 
-    Private Shared Sub Zip(ByVal aZiel As String, ByVal ParamArray aEintraege() As String)
-        Dim lOrdner As String = aZiel & ".inhalt"
-        For i As Integer = 0 To aEintraege.Length - 1 Step 2
-            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(lOrdner, aEintraege(i))))
-            File.WriteAllText(Path.Combine(lOrdner, aEintraege(i)), aEintraege(i + 1))
-        Next
-        Type.GetType("System.IO.Compression.ZipFile, System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089") _
-            .GetMethod("CreateFromDirectory", {GetType(String), GetType(String)}).Invoke(Nothing, {lOrdner, aZiel})
-    End Sub
-
     <Fact>
     Public Sub Abgelegte_Dateien_kommen_mit_Faxnummer_in_den_Auftrag()
         Using lForm As frmFaxversand = NeuesFormular()
             Dim lDaten As New DataObject(DataFormats.FileDrop, {Testumgebung.Pdf(mOrdner, "a.pdf", 1), Testumgebung.Pdf(mOrdner, "b.pdf", 3)})
             Dim lZiehen As New DragEventArgs(lDaten, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
-            GetType(Control).GetMethod("OnDragOver", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mListFiles, {lZiehen})
+            Testumgebung.Aufrufen(lForm.mListFiles, "OnDragOver", lZiehen)
             Assert.Equal(DragDropEffects.Copy, lZiehen.Effect)
 
-            MitFaxnummer(cNummer2, Sub() GetType(Control).GetMethod("OnDragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mListFiles, {lZiehen}))
+            MitFaxnummer(cNummer2, Sub() Testumgebung.Aufrufen(lForm.mListFiles, "OnDragDrop", lZiehen))
             Assert.Equal({"a.pdf", "b.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1))
             Assert.Equal({cNummer2, cNummer2}, Testumgebung.Spalte(lForm.mListFiles, 2))
         End Using
@@ -280,7 +220,7 @@ Public Class FaxversandTests
                           String.Format(ClientTerminal.My.Resources.Messages.Briefversand_MehrereDokumenteDavonUebermittelt, 4)}, lTexte)
             Assert.All(lForm.mListFiles.Items.Cast(Of ListViewItem), Sub(i) Assert.Equal(Drawing.Color.DarkGreen, i.ForeColor))
             Assert.Equal({"1 Seite übermittelt an " & cNummer1, "3 Seiten übermittelt an " & cNummer1, "1 Seite übermittelt an " & cNummer2, "3 Seiten übermittelt an " & cNummer2}, Testumgebung.Spalte(lForm.mListFiles, 7))
-            Dim lKosten() As Double = Testumgebung.Spalte(lForm.mListFiles, 6).Select(Function(k) CDbl(k.Replace("€", ""))).ToArray()
+            Dim lKosten() As Double = Testumgebung.Spalte(lForm.mListFiles, 6).Select(Function(k) Testumgebung.Euro(k)).ToArray()
             Assert.Equal(lKosten(0) * 3, lKosten(1), 6)
             Dim lSumme As Double = lKosten.Sum()
             Assert.Equal(lVorher - lSumme * 100, FaxGuthaben(), 6)

@@ -17,10 +17,6 @@ Public Class KundeTests
         Testumgebung.StelleServerBereit()
     End Sub
 
-    Friend Shared Function Aufrufen(ByVal aObjekt As Object, ByVal aName As String, ByVal ParamArray aArgumente() As Object) As Object
-        Return aObjekt.GetType.GetMethod(aName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aObjekt, aArgumente)
-    End Function
-
     ''' <summary>Lässt die Nachrichtenschleife laufen (Shown-Ereignisse kommen nachgereicht).</summary>
     Friend Shared Sub Pumpen()
         For i As Integer = 1 To 5
@@ -192,7 +188,7 @@ Public Class KundeTests
             Pumpen()
             Dim lVorher As Double = Double.Parse(CStr(lForm.mDgvBudget(2, 0).Value))
             lForm.mDgvBudget(3, 0).Value = "25,00"
-            Aufrufen(lForm, "CalculateGrid")
+            Testumgebung.Aufrufen(lForm, "CalculateGrid")
             Dim lTexte = Testumgebung.MitDialogen(Sub() lForm.mBtnOrder.PerformClick(), DialogResult.Yes)
 
             Assert.Equal({"Wollen Sie jetzt unwiderruflich ein Guthaben" & Environment.NewLine & "in Höhe von insgesamt 25,00 € hochladen?"}, lTexte)
@@ -253,18 +249,11 @@ Public Class KundeTests
         Dim lVorschlag As Object = Nothing
         Using lForm As New frmAuftragsHistorie(lLogin)
             lForm.Show()
-            Dim lTimer As New Timer With {.Interval = 50}
-            AddHandler lTimer.Tick, Sub()
-                                        Dim lExport = Application.OpenForms.OfType(Of frmExport)().FirstOrDefault(Function(f) f.Visible)
-                                        If lExport Is Nothing Then Exit Sub
-                                        lTimer.Stop()
-                                        lVorschlag = lExport.mcbExportFormat.SelectedValue
-                                        lExport.mBtnExportieren.PerformClick()
-                                        lExport.mBtnSchliessen.PerformClick()
-                                    End Sub
-            lTimer.Start()
-            Assert.Empty(Testumgebung.MitDialogen(Sub() lForm.mBtnExportieren.PerformClick()))
-            lTimer.Dispose()
+            Testumgebung.MitFormular(Of frmExport)(Sub(aExport)
+                                                       lVorschlag = aExport.mcbExportFormat.SelectedValue
+                                                       aExport.mBtnExportieren.PerformClick()
+                                                       aExport.mBtnSchliessen.PerformClick()
+                                                   End Sub, Sub() Assert.Empty(Testumgebung.MitDialogen(Sub() lForm.mBtnExportieren.PerformClick())))
         End Using
 
         Assert.Equal(CInt(Exporttyp.Excel), lVorschlag)
@@ -286,7 +275,7 @@ Public Class KundeTests
             Assert.Equal(Drawing.Color.Coral, lZeile.BackColor)
 
             lZeile.Selected = True
-            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm.mLvOrder, {EventArgs.Empty})
+            Testumgebung.Aufrufen(lForm.mLvOrder, "OnDoubleClick", EventArgs.Empty)
             Assert.True(lForm.mWebBrowserSchriftverkehr.Visible)
             Assert.Contains("Bestellung " & lNummer, File.ReadAllText(NeuestesPdf()))
         End Using

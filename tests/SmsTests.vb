@@ -19,22 +19,18 @@ Public Class SmsTests
 
     ''' <summary>Hinzufügen (oder mit aZeile Bearbeiten) über den Dialog frmSmsVersandHandyNummer.</summary>
     Private Shared Sub Empfaenger(ByVal aForm As frmSms, ByVal aNummer As String, Optional ByVal aZeile As Integer = -1)
-        Dim lTimer As New Timer With {.Interval = 50}
-        AddHandler lTimer.Tick, Sub()
-                                    Dim lDialog = Application.OpenForms.OfType(Of frmSmsVersandHandyNummer)().FirstOrDefault()
-                                    If lDialog Is Nothing Then Exit Sub
-                                    lTimer.Stop()
-                                    lDialog.mTxtHandynummer.Text = aNummer
-                                    lDialog.mBtnUebernehmen.PerformClick()
-                                End Sub
-        lTimer.Start()
-        If aZeile < 0 Then
-            aForm.mBtnHinzufuegen.PerformClick()
-        Else
-            aForm.mLvRecipients.Items(aZeile).Selected = True
-            aForm.mBtnBearbeiten.PerformClick()
-        End If
-        lTimer.Dispose()
+        Testumgebung.MitFormular(Of frmSmsVersandHandyNummer)(Sub(aDialog)
+                                                                  aDialog.mTxtHandynummer.Text = aNummer
+                                                                  aDialog.mBtnUebernehmen.PerformClick()
+                                                              End Sub,
+                                                              Sub()
+                                                                  If aZeile < 0 Then
+                                                                      aForm.mBtnHinzufuegen.PerformClick()
+                                                                  Else
+                                                                      aForm.mLvRecipients.Items(aZeile).Selected = True
+                                                                      aForm.mBtnBearbeiten.PerformClick()
+                                                                  End If
+                                                              End Sub)
     End Sub
 
     ''' <summary>Schneidet die SOAP-Anfragen an den SMS-Dienst mit und reicht sie unverändert weiter.</summary>
