@@ -617,9 +617,9 @@ Public Class frmBriefversand
         aFrmSerialPrint.ShowDialog()
 
         If aSerienListe IsNot Nothing AndAlso aSerienListe.AllSerienbriefe IsNot Nothing AndAlso aSerienListe.AllSerienbriefe.Count > 0 Then
-            ' Serial letters replace the current order entirely, since Nothing is passed as the
-            ' existing list. A dialog that returns no letters leaves the order unchanged.
-            Dim aNewBriefList As List(Of AppService.Data.Briefversand) = clsBrief.FillDokumente(aSerienListe.AllSerienbriefe, Nothing)
+            ' Serial letters are appended to the current order. A dialog that returns no letters
+            ' leaves the order unchanged.
+            Dim aNewBriefList As List(Of AppService.Data.Briefversand) = clsBrief.FillDokumente(aSerienListe.AllSerienbriefe, clsBrief.BriefOrder)
             clsBrief.BriefOrder = aNewBriefList
             SetAndFillDataGridHeadline()
             ActivateButton()

@@ -258,7 +258,7 @@ Public Class frmFaxversand
     Private Function GetFaxList(ByVal aFiles As String()) As List(Of Faxversand)
         Dim tFaxList As New List(Of Faxversand)
 
-        ' All files chosen in one dialog share a single fax number. If no number is
+        ' All files handed over in one call share a single fax number. If no number is
         ' entered, an empty list is passed on to FillDokumente.
         Dim tFaxnummer As String = GetFaxnummer(String.Empty)
         If Not IsNothing(tFaxnummer) AndAlso tFaxnummer.Length > 0 Then
@@ -384,9 +384,8 @@ Public Class frmFaxversand
     End Sub
 
     Private Sub SaveFaxAuftragSerial()
-        ' Only an existing but empty order is rejected here. A Nothing order goes on to the save
-        ' dialog.
-        If Not IsNothing(clsFax.FaxOrder) AndAlso clsFax.FaxOrder.Count <= 0 Then
+        ' An order that is Nothing or empty is rejected before the save dialog.
+        If IsNothing(clsFax.FaxOrder) OrElse clsFax.FaxOrder.Count <= 0 Then
             MessageBox.Show(String.Format("{1}{0}{2}", Environment.NewLine, My.Resources.Messages.FaxAuftragVervollstaendigen_MsgText, My.Resources.Messages.JobErneutStarten_MsgText), My.Resources.Messages.FaxAuftragVervollstaendigen_MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Dim tFileExtension As String = clsf.GetFileExtension(Enumeration.Kostenstelle.FaxOnlineSenden)

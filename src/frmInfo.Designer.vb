@@ -49,6 +49,7 @@ Partial Class frmInfo
         Me.MinimizeBox = False
         Me.Name = "frmInfo"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.TopMost = True
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -27,6 +27,8 @@ Public Class frmOrder
 
    Private mBudgetList As DataTable
 
+   Private mAbgelehnterWert As String
+
 #End Region
 
 #Region "Constructor/Destructor"
@@ -163,11 +165,16 @@ Public Class frmOrder
       Try
          ' Check if New Value can convert to double
          valueCanConvertToDouble = Convert.ToDouble(mDgvBudget(e.ColumnIndex, e.RowIndex).EditedFormattedValue)
+         mAbgelehnterWert = Nothing
       Catch ex As Exception
-         ' Message
-         MessageBox.Show("Bitte geben Sie einen gültigen Wert an.", "Zahl erforderlich", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
          ' Cancelling keeps focus in the cell until a number is entered.
          e.Cancel = True
+         ' Under Mono the grid validates the cell again when the focus comes back from the
+         ' message, so the same rejected text is reported only once.
+         If CStr(mDgvBudget(e.ColumnIndex, e.RowIndex).EditedFormattedValue) = mAbgelehnterWert Then Return
+         mAbgelehnterWert = CStr(mDgvBudget(e.ColumnIndex, e.RowIndex).EditedFormattedValue)
+         ' Message
+         MessageBox.Show("Bitte geben Sie einen gültigen Wert an.", "Zahl erforderlich", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       End Try
    End Sub
 

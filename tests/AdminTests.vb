@@ -93,7 +93,7 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ''' <summary>Der Editor lädt den Partner samt Rechnungsversand und speichert die Änderung unter seiner Nummer.</summary>
+    ''' <summary>Der Editor lädt den Partner samt Kontakt und Rechnungsversand und speichert die Änderung unter seiner Nummer.</summary>
     <Fact>
     Public Sub Partner_bearbeiten_laedt_und_speichert()
         Dim lKontakt As String = Nothing
@@ -103,6 +103,7 @@ Public Class AdminTests
         Using lForm As New frmPartnerNeu(Admin(), lNummer)
             lForm.Show()
             Assert.Equal(CStr(lNummer), lForm.mTxtKdnr.Text)
+            Assert.Equal(lKontakt, lForm.mTxtKontaktname.Text)
             Assert.Equal("Neuer Weg 5", lForm.mTxtAdressline2.Text)
             Assert.Equal("2", lForm.mCbRechnungsversand.SelectedValue)
             Assert.Equal("14", lForm.mTxtZahlungsziel.Text)
@@ -115,6 +116,7 @@ Public Class AdminTests
         lPartner.GetCustomerByCustomerId(Admin(), lNummer)
         Assert.Equal("Haus C", lPartner.Adressline4)
         Assert.Equal(2, lPartner.RechnungsversandId)
+        Assert.Equal(lKontakt, lPartner.Kundenname)
     End Sub
 
     ''' <summary>Nach dem Zahlungseingang fehlt die Bestellung in der Liste und gilt im Schriftverkehr des Kunden als bezahlt.</summary>

@@ -220,20 +220,29 @@ Public Class BriefversandTests
         End Using
     End Sub
 
-    ''' <summary>Die Serienbrief-Vorbereitung macht je Datensatz der Tabelle ein PDF mit den eingesetzten Feldern.</summary>
+    ''' <summary>
+    ''' Die Serienbrief-Vorbereitung macht je Datensatz der Tabelle ein PDF mit den eingesetzten Feldern;
+    ''' sie kommen hinter den mit Öffnen geladenen Auftrag.
+    ''' </summary>
     <Fact>
     Public Sub Serienbriefe_aus_Word_kommen_in_den_Auftrag()
         Dim lNamen() As String = {"Meier", "Schulze", "Wagner"}
+        Dim lPfad As String = Path.Combine(mOrdner, "auftrag.ctmLetter")
         Using lForm As frmBriefversand = NeuesFormular()
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "vorher.pdf", 1))
+            Testumgebung.MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick())
+            Hinzufuegen(lForm, Testumgebung.Pdf(mOrdner, "danach.pdf", 1))
+            Testumgebung.MitDatei(lForm.mOpenFileDialog, lPfad, Sub() lForm.mBtnOeffnen.PerformClick())
             Testumgebung.MitSerienbrief(mOrdner, "Brief an ", lNamen, Sub() Testumgebung.MitDialogen(Sub() lForm.mCmbSerialPrintPreparer.PerformClick(), DialogResult.Yes, DialogResult.OK))
 
-            Assert.Equal({"0.pdf", "1.pdf", "2.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1).OrderBy(Function(s) s).ToArray())
-            Assert.Equal({"1 Seite", "1 Seite", "1 Seite"}, Testumgebung.Spalte(lForm.mListFiles, 2))
-            Dim lTexte = lForm.mListFiles.Items.Cast(Of ListViewItem).OrderBy(Function(i) i.SubItems(1).Text).Select(Function(i) File.ReadAllText(i.Text)).ToArray()
+            Assert.Equal("vorher.pdf", Testumgebung.Spalte(lForm.mListFiles, 1)(0))
+            Assert.Equal({"0.pdf", "1.pdf", "2.pdf"}, Testumgebung.Spalte(lForm.mListFiles, 1).Skip(1).OrderBy(Function(s) s).ToArray())
+            Assert.Equal({"1 Seite", "1 Seite", "1 Seite", "1 Seite"}, Testumgebung.Spalte(lForm.mListFiles, 2))
+            Dim lTexte = lForm.mListFiles.Items.Cast(Of ListViewItem).Skip(1).OrderBy(Function(i) i.SubItems(1).Text).Select(Function(i) File.ReadAllText(i.Text)).ToArray()
             For i As Integer = 0 To lNamen.Length - 1
                 Assert.Contains("(Brief an " & lNamen(i) & ")", lTexte(i))
             Next
-            Assert.Equal(Testumgebung.Anzahl("3", "Dokumente"), lForm.mLblFileReportInfo.Text)
+            Assert.Equal(Testumgebung.Anzahl("4", "Dokumente"), lForm.mLblFileReportInfo.Text)
             Assert.True(lForm.mCmbStartSendProcess.Enabled)
         End Using
     End Sub

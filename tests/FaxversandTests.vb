@@ -122,13 +122,15 @@ Public Class FaxversandTests
     End Sub
 
     ''' <summary>
-    ''' Öffnen ersetzt den Auftrag durch den gespeicherten; was danach hinzukommt, landet in diesem und
-    ''' bringt keine früheren Zeilen zurück.
+    ''' Ein leerer Auftrag wird nicht gespeichert. Öffnen ersetzt den Auftrag durch den gespeicherten; was
+    ''' danach hinzukommt, landet in diesem und bringt keine früheren Zeilen zurück.
     ''' </summary>
     <Fact>
     Public Sub Gespeicherter_Auftrag_laedt_mit_Dateien_und_Faxnummern()
         Dim lPfad As String = Path.Combine(mOrdner, "auftrag.ctmFax")
         Using lForm As frmFaxversand = NeuesFormular()
+            Assert.Equal({String.Format("{1}{0}{2}", Environment.NewLine, ClientTerminal.My.Resources.Messages.FaxAuftragVervollstaendigen_MsgText, ClientTerminal.My.Resources.Messages.JobErneutStarten_MsgText)},
+                         Testumgebung.MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick(), True))
             Hinzufuegen(lForm, cNummer1, Testumgebung.Pdf(mOrdner, "a.pdf", 1))
             Hinzufuegen(lForm, cNummer2, Testumgebung.Pdf(mOrdner, "b.pdf", 3))
             Assert.Equal({"Fax-Auftrag erfolgreich gespeichert."}, Testumgebung.MitDatei(lForm.mSaveFileDialog, lPfad, Sub() lForm.mBtnSave.PerformClick()))

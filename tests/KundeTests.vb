@@ -204,6 +204,28 @@ Public Class KundeTests
         End Using
     End Sub
 
+    ''' <summary>Ein ungültiger Betrag bleibt in Bearbeitung und wird einmal gemeldet, ein anderer wieder; eine Zahl wird übernommen.</summary>
+    <Fact>
+    Public Sub Ungueltiger_Betrag_wird_einmal_gemeldet()
+        Using lForm As New frmOrder(Testumgebung.Anmelden())
+            lForm.Show()
+            Pumpen()
+            Dim lEingabe = Function(aText As String) As List(Of String)
+                               lForm.mDgvBudget.CurrentCell = lForm.mDgvBudget(3, 0)
+                               lForm.mDgvBudget.BeginEdit(True)
+                               lForm.mDgvBudget.EditingControl.Text = aText
+                               Return Testumgebung.MitDialogen(Sub() lForm.mDgvBudget.EndEdit())
+                           End Function
+            Dim lMeldung() As String = {"Bitte geben Sie einen gültigen Wert an."}
+            Assert.Equal(lMeldung, lEingabe("abc"))
+            Assert.Empty(lEingabe("abc"))
+            Assert.True(lForm.mDgvBudget.IsCurrentCellInEditMode)
+            Assert.Equal(lMeldung, lEingabe("zehn"))
+            Assert.Empty(lEingabe("12,50"))
+            Assert.Equal("12,50", lForm.mDgvBudget(3, 0).Value)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Aufstockung_von_null_bestellt_nichts()
         Dim lLogin As clsLogin = Testumgebung.Anmelden()

@@ -238,7 +238,7 @@ Public Module Dienste
     Private Function GetPartnerDetailAdmin(ByVal a As SoapAnfrage) As String
         Dim lPartner = KundeZuNummer(a.Wert("Partnernummer"))
         If Admin(a) Is Nothing OrElse lPartner Is Nothing Then Return LeereWurzel
-        Return Wurzel({ZeileAus(lPartner, "pnr match1 match2 fremdnummer " & pAdresse & " geburtsdatum telefon mobil fax email seriennummer aktivkunde " &
+        Return Wurzel({ZeileAus(lPartner, "pnr kontakt match1 match2 fremdnummer " & pAdresse & " geburtsdatum telefon mobil fax email seriennummer aktivkunde " &
                                           "IsGetNewsletter anredeNewsletter anredeKorrespondenz username passwort bank1 iban1 blz1 kto1 ktoinhaber1 " &
                                           "bemerkung rechnungsversandid zahlungsziel kreditlimit skonto sktage")})
     End Function

@@ -496,7 +496,7 @@ Public Class clsPartner
             Me.Match1 = elementCustomer.Attributes.GetNamedItem("match1").InnerText
             Me.Match2 = elementCustomer.Attributes.GetNamedItem("match2").InnerText
             Me.Fremdnummer = elementCustomer.Attributes.GetNamedItem("fremdnummer").InnerText
-            Me.Kundenname = elementCustomer.Attributes.GetNamedItem("pnr").InnerText
+            Me.Kundenname = elementCustomer.Attributes.GetNamedItem("kontakt").InnerText
             Me.Adressline1 = elementCustomer.Attributes.GetNamedItem("postaddressline1").InnerText
             Me.Adressline2 = elementCustomer.Attributes.GetNamedItem("postaddressline2").InnerText
             Me.Adressline3 = elementCustomer.Attributes.GetNamedItem("postaddressline3").InnerText
