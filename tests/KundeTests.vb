@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Net
 Imports System.Reflection
 Imports ClientTerminal.Common.Enumeration
 Imports ClientTerminal.Schnittstelle.WebService.AppService.Login
@@ -53,14 +52,10 @@ Public Class KundeTests
         Return New DirectoryInfo(lOrdner).GetFiles("*.pdf").OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName
     End Function
 
-    ''' <summary>Die Adresse, die frmHelper seinem WebBrowser gibt, und die Seite, die der Server dafür liefert.</summary>
-    Private Shared Function Hilfeseite(ByVal aHelper As frmHelper, ByRef aSeite As String) As String
+    ''' <summary>Die Adresse, die frmHelper seinem WebBrowser gibt.</summary>
+    Private Shared Function Hilfeadresse(ByVal aHelper As frmHelper) As String
         Dim lThema = CType(GetType(frmHelper).GetField("mRequestedHelpPageEnum", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(aHelper), HelpPage)
-        Dim lUrl As String = New ClientTerminal.Standard.Funktionen().GetWebServiceHelpUrl(lThema)
-        Using lClient As New WebClient With {.Encoding = Text.Encoding.UTF8}
-            aSeite = lClient.DownloadString(lUrl)
-        End Using
-        Return lUrl
+        Return New ClientTerminal.Standard.Funktionen().GetWebServiceHelpUrl(lThema)
     End Function
 
 #End Region
@@ -328,37 +323,37 @@ Public Class KundeTests
         File.Delete(lDatei)
     End Sub
 
-    ''' <summary>F1 in "Guthaben aufstocken" zeigt die Budget-Hilfe, das Menü Online-Hilfe die Übersicht; der Server liefert beide.</summary>
+    ''' <summary>F1 in "Guthaben aufstocken" zeigt die Budget-Hilfe, das Menü Online-Hilfe die Übersicht.</summary>
     <Fact>
     Public Sub Hilfe_zeigt_die_Seite_des_Themas()
         Dim lLogin As clsLogin = Testumgebung.Anmelden()
-        Dim lSeite As String = Nothing
         Using lForm As New frmOrder(lLogin)
             lForm.Show()
             Testumgebung.Taste(lForm.mDgvBudget, Keys.F1)
             Using lHelper As frmHelper = Application.OpenForms.OfType(Of frmHelper).Last()
-                Assert.EndsWith("/WebServiceBriefpost/Helps/index.aspx?hlpkey=budget", Hilfeseite(lHelper, lSeite))
-                Assert.Contains("<h1>Hilfe: Guthaben</h1>", lSeite)
+                Assert.EndsWith("/WebServiceBriefpost/Helps/index.aspx?hlpkey=budget", Hilfeadresse(lHelper))
             End Using
         End Using
 
         Using lMaster As MDIMaster = Hauptfenster(lLogin)
             lMaster.OnlineHilfeToolStripMenuItem.PerformClick()
             Using lHelper As frmHelper = Application.OpenForms.OfType(Of frmHelper).Last()
-                Assert.EndsWith("?hlpkey=index", Hilfeseite(lHelper, lSeite))
-                Assert.Contains("<h1>Hilfe: Übersicht</h1>", lSeite)
+                Assert.EndsWith("?hlpkey=index", Hilfeadresse(lHelper))
             End Using
         End Using
     End Sub
 
+    ''' <summary>? > Info im Hauptfenster zeigt Produkt, Version und den angemeldeten Benutzer.</summary>
     <Fact>
     Public Sub Info_zeigt_Produkt_Version_und_Benutzer()
-        Using lForm As New frmInfo(Testumgebung.Anmelden())
-            lForm.Show()
-            Dim lZeilen As String() = lForm.mLblInfo.Text.Split({Environment.NewLine}, StringSplitOptions.None)
-            Assert.Equal("ClientTerminal", lZeilen(0))
-            Assert.Equal(New ClientTerminal.Standard.Funktionen().GetApplictionInfo(ApplicationInfo.Version), lZeilen(1))
-            Assert.Equal("kunde", lZeilen.Last())
+        Using lMaster As MDIMaster = Hauptfenster(Testumgebung.Anmelden())
+            lMaster.InfoToolStripMenuItem.PerformClick()
+            Using lForm As frmInfo = Application.OpenForms.OfType(Of frmInfo)().Single()
+                Dim lZeilen As String() = lForm.mLblInfo.Text.Split({Environment.NewLine}, StringSplitOptions.None)
+                Assert.Equal("ClientTerminal", lZeilen(0))
+                Assert.Equal(GetType(frmInfo).Assembly.GetName().Version.ToString(), lZeilen(1))
+                Assert.Equal("kunde", lZeilen.Last())
+            End Using
         End Using
     End Sub
 

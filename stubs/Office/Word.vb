@@ -5,7 +5,6 @@
 Namespace Microsoft.Office.Interop.Word
 
     Public Enum WdSaveFormat
-        wdFormatDocument = 0
         wdFormatPDF = 17
     End Enum
 

@@ -1,13 +1,9 @@
 ' Stand-in für das Back-End der ASMX-Dienste des Versanddienstleisters: hält den Datenbestand aus
 ' Daten.xml im Speicher (Änderungen gehen beim Beenden verloren) und rechnet Preise, Guthaben,
 ' Buchungen und Schriftstücke. Beträge sind Netto-Cent als Long.
-Option Strict On
-Option Explicit On
-Option Infer On
 
 Imports System.Globalization
 Imports System.IO
-Imports System.Linq
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports System.Xml

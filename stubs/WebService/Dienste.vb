@@ -1,14 +1,10 @@
 ' Stand-in für das Back-End der ASMX-Dienste des Versanddienstleisters: die Operationen, die der
 ' Client aufruft (wie die Proxys in src/WebService* sie erwarten). Jede Operation liefert den Inhalt von <OpResult>
 ' (eine <root> mit einer <row> je Datensatz, Base64-Text) oder Nothing für ein fehlendes Ergebnis.
-Option Strict On
-Option Explicit On
-Option Infer On
 
 Imports System.Configuration
 Imports System.Globalization
 Imports System.IO
-Imports System.Linq
 Imports System.Reflection
 Imports System.Security
 Imports System.Text.RegularExpressions

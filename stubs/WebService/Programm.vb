@@ -1,13 +1,9 @@
 ' Stand-in für das Back-End der fünf ASMX-Dienste des Versanddienstleisters (WebServiceBriefpost):
 ' ein HttpListener auf http://localhost:2842/WebServiceBriefpost/, der die SOAP-Aufrufe des Clients
 ' beantwortet, GET auf jede .asmx mit 200 quittiert und die Hilfeseiten (Helps/index.aspx) liefert.
-Option Strict On
-Option Explicit On
-Option Infer On
 
 Imports System.Configuration
 Imports System.IO
-Imports System.Linq
 Imports System.Net
 Imports System.Security
 Imports System.Text
