@@ -171,8 +171,9 @@ Public Class frmOrder
          e.Cancel = True
          ' Under Mono the grid validates the cell again when the focus comes back from the
          ' message, so the same rejected text is reported only once.
-         If CStr(mDgvBudget(e.ColumnIndex, e.RowIndex).EditedFormattedValue) = mAbgelehnterWert Then Return
-         mAbgelehnterWert = CStr(mDgvBudget(e.ColumnIndex, e.RowIndex).EditedFormattedValue)
+         Dim lWert As String = CStr(mDgvBudget(e.ColumnIndex, e.RowIndex).EditedFormattedValue)
+         If lWert = mAbgelehnterWert Then Return
+         mAbgelehnterWert = lWert
          ' Message
          MessageBox.Show("Bitte geben Sie einen gültigen Wert an.", "Zahl erforderlich", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       End Try
