@@ -198,8 +198,7 @@ Public Class Testumgebung
 
     ''' <summary>Eine Taste, wie sie das markierte Steuerelement aControl bekommt (KeyPreview reicht sie ans Formular).</summary>
     Public Shared Sub Taste(ByVal aControl As Control, ByVal aTaste As Keys)
-        Dim lMeldung As Message = Message.Create(aControl.Handle, &H100, New IntPtr(aTaste), IntPtr.Zero)
-        GetType(Control).GetMethod("ProcessKeyMessage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(aControl, New Object() {lMeldung})
+        Aufrufen(aControl, "ProcessKeyMessage", Message.Create(aControl.Handle, &H100, New IntPtr(aTaste), IntPtr.Zero))
     End Sub
 
 #End Region
