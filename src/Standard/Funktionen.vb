@@ -40,9 +40,9 @@ Public Class Funktionen
 
             For Each objcol As DataColumn In objTable.Columns
                 If Not objRow.IsNull(objcol.ColumnName) Then
-                    lXmlRow.SetAttribute(objcol.ColumnName, objRow(objcol.ColumnName).ToString)
+                    lXmlRow.SetAttribute(XmlConvert.EncodeLocalName(objcol.ColumnName), objRow(objcol.ColumnName).ToString)
                 Else
-                    lXmlRow.SetAttribute(objcol.ColumnName, "")
+                    lXmlRow.SetAttribute(XmlConvert.EncodeLocalName(objcol.ColumnName), "")
                 End If
             Next
 
@@ -62,7 +62,9 @@ Public Class Funktionen
 
         Dim rootKey As RegistryKey = Registry.ClassesRoot
 
-        Return rootKey.OpenSubKey(appPath) IsNot Nothing
+        Dim appKey As RegistryKey = rootKey.OpenSubKey(appPath)
+        If appKey IsNot Nothing Then appKey.Close()
+        Return appKey IsNot Nothing
     End Function
 
     Private Function OfficeInstallPath(ByVal nVersion As Common.Enumeration.MSOfficeVersion) As String
@@ -80,6 +82,7 @@ Public Class Funktionen
 
             ' in case it's empty, read the OfficeBin string
             If asmPath.Length = 0 Then asmPath = subKey.GetValue("OfficeBin", "")
+            subKey.Close()
         End If
 
         Return asmPath
@@ -296,6 +299,7 @@ Public Class Funktionen
                     aControl.Image = Nothing
             End Select
         End If
+        Return True
     End Function
     Public Function SetControltyp(ByVal aControltyp As Common.Enumeration.Controltyp,
                                   ByVal aControl As Control,

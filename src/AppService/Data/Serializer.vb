@@ -8,8 +8,10 @@ Namespace AppService.Data
 ''' </summary>
 Public Class Serializer
     Public Shared Sub Serialize(Of T)(ByVal compression As Boolean, ByVal path As String, ByVal instance As T)
+        Dim stream As Stream = Nothing
         Try
-            Dim stream As Stream = New FileStream(path, FileMode.OpenOrCreate)
+            ' Create cuts an existing longer file, so no old bytes stay behind the new data.
+            stream = New FileStream(path, FileMode.Create)
             Dim formatter As New BinaryFormatter()
             If compression Then
                 ' Closing this GZip wrapper flushes the compressed data and also closes the file
@@ -17,35 +19,38 @@ Public Class Serializer
                 stream = New System.IO.Compression.GZipStream(stream, System.IO.Compression.CompressionMode.Compress)
             End If
             formatter.Serialize(stream, instance)
-            stream.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.[Error])
+        Finally
+            If stream IsNot Nothing Then stream.Close()
         End Try
     End Sub
     Public Shared Sub Serialize(Of T)(ByVal path As String, ByVal instance As T)
         Serialize(Of T)(False, path, instance)
     End Sub
     ''' <summary>
-    ''' The compression flag must match the one used when writing. A missing file returns
-    ''' defaultInstance, but a failed read returns Nothing (or the type's default), not
-    ''' defaultInstance.
+    ''' The compression flag must match the one used when writing. A missing file and a failed
+    ''' read both return defaultInstance.
     ''' </summary>
     Public Shared Function DeSerialize(Of T)(ByVal compression As Boolean, ByVal path As String, ByVal defaultInstance As T) As T
         Dim result As T
+        Dim stream As Stream = Nothing
         Try
             If Not File.Exists(path) Then
                 result = defaultInstance
             Else
-                Dim stream As Stream = New FileStream(path, FileMode.OpenOrCreate)
+                stream = New FileStream(path, FileMode.OpenOrCreate)
                 Dim formatter As New BinaryFormatter()
                 If compression Then
                     stream = New System.IO.Compression.GZipStream(stream, System.IO.Compression.CompressionMode.Decompress)
                 End If
                 result = CType(formatter.Deserialize(stream), T)
-                stream.Close()
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.[Error])
+            result = defaultInstance
+        Finally
+            If stream IsNot Nothing Then stream.Close()
         End Try
         Return result
     End Function

@@ -152,9 +152,9 @@ Namespace AppService.JobService
                     ' The date is written in the current culture's format, so the text differs
                     ' between machines.
                     row.Item(3) = String.Format("{0}", File.GetLastWriteTime(kvp))
-                    ' Length times 0.001024, rounded to three decimals: a 10,000-byte file gives
-                    ' 10.24.
-                    row.Item(4) = String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(kvp).Length * 0.001024, 3))
+                    ' Length in kilobytes, rounded to three decimals: a 10,000-byte file gives
+                    ' 9.766.
+                    row.Item(4) = String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(kvp).Length / 1024, 3))
                     row.Item(5) = String.Format("{0}", 0D)
                     row.Item(6) = String.Format(" -")
 

@@ -82,66 +82,68 @@ Namespace AppService.Office
                 Next
             End If
 
-            'Set the WORD Application to False. do not show to an User. 
-            wordApp.Visible = False
+            Try
+                'Set the WORD Application to False. do not show to an User. 
+                wordApp.Visible = False
 
-            'Declare a Document Object variable. 
-            Dim doc As Document = wordApp.Documents.Open(Me.FullPathDocFileVorlage, , False)
+                'Declare a Document Object variable. 
+                Dim doc As Document = wordApp.Documents.Open(Me.FullPathDocFileVorlage, , False)
 
-            doc.Activate()
-            wordApp.Application.Visible = False
+                doc.Activate()
+                wordApp.Application.Visible = False
 
-            '=== Define Mail Merge object
-            Dim docMailMerge As MailMerge = wordApp.ActiveDocument.MailMerge
-            docMailMerge.OpenDataSource(FullPathDocFileReference, 0, False, False, True, False, "", "", False, "", "", , String.Format("SELECT * FROM `{0}$`", Replace(ReferenceTable, "`", "")), "", , 1)
-            docMailMerge.MainDocumentType = WdMailMergeMainDocType.wdFormLetters '= 0
-            docMailMerge.DataSource.FirstRecord = currRecord
-            docMailMerge.DataSource.ActiveRecord = currRecord
+                '=== Define Mail Merge object
+                Dim docMailMerge As MailMerge = wordApp.ActiveDocument.MailMerge
+                docMailMerge.OpenDataSource(FullPathDocFileReference, 0, False, False, True, False, "", "", False, "", "", , String.Format("SELECT * FROM `{0}$`", Replace(ReferenceTable, "`", "")), "", , 1)
+                docMailMerge.MainDocumentType = WdMailMergeMainDocType.wdFormLetters '= 0
+                docMailMerge.DataSource.FirstRecord = currRecord
+                docMailMerge.DataSource.ActiveRecord = currRecord
 
-            '== get record count
-            recordCount = docMailMerge.DataSource.RecordCount
+                '== get record count
+                recordCount = docMailMerge.DataSource.RecordCount
 
-            Do While currRecord < recordCount
-                Dim record As Integer = currRecord + 1
-                docMailMerge.DataSource.ActiveRecord = record
-                docMailMerge.SuppressBlankLines = True
+                Do While currRecord < recordCount
+                    Dim record As Integer = currRecord + 1
+                    docMailMerge.DataSource.ActiveRecord = record
+                    docMailMerge.SuppressBlankLines = True
 
-                '=== Just make a try
-                With docMailMerge.DataSource
-                    .FirstRecord = record
-                    .LastRecord = record
+                    '=== Just make a try
+                    With docMailMerge.DataSource
+                        .FirstRecord = record
+                        .LastRecord = record
 
-                    'Set the path where you want to save all the files individually. 
-                    singleSavePath = DestinationPathOfPdf & currRecord & ".pdf"
-                End With
+                        'Set the path where you want to save all the files individually. 
+                        singleSavePath = DestinationPathOfPdf & currRecord & ".pdf"
+                    End With
 
-                '=== Execute the merge
-                docMailMerge.Execute(False)
+                    '=== Execute the merge
+                    docMailMerge.Execute(False)
 
-                'Save all the files Individually at the destination from the mail merge. 
-                wordApp.ActiveDocument.SaveAs(singleSavePath, WdSaveFormat.wdFormatPDF)
+                    'Save all the files Individually at the destination from the mail merge. 
+                    wordApp.ActiveDocument.SaveAs(singleSavePath, WdSaveFormat.wdFormatPDF)
 
-                'Close the save Document. 
-                wordApp.ActiveDocument.Close(False)
+                    'Close the save Document. 
+                    wordApp.ActiveDocument.Close(False)
 
-                'Go to the next record number. 
-                If currRecord < recordCount Then
-                    docMailMerge.DataSource.ActiveRecord = currRecord
-                Else
-                    Exit Do
-                End If
+                    'Go to the next record number. 
+                    If currRecord < recordCount Then
+                        docMailMerge.DataSource.ActiveRecord = currRecord
+                    Else
+                        Exit Do
+                    End If
 
-                currRecord = currRecord + 1
+                    currRecord = currRecord + 1
 
-            Loop
+                Loop
 
-            docMailMerge = Nothing
+                docMailMerge = Nothing
 
-            ' Close the Original Document. 
-            wordApp.ActiveDocument.Close(quit)
-
-            ' Quit the WORD Aplication.  
-            wordApp.Application.Quit()
+                ' Close the Original Document. 
+                wordApp.ActiveDocument.Close(quit)
+            Finally
+                ' Quit the WORD Aplication, also when the merge above fails.
+                wordApp.Application.Quit()
+            End Try
 
             Return True
         End Function

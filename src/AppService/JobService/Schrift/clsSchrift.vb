@@ -32,7 +32,7 @@ Namespace AppService.JobService.Schrift
 
         ''' <summary>
         ''' Writes the PDF under a fresh name in an Invoices folder next to the executing assembly
-        ''' and returns that full path.
+        ''' and returns that full path, or an empty text when the file could not be written.
         ''' </summary>
         Public Function DownloadInvoice(ByVal pLogin As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal InvoiceGuid As Guid) As String
             Dim blnOK As Boolean = False
@@ -57,20 +57,26 @@ Namespace AppService.JobService.Schrift
                 ' Deletes only PDFs created at least 24 hours ago; a file created 23 hours ago
                 ' stays.
                 If ts.Days >= 1 Then
-                    File.Delete(oldFile.FullName)
+                    ' A copy still open in a viewer stays until a later download.
+                    Try
+                        File.Delete(oldFile.FullName)
+                    Catch exception As IOException
+                    End Try
                 End If
             Next
             ' Schreiben der Rechnung
             Try
                 ' Append on a name that does not yet exist creates the file.
-                Dim stream As New FileStream(writeFullname, FileMode.Append)
-                'Writing Infos
-                stream.Write(clsInvoice, 0, clsInvoice.Length)
-                stream.Close()
+                Using stream As New FileStream(writeFullname, FileMode.Append)
+                    'Writing Infos
+                    stream.Write(clsInvoice, 0, clsInvoice.Length)
+                End Using
                 blnOK = True
             Catch exception As IOException
                 MsgBox(exception.ToString)
                 blnOK = False
+                ' No path is handed on for a missing or partial file.
+                writeFullname = String.Empty
             End Try
             Return writeFullname
         End Function
@@ -166,6 +172,7 @@ Namespace AppService.JobService.Schrift
 
 
             Dim xmlBase As XmlElement = clsISchrift.SetZahlungseingang(aLogin, aBankId, aKontoauszugsnr, aSchriftId, aPartnerId, aZahlungsbetrag, aZahlungseingangsdatum)
+            Return xmlBase IsNot Nothing
 
         End Function
 

@@ -35,7 +35,8 @@ Namespace AppService.JobService.UpdateTool
         Public Function DoUpdateJob() As Boolean
             Dim isUpdated As Boolean = False
             Dim currServerAppVersion As String = GetCurrentApplicationVersion()
-            If currServerAppVersion.Equals(clsf.GetApplictionInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)) = False Then
+            ' No version from the server offers no update.
+            If currServerAppVersion.Length > 0 AndAlso currServerAppVersion.Equals(clsf.GetApplictionInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)) = False Then
                 Dim userIntention As DialogResult = MessageBox.Show(String.Format(My.Resources.Messages.DownloadCenter_MsgText, Environment.NewLine, currServerAppVersion), _
                     String.Format(My.Resources.Messages.DownloadCenter_MsgTitle), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If userIntention = Windows.Forms.DialogResult.Yes Then
@@ -100,12 +101,14 @@ Namespace AppService.JobService.UpdateTool
             End If
 
             Try
-                Dim newApp As New FileStream(execFilePath, FileMode.Append)
-                newApp.Write(newAppByte, 0, newAppByte.Length)
-                newApp.Close()
+                Using newApp As New FileStream(execFilePath, FileMode.Append)
+                    newApp.Write(newAppByte, 0, newAppByte.Length)
+                End Using
 
                 isUpdated = True
             Catch ioex As IOException
+                ' The partial new file goes, so the old program can take its name back.
+                File.Delete(execFilePath)
                 Dim oldFileInfo As FileInfo = New FileInfo(tmpFullName)
                 oldFileInfo.MoveTo(execFilePath)
                 MsgBox(ioex.ToString)
