@@ -166,19 +166,16 @@ Public Class frmAuftragsHistorie
                     Case 1
                         strGuthabentyp = My.Resources.Forms.Text_Guthabentyp_Aufstockung
 
-                        ' Top-ups drop the last 8 characters of the date text, which cuts a
-                        ' trailing time such as 00:00:00 in cultures whose default format ends
-                        ' with it. Usage rows keep the full date and time.
-                        strDatum = dDatum.ToString.Substring(0, dDatum.ToString.Length - 8)
+                        ' Top-ups show the date alone. Usage rows keep the full date and time.
+                        strDatum = dDatum.ToShortDateString
 
                     Case 2
                         strGuthabentyp = My.Resources.Forms.Text_Guthabentyp_Verbrauch
                         strDatum = dDatum.ToString
                 End Select
 
-                ' The fields are joined with ";" and split again, so none of them may contain a
-                ' semicolon without shifting the later columns.
-                Dim oMySubItems = Split(String.Format("{0};{1};{2};{3};{4};{5}", strDatum, strGuthabentyp, strKostenstelleBez, String.Format(My.Resources.Forms.Text_Euroformat, dBetragNetto.ToString("N2")), String.Format(My.Resources.Forms.Text_Euroformat, dBetragMwst.ToString("N2")), String.Format(My.Resources.Forms.Text_Euroformat, dBetragBrutto.ToString("N2"))), ";")
+                ' One element per column, so a semicolon in a field stays in its column.
+                Dim oMySubItems() As String = {strDatum, strGuthabentyp, strKostenstelleBez, String.Format(My.Resources.Forms.Text_Euroformat, dBetragNetto.ToString("N2")), String.Format(My.Resources.Forms.Text_Euroformat, dBetragMwst.ToString("N2")), String.Format(My.Resources.Forms.Text_Euroformat, dBetragBrutto.ToString("N2"))}
 
                 ' The checkboxes only filter the already loaded data. A row is shown only for type
                 ' 1 with the top-up box checked or type 2 with the usage box checked.
@@ -243,6 +240,7 @@ Public Class frmAuftragsHistorie
 
         frmExport = New frmExport(pLogin, GetDatatableOfXml(), AliasSpalten, SpaltenFormatierung, Exporttyp.Excel)
         frmExport.ShowDialog()
+        frmExport.Dispose()
 
     End Sub
 

@@ -176,8 +176,8 @@ Public Class frmExport
         If Not clsf.CheckProcessIsRun(ClientTerminal.Common.Enumeration.ProcessName.excel) Then
 
             ' mExportList is set only by the second constructor. With the first constructor it
-            ' stays Nothing here and in ExportToXml.
-            If mExportList.Rows.Count <= 0 Then
+            ' stays Nothing, which counts as no job here and in ExportToXml.
+            If mExportList Is Nothing OrElse mExportList.Rows.Count <= 0 Then
                 'kein einziger job at all > text anpassen
                 MessageBox.Show(
                     String.Format("{1}{0}{2}{0}{3}", Environment.NewLine,
@@ -216,6 +216,10 @@ Public Class frmExport
 
         Dim ret As Boolean = False
         Dim dst As New DataTable
+
+        If mExportList Is Nothing Then
+            Return ret
+        End If
 
         ' Copied columns keep only their names and get the DataTable default type String. Adding
         ' two columns with the same name would throw.

@@ -35,6 +35,9 @@ Public Class frmOrder
 
    Public Sub New(ByVal clsL As Schnittstelle.WebService.AppService.Login.clsLogin)
       pLogin = clsL
+      ' Field initializers run before this body, so the services get the caller's login here.
+      clsPartner = New AppService.JobService.Partner.clsPartner(pLogin)
+      clsSchrift = New AppService.JobService.Schrift.clsSchrift(pLogin)
       ' Dieser Aufruf ist für den Designer erforderlich.
       InitializeComponent()
 
@@ -188,9 +191,9 @@ Public Class frmOrder
 
       Dim valueConverted As Double
 
-      ' Parses with German notation and NumberStyles.Any, so "1.234,50" gives 1234.5 and group
-      ' separators are accepted.
-      valueConverted = Double.Parse(CStr(mDgvBudget(e.ColumnIndex, e.RowIndex).EditedFormattedValue), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CreateSpecificCulture("de-DE"))
+      ' Parses with the current culture, as the validation did, and NumberStyles.Any, so under
+      ' de-DE "1.234,50" gives 1234.5 and group separators are accepted.
+      valueConverted = Double.Parse(CStr(mDgvBudget(e.ColumnIndex, e.RowIndex).EditedFormattedValue), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CurrentCulture)
 
       ' Set Formated
       CellFormatting(valueConverted, e.ColumnIndex, e.RowIndex)
@@ -351,8 +354,8 @@ Public Class frmOrder
       For i As Integer = 0 To mDgvBudget.RowCount - 1
          ' Foreach Columns
          For iColumn As Integer = 2 To mDgvBudget.ColumnCount - 1
-            ' Convert to Double
-            Dim dowget As Double = Double.Parse(CStr(mDgvBudget(iColumn, i).Value), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CreateSpecificCulture("de-DE"))
+            ' Convert to Double, in the current culture the values were written in
+            Dim dowget As Double = Double.Parse(CStr(mDgvBudget(iColumn, i).Value), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CurrentCulture)
             ' Set Formated
             CellFormatting(dowget, iColumn, i)
 

@@ -9,6 +9,10 @@ Public Class frmPartner
 
     Public Sub New(ByVal clsL As ClientTerminal.Schnittstelle.WebService.AppService.Login.clsLogin)
         pLogin = clsL
+        ' Field initializers run before this body, so the services get the caller's login here.
+        mPartner = New ClientTerminal.AppService.JobService.Partner.clsPartner(pLogin)
+        clsCompany = New ClientTerminal.AppService.JobService.Company.clsCompany(pLogin)
+        clsSchrift = New ClientTerminal.AppService.JobService.Schrift.clsSchrift(pLogin)
 
         ' This call is required by the designer.
         InitializeComponent()
@@ -102,9 +106,8 @@ Public Class frmPartner
 
         With mLvPartner
             For Each dRow As DataRow In dt.Rows
-                ' Values are joined and split again on ";", so a value containing ";" spreads over
-                ' several columns. The trailing ";" adds an empty element after the nine columns.
-                Dim data() As String = Split(dRow.Item("Partnernummer").ToString() & ";" & dRow.Item(("Kontakt")).ToString() & ";" & dRow.Item("Strasse").ToString() & ";" & dRow.Item("Hausnr") & ";" & dRow.Item("Plz") & ";" & dRow.Item("Ort").ToString() & ";" & dRow.Item("Telefon").ToString() & ";" & dRow.Item("Fax").ToString() & ";" & dRow.Item("Email").ToString() & ";", ";")
+                ' One element per column, so a value containing ";" stays in its own column.
+                Dim data() As String = {dRow.Item("Partnernummer").ToString(), dRow.Item(("Kontakt")).ToString(), dRow.Item("Strasse").ToString(), dRow.Item("Hausnr").ToString(), dRow.Item("Plz").ToString(), dRow.Item("Ort").ToString(), dRow.Item("Telefon").ToString(), dRow.Item("Fax").ToString(), dRow.Item("Email").ToString()}
                 Dim itmX As ListViewItem = New ListViewItem(data)
                 .Items.Add(itmX)
             Next
@@ -165,7 +168,7 @@ Public Class frmPartner
             End If
 
             If mTxtZahlungseingang.Text Is Nothing OrElse Not IsNumeric(mTxtZahlungseingang.Text) Then
-                mTxtZahlungseingang.Text = CStr(1)
+                bCheck = False
             End If
 
             If Not IsDate(mDtpZahlungseingang.Value) Then

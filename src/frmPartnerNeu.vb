@@ -32,6 +32,10 @@ Public Class frmPartnerNeu
     , Optional ByVal aPartnerId As Integer = -1)
 
         pLogin = clsL
+        ' Field initializers run before this body, so the services get the caller's login here.
+        mPartner = New Partner.clsPartner(pLogin)
+        clsCompany = New Company.clsCompany(pLogin)
+        clsSchrift = New Schrift.clsSchrift(pLogin)
         mPartnerId = aPartnerId
 
         ' Initialisieren der Komponente
@@ -135,6 +139,12 @@ Public Class frmPartnerNeu
         mTxtBankBlz.Text = String.Empty
         mTxtBankKontonummer.Text = String.Empty
         mTxtBankkontoinhaber.Text = String.Empty
+
+        ' The payment fields start at 0, since saving reads them as numbers.
+        mTxtZahlungsziel.Text = "0"
+        mTxtKreditlimit.Text = "0"
+        mTxtSkonto.Text = "0"
+        mTxtSkontotage.Text = "0"
 
         mTxtLoginUsername.Text = String.Empty
         mTxtLoginPassword.Text = String.Empty
@@ -259,8 +269,8 @@ Public Class frmPartnerNeu
         clsC.BankKontoinhaber = mTxtBankkontoinhaber.Text
 
         ' CInt and CDbl throw InvalidCastException on empty or non-numeric text. The exception
-        ' leaves this method before SetCustomerByCustomerId runs, and no result message is shown.
-        ' Parsing uses the current culture.
+        ' leaves this method before SetCustomerByCustomerId runs, and the caller reports the save
+        ' as failed. Parsing uses the current culture.
         clsC.RechnungsversandId = CInt(mCbRechnungsversand.SelectedValue)
         clsC.Zahlungsziel = CDbl(mTxtZahlungsziel.Text)
         clsC.Kreditlimit = CDbl(mTxtKreditlimit.Text)
@@ -294,7 +304,13 @@ Public Class frmPartnerNeu
 
     Private Sub mBtnSaveAndClose_Click(sender As Object, e As EventArgs) Handles mBtnSaveAndClose.Click
 
-        Dim success As Boolean = SavePartner()
+        Dim success As Boolean
+        Try
+            success = SavePartner()
+        Catch ex As InvalidCastException
+            ' A payment field left empty or not numeric counts as a failed save.
+            success = False
+        End Try
         ' The dialog closes only after a successful save. On failure it stays open with the
         ' entered values so the user can retry.
         If success = True Then

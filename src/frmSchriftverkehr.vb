@@ -22,6 +22,8 @@ Public Class frmSchriftverkehr
     Public Sub New(ByVal clsL As ClientTerminal.Schnittstelle.WebService.AppService.Login.clsLogin)
 
         pLogin = clsL
+        ' Field initializers run before this body, so the services get the caller's login here.
+        clsPartner = New ClientTerminal.AppService.JobService.Partner.clsPartner(pLogin)
 
         ' Dieser Aufruf ist für den Windows Form-Designer erforderlich.
         InitializeComponent()

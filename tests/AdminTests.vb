@@ -19,7 +19,7 @@ Public Class AdminTests
 
     ''' <summary>
     ''' Legt wie der Admin in frmPartnerNeu einen Partner an (Rechnung per Post, Zahlungsziel
-    ''' aZahlungsziel Tage) und gibt dessen Anmeldung zurück.
+    ''' aZahlungsziel Tage, Kreditlimit und Skonto wie vorgegeben) und gibt dessen Anmeldung zurück.
     ''' </summary>
     Friend Shared Function NeuerPartner(ByVal aZahlungsziel As String, Optional ByRef aTexte As List(Of String) = Nothing, Optional ByRef aKontakt As String = Nothing) As clsLogin
         Dim lName As String = "t" & Guid.NewGuid().ToString("N").Substring(0, 8)
@@ -32,9 +32,6 @@ Public Class AdminTests
             lForm.mTxtAdressline3.Text = "20095 Hamburg"
             lForm.mCbRechnungsversand.SelectedValue = "2"
             lForm.mTxtZahlungsziel.Text = aZahlungsziel
-            lForm.mTxtKreditlimit.Text = "0"
-            lForm.mTxtSkonto.Text = "0"
-            lForm.mTxtSkontotage.Text = "0"
             lForm.mTxtLoginUsername.Text = lName
             lForm.mTxtLoginPassword.Text = lName & "pw"
             aTexte = Testumgebung.MitDialogen(Sub() lForm.mBtnSaveAndClose.PerformClick())
@@ -135,11 +132,17 @@ Public Class AdminTests
         Assert.True(CInt(lSchrift.Select("sid = '" & lBestellung & "'").Single()("IsPaid")) > 0)
     End Sub
 
-    ''' <summary>Ohne gewählte Bestellung bleibt die Prüfung stehen: nichts wird verbucht, die Liste nicht neu geladen.</summary>
+    ''' <summary>Ohne Betrag oder ohne gewählte Bestellung bleibt die Prüfung stehen: nichts wird verbucht, die Liste nicht neu geladen.</summary>
     <Fact>
-    Public Sub Zahlungseingang_ohne_Bestellung_speichert_nichts()
+    Public Sub Zahlungseingang_ohne_Bestellung_oder_Betrag_speichert_nichts()
         Using lForm As frmPartner = Zahlungsformular()
             Assert.True(CBool(Testumgebung.Aufrufen(lForm, "CheckData")))
+            For Each lBetrag In {"", "abc"}
+                lForm.mTxtZahlungseingang.Text = lBetrag
+                Assert.False(CBool(Testumgebung.Aufrufen(lForm, "CheckData")))
+                Assert.Equal(lBetrag, lForm.mTxtZahlungseingang.Text)
+            Next
+            lForm.mTxtZahlungseingang.Text = "29,75"
             lForm.mCbOrder.SelectedIndex = -1
             Dim lListe As Object = lForm.mCbOrder.DataSource
             Assert.False(CBool(Testumgebung.Aufrufen(lForm, "CheckData")))

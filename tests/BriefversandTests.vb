@@ -218,6 +218,15 @@ Public Class BriefversandTests
             Assert.Equal("3 Seiten", lZeile.Attribute("PdfPageCounter").Value)
             Assert.Equal(lGroesse, lZeile.Attribute("PdfSize").Value)
         End Using
+
+        Using lLeer As New frmExport(Testumgebung.Anmelden())
+            lLeer.Show()
+            lLeer.mcbExportFormat.SelectedValue = CInt(ClientTerminal.Common.Enumeration.Exporttyp.Excel)
+            Assert.Equal({String.Format("{1}{0}{2}{0}{3}", Environment.NewLine, ClientTerminal.My.Resources.Messages.NoJobsExists_MsgText, ClientTerminal.My.Resources.Messages.JobsHinzufuegen_MsgText, ClientTerminal.My.Resources.Messages.JobErneutStarten_MsgText)},
+                         Testumgebung.MitDialogen(Sub() lLeer.mBtnExportieren.PerformClick()))
+            lLeer.mcbExportFormat.SelectedValue = CInt(ClientTerminal.Common.Enumeration.Exporttyp.XML)
+            Assert.Empty(Testumgebung.MitDialogen(Sub() lLeer.mBtnExportieren.PerformClick()))
+        End Using
     End Sub
 
     ''' <summary>

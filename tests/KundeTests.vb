@@ -221,6 +221,24 @@ Public Class KundeTests
         End Using
     End Sub
 
+    ''' <summary>Unter en-US liest das Raster das Guthaben (mit Cent) in dieser Kultur: es wird nicht hundertfach größer.</summary>
+    <Fact>
+    Public Sub Guthaben_gilt_in_der_Kultur_des_Rechners()
+        Dim lLogin As clsLogin = Testumgebung.Anmelden()
+        If Math.Round(Briefguthaben(lLogin) Mod 1, 2) = 0 Then Aufstocken(lLogin, 1)
+        Dim lKultur As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Using lForm As New frmOrder(lLogin)
+                lForm.Show()
+                Pumpen()
+                Assert.Equal(Briefguthaben(lLogin).ToString("N2"), lForm.mDgvBudget(2, 0).Value)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = lKultur
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Aufstockung_von_null_bestellt_nichts()
         Dim lLogin As clsLogin = Testumgebung.Anmelden()
