@@ -118,16 +118,16 @@ Public Class frmBriefversand
 
             If clsBrief.BriefOrder IsNot Nothing AndAlso clsBrief.BriefOrder.Count > 0 Then
                 For Each bItem As Briefversand In clsBrief.BriefOrder
-                    ' Fields are joined with ";" and split again, so a ";" inside a file name or
-                    ' message shifts the columns after it. Size is rounded to three decimals.
-                    ' Example: 12.34567 gives "12.346 KB".
-                    Dim aItemString() As String = Split(bItem.FullFile & ";" & _
-                                                        bItem.Pdf & ";" & _
-                                                        bItem.PdfPageCounter & ";" & _
-                                                        bItem.PdfCreated & ";" & _
-                                                        Math.Round(Convert.ToDouble(bItem.PdfSize) * 1, 3) & " KB;" & _
-                                                        String.Format(My.Resources.Forms.Text_Euroformat, bItem.Sendekosten * 0.01) & ";" & _
-                                                        bItem.Message & ";", ";")
+                    ' One element per column, so a ";" inside a file name or message stays in
+                    ' its column. Size is rounded to three decimals. Example: 12.34567 gives
+                    ' "12.346 KB".
+                    Dim aItemString() As String = {bItem.FullFile, _
+                                                        bItem.Pdf, _
+                                                        bItem.PdfPageCounter, _
+                                                        bItem.PdfCreated, _
+                                                        Math.Round(Convert.ToDouble(bItem.PdfSize) * 1, 3) & " KB", _
+                                                        String.Format(My.Resources.Forms.Text_Euroformat, bItem.Sendekosten * 0.01), _
+                                                        bItem.Message}
 
                     Dim aItem As New ListViewItem(aItemString)
                     aItem.ToolTipText = bItem.Pdf
@@ -400,6 +400,7 @@ Public Class frmBriefversand
                         ' that ends the whole run in the Catch below.
                         Dim fileData(0 To fileSize - 1) As Byte
                         file.Read(fileData, 0, Convert.ToInt32(file.Length))
+                        file.Close()
 
                         ' Percent of the whole order, in the 0-100 range set in PrepareGui.
                         ' Example: the 2nd of 3 files gives Round(66.67) = 67.

@@ -134,10 +134,11 @@ Public Class frmBriefversandSerial
         '--- gegebenenfalls: Office-Version feststellen
         Dim currentOffice As Common.Enumeration.MSOfficeVersion = clsf.GetInstallOfficeVersion
 
-        ' Only the versions listed here up to Office2007 disable the job. Every other value of
-        ' the enumeration counts as a usable Word.
+        ' Undefined and the versions listed here up to Office2007 disable the job. Every other
+        ' value of the enumeration counts as a usable Word.
         Select Case currentOffice
-            Case Common.Enumeration.MSOfficeVersion.Office95, _
+            Case Common.Enumeration.MSOfficeVersion.Undefined, _
+                 Common.Enumeration.MSOfficeVersion.Office95, _
                  Common.Enumeration.MSOfficeVersion.Office97, _
                  Common.Enumeration.MSOfficeVersion.Office2000, _
                  Common.Enumeration.MSOfficeVersion.Office2003, _
@@ -229,45 +230,54 @@ Public Class frmBriefversandSerial
     Private Sub BackgroundProcessSerienPdf()
         JobIsRunning = True
 
-        '----------------------------------------------------------------------
-        Dim db As AppService.JobService.Briefversand.clsBriefversand
-        Dim job As New AppService.Office.clsWordSerienbrief(mWordVorlageFullPath, mExcelReference, mExcelTable)
+        Try
+            '----------------------------------------------------------------------
+            Dim db As AppService.JobService.Briefversand.clsBriefversand
+            Dim job As New AppService.Office.clsWordSerienbrief(mWordVorlageFullPath, mExcelReference, mExcelTable)
 
-        Dim jobOk As Boolean = job.JobCreateDoc2Pdf
+            Dim jobOk As Boolean = job.JobCreateDoc2Pdf
+            ' A failed job adds nothing and leaves the dialog open.
+            If Not jobOk Then Return
 
-        '--- Auftragsliste nun einfüllen
-        Dim pdfOrdnerSource() As String = IO.Directory.GetFiles(job.DestinationPathOfPdf)
-        Dim listOfDocumente As New List(Of AppService.Data.Briefversand)
-        Dim guiString As String = String.Empty
-        Dim indexOfDocumente As Integer = 0
+            '--- Auftragsliste nun einfüllen
+            Dim pdfOrdnerSource() As String = IO.Directory.GetFiles(job.DestinationPathOfPdf)
+            Dim listOfDocumente As New List(Of AppService.Data.Briefversand)
+            Dim guiString As String = String.Empty
+            Dim indexOfDocumente As Integer = 0
 
-        For indexOfDocumente = 0 To pdfOrdnerSource.Length - 1
-            '--- alle vorhandenen Dateien
-            Dim brief As New AppService.Data.Briefversand
+            For indexOfDocumente = 0 To pdfOrdnerSource.Length - 1
+                '--- alle vorhandenen Dateien
+                Dim brief As New AppService.Data.Briefversand
 
-            brief.FullFile = pdfOrdnerSource(indexOfDocumente)
+                brief.FullFile = pdfOrdnerSource(indexOfDocumente)
 
-            listOfDocumente.Add(brief)
-        Next
+                listOfDocumente.Add(brief)
+            Next
 
-        '--- Datei-Liste auch eintragen
-        db = New AppService.JobService.Briefversand.clsBriefversand
-        ' The previous list goes in together with the new files. The list returned here replaces
-        ' mBriefe.AllSerienbriefe completely.
-        Dim serienbriefListe As List(Of AppService.Data.Briefversand) = db.FillDokumente(listOfDocumente, mFilesInListBefore)
-        db = Nothing
+            '--- Datei-Liste auch eintragen
+            db = New AppService.JobService.Briefversand.clsBriefversand
+            ' The previous list goes in together with the new files. The list returned here replaces
+            ' mBriefe.AllSerienbriefe completely.
+            Dim serienbriefListe As List(Of AppService.Data.Briefversand) = db.FillDokumente(listOfDocumente, mFilesInListBefore)
+            db = Nothing
 
-        '--- rückwärts setzen ... die Datei Liste mit den Serienbriefen
-        mBriefe.AllSerienbriefe = serienbriefListe
+            '--- rückwärts setzen ... die Datei Liste mit den Serienbriefen
+            If mBriefe IsNot Nothing Then mBriefe.AllSerienbriefe = serienbriefListe
 
-        MessageBox.Show("Ok, der Serienbrief ist in einzelner Ausfertigung der Auftragsliste hinzugefügt.", _
-                        "Serienbriefe vorbereitet", _
-                        MessageBoxButtons.OK, _
-                        MessageBoxIcon.Information)
-
-        ' JobIsRunning has to be cleared before Me.Close, or FormClosing would cancel this close
-        ' and show the still-running message.
-        JobIsRunning = False
+            MessageBox.Show("Ok, der Serienbrief ist in einzelner Ausfertigung der Auftragsliste hinzugefügt.", _
+                            "Serienbriefe vorbereitet", _
+                            MessageBoxButtons.OK, _
+                            MessageBoxIcon.Information)
+        Catch ex As Exception
+            ' A failed Office job (a missing template, an unknown table) is reported, and the
+            ' dialog stays open for another try.
+            MessageBox.Show(ex.Message, My.Resources.Forms.frmPrepareSerialPrint_Titel, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        Finally
+            ' JobIsRunning has to be cleared before Me.Close, or FormClosing would cancel this close
+            ' and show the still-running message; also when the job fails.
+            JobIsRunning = False
+        End Try
         Me.Close()
 
     End Sub

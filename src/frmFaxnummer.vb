@@ -23,6 +23,8 @@ Public Class frmFaxnummer
 
     Public Sub New(ByVal clsL As clsLogin, ByVal aFax As FaxEmpfaenger)
         pLogin = clsL
+        ' Field initializers run before this body, so the services get the caller's login here.
+        clsSms = New clsSMS(pLogin)
         mFax = aFax
         InitializeComponent()
     End Sub

@@ -112,17 +112,16 @@ Public Class frmFaxversand
 
             If Not IsNothing(clsFax.FaxOrder) AndAlso clsFax.FaxOrder.Count > 0 Then
                 For Each tFax As Faxversand In clsFax.FaxOrder
-                    ' Fields are joined with ';' and split again into columns. A path, number or
-                    ' message that contains ';' therefore moves the later values into the wrong
-                    ' columns.
-                    Dim lItem() As String = Split(tFax.FullFile + ";" _
-                                                + tFax.Pdf + ";" _
-                                                + tFax.Faxnummer + ";" _
-                                                + CStr(tFax.PdfPageCounter) + ";" _
-                                                + CStr(tFax.PdfCreated) + ";" _
-                                                + CStr(Math.Round(Convert.ToDouble(tFax.PdfSize) * 1.0, 3)) + " KB;" _
-                                                + String.Format(My.Resources.Forms.Text_Euroformat, tFax.Sendekosten * 0.01) + ";" _
-                                                + tFax.Message + ";", ";")
+                    ' One element per column, so a path, number or message that contains ';'
+                    ' stays in its own column.
+                    Dim lItem() As String = {tFax.FullFile _
+                                                , tFax.Pdf _
+                                                , tFax.Faxnummer _
+                                                , CStr(tFax.PdfPageCounter) _
+                                                , CStr(tFax.PdfCreated) _
+                                                , CStr(Math.Round(Convert.ToDouble(tFax.PdfSize) * 1.0, 3)) + " KB" _
+                                                , String.Format(My.Resources.Forms.Text_Euroformat, tFax.Sendekosten * 0.01) _
+                                                , tFax.Message}
                     Dim ItemAddress As New ListViewItem(lItem)
                     ItemAddress.ToolTipText = tFax.Pdf
                     .Items.Add(ItemAddress)
@@ -300,7 +299,7 @@ Public Class frmFaxversand
             Dim tFaxnummer As String = CStr(mListFiles.SelectedItems(0).Tag)
             Dim tFaxEmpfaenger As New FaxEmpfaenger(tFaxnummer)
             Dim tFaxEmpfaengerReturn As String = GetFaxnummer(tFaxnummer)
-            If Not IsNothing(tFaxEmpfaenger) AndAlso Not IsNothing(tFaxEmpfaenger.FaxnummerEmpfaenger) AndAlso tFaxEmpfaenger.FaxnummerEmpfaenger.Length > 0 Then
+            If Not IsNothing(tFaxEmpfaengerReturn) AndAlso tFaxEmpfaengerReturn.Length > 0 Then
                 Dim n As Integer = 0
                 Dim tFaxpool As New List(Of Faxversand)
                 For Each tPdip As Faxversand In clsFax.FaxOrder
@@ -500,6 +499,7 @@ Public Class frmFaxversand
                     Dim Success As Integer
 
                     fs.Read(m_bytes, 0, Convert.ToInt32(fs.Length))
+                    fs.Close()
                     ' Worked example: the second of three files gives 2 / 3 * 100 = 66.67, which
                     ' rounds to 67.
                     mProgressBar.Value = IIf(lCounter > 0, Math.Round((lCounter / clsFax.FaxOrder.Count) * 100, 0), 0)
@@ -536,6 +536,7 @@ Public Class frmFaxversand
                             If clsFax.Printout Then
                                 mPrintFile = tfullfilename
                                 Dim mPrintoutThread As New Thread(AddressOf PrintoutOnLocalPrinter)
+                                mPrintoutThread.Start()
                             End If
                         Case Else
                             mListFiles.Items.Item(lCounter - 1).ForeColor = Color.DarkRed
@@ -611,7 +612,7 @@ Public Class frmFaxversand
         Select Case IsActivate
             Case cIsInactive
                 Cursor.Current = Cursors.WaitCursor
-                mListFiles.Enabled = True
+                mListFiles.Enabled = False
             Case cIsActive
                 Cursor.Current = Cursors.Default
                 mListFiles.Enabled = True

@@ -20,6 +20,8 @@ Public Class frmSms
 #Region "Instanz - Handling"
     Sub New(ByVal clsL As Schnittstelle.WebService.AppService.Login.clsLogin)
         pLogin = clsL
+        ' Field initializers run before this body, so the services get the caller's login here.
+        clsSms = New AppService.JobService.Sms.clsSMS(pLogin)
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
     End Sub
@@ -39,6 +41,7 @@ Public Class frmSms
                 Call StartHelper()
             Case Keys.Delete
                 Call DeleteItems()
+                Call ActivateButton()
         End Select
     End Sub
 
@@ -54,7 +57,7 @@ Public Class frmSms
     ''' <summary>
     ''' ActivateButton runs in here while mCurrentBudget is still 0 and before the sender list is
     ''' loaded. SetCurrentBudget does not call it again, so the Send button is next re-evaluated on
-    ''' a text change, add, edit, remove or open.
+    ''' a text change, add, edit, remove, open or send.
     ''' </summary>
     Private Sub PrepareGui()
         Me.Icon = My.Resources.Images.PrinorioIcon
@@ -699,10 +702,11 @@ Public Class frmSms
         Next
 
         ' The list is rebuilt first to show per-recipient cost and status, then the balance is
-        ' read again. ActivateButton is not re-run here.
+        ' read again and the Send button checked against it.
         Call SetAndFillDataGridHeadline()
         'Re-Call for GuthabenUpdate *g*
         Call SetCurrentBudget()
+        Call ActivateButton()
     End Sub
 
 End Class

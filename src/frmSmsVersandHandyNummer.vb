@@ -25,6 +25,8 @@ Public Class frmSmsVersandHandyNummer
     Public Sub New(ByVal clsL As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal aHandynr As AppService.Forms.SmsVersand.Transporter.HandyEmpfaenger)
 
         pLogin = clsL
+        ' Field initializers run before this body, so the services get the caller's login here.
+        clsSms = New AppService.JobService.Sms.clsSMS(pLogin)
 
         ' The caller's instance is kept by reference, not copied, so SetHandynummer changes the
         ' caller's object. It must not be Nothing, because PrepareGui reads Recipients on load.

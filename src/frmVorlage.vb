@@ -22,6 +22,8 @@ Public Class frmVorlage
 	Public Sub New(ByVal clsL As clsLogin)
 		MyBase.New()
 		pLogin = clsL
+		' Field initializers run before this body, so the services get the caller's login here.
+		clsSms = New clsSMS(pLogin)
 		'InitializeComponent wird für Windows Form-Designer benötigt.
 		InitializeComponent()
 	End Sub

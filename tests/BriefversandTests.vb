@@ -256,6 +256,34 @@ Public Class BriefversandTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Scheitert der Word-Auftrag (unbekannte Tabelle), wird das gemeldet, und die Vorbereitung lässt
+    ''' sich danach schließen;
+    ''' mit der Liste der vorigen Briefe geöffnet, hängt sie die neuen an diese Liste an.
+    ''' </summary>
+    <Fact>
+    Public Sub Serienbrief_Vorbereitung_nach_Fehler_und_mit_voriger_Liste()
+        Dim lDateien() As String = Testumgebung.Serienbriefdateien(mOrdner, "Brief an ", {"Meier", "Schulze"})
+        Dim lVorher As New List(Of ClientTerminal.AppService.Data.Briefversand)
+        For Each lTabelle In {"Falsch", "Adressen"}
+            Using lSerie As New frmBriefversandSerial(Testumgebung.Anmelden(), lVorher)
+                lSerie.Show()
+                lSerie.mTxtWordvorlage.Text = lDateien(0)
+                lSerie.mTxtReference.Text = lDateien(1)
+                lSerie.mTxtReferenceTable.Text = lTabelle
+                If lTabelle = "Falsch" Then
+                    Assert.Contains("'Falsch'", Testumgebung.MitDialogen(Sub() lSerie.mCmbPreparePdf.PerformClick(), DialogResult.Yes)(1))
+                    Assert.True(lSerie.Visible)
+                    Assert.Empty(Testumgebung.MitDialogen(Sub() lSerie.mCmbAbbrechen.PerformClick()))
+                Else
+                    Testumgebung.MitDialogen(Sub() lSerie.mCmbPreparePdf.PerformClick(), DialogResult.Yes)
+                End If
+                Assert.False(lSerie.Visible)
+            End Using
+        Next
+        Assert.Equal({"0.pdf", "1.pdf"}, lVorher.Select(Function(b) b.Pdf).OrderBy(Function(s) s).ToArray())
+    End Sub
+
 #End Region
 
 #Region "Senden und Schließen"
@@ -291,6 +319,8 @@ Public Class BriefversandTests
 
                 lForm.Width += 20
                 Assert.Equal(lSpalte5, Testumgebung.Spalte(lForm.mListFiles, 5))
+                Using New FileStream(lPdfs(0), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                End Using
 
                 Assert.True(Warte(Function() File.Exists(lProtokoll) AndAlso File.ReadAllLines(lProtokoll).Length >= 3))
                 Assert.Equal(lPdfs.OrderBy(Function(p) p), File.ReadAllLines(lProtokoll).Select(Function(z) z.Substring(z.IndexOf("gedruckt: ") + 10)).OrderBy(Function(p) p))

@@ -115,6 +115,17 @@ Public Class Testumgebung
     ''' Vorlage "aText «Name»" und einer Tabelle der Spalte Name mit den Zeilen aNamen, beide in aOrdner.
     ''' </summary>
     Public Shared Sub MitSerienbrief(ByVal aOrdner As String, ByVal aText As String, ByVal aNamen() As String, ByVal aAktion As Action)
+        Dim lDateien() As String = Serienbriefdateien(aOrdner, aText, aNamen)
+        MitFormular(Of frmBriefversandSerial)(Sub(aSerie)
+                                                  aSerie.mTxtWordvorlage.Text = lDateien(0)
+                                                  aSerie.mTxtReference.Text = lDateien(1)
+                                                  aSerie.mTxtReferenceTable.Text = "Adressen"
+                                                  aSerie.mCmbPreparePdf.PerformClick()
+                                              End Sub, aAktion)
+    End Sub
+
+    ''' <summary>Die Vorlage "aText «Name»" und die Tabelle "Adressen" der Spalte Name mit den Zeilen aNamen, beide in aOrdner.</summary>
+    Public Shared Function Serienbriefdateien(ByVal aOrdner As String, ByVal aText As String, ByVal aNamen() As String) As String()
         Dim lVorlage As String = Path.Combine(aOrdner, "vorlage.docx")
         Dim lTabelle As String = Path.Combine(aOrdner, "adressen.xlsx")
         Zip(lVorlage, "word/document.xml", "<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t xml:space=""preserve"">" & aText & "</w:t></w:r><w:fldSimple w:instr="" MERGEFIELD Name ""><w:r><w:t>Name</w:t></w:r></w:fldSimple></w:p></w:body></w:document>")
@@ -122,13 +133,8 @@ Public Class Testumgebung
             "xl/_rels/workbook.xml.rels", "<Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>",
             "xl/worksheets/sheet1.xml", "<worksheet xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main""><sheetData>" &
                 String.Concat({"Name"}.Concat(aNamen).Select(Function(n, i) String.Format("<row r=""{0}""><c r=""A{0}"" t=""inlineStr""><is><t>{1}</t></is></c></row>", i + 1, n))) & "</sheetData></worksheet>")
-        MitFormular(Of frmBriefversandSerial)(Sub(aSerie)
-                                                  aSerie.mTxtWordvorlage.Text = lVorlage
-                                                  aSerie.mTxtReference.Text = lTabelle
-                                                  aSerie.mTxtReferenceTable.Text = "Adressen"
-                                                  aSerie.mCmbPreparePdf.PerformClick()
-                                              End Sub, aAktion)
-    End Sub
+        Return {lVorlage, lTabelle}
+    End Function
 
     ''' <summary>Packt die Paare Name, Inhalt aus aEintraege als Zip-Datei aZiel (.docx, .xlsx).</summary>
     Private Shared Sub Zip(ByVal aZiel As String, ByVal ParamArray aEintraege() As String)
