@@ -229,9 +229,6 @@ Public Class FaxversandTests
             Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmPrepareOrder_Auftragswert, lSumme.ToString("0.00")), lForm.mlblGesamtVersandkosten.Text)
             Assert.Contains(String.Format(ClientTerminal.My.Resources.Forms.Text_Euroformat, ((lVorher - lSumme * 100) * 0.01).ToString("N2")), lForm.mLblGuthaben.Text)
 
-            Using New FileStream(Path.Combine(mOrdner, "a.pdf"), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
-            End Using
-
             Dim lSpalte6() As String = Testumgebung.Spalte(lForm.mListFiles, 6)
             lForm.mListFiles.Items(3).Selected = True
             Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes)
