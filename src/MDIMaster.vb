@@ -125,7 +125,7 @@ Public Class MDIMaster
         ' The update prompt follows the invoice message, so both dialogs appear one after the
         ' other at startup.
         Dim clsUpdate As New ClientTerminal.AppService.JobService.UpdateTool.clsCurrentApplication(pLogin)
-        Dim cur_version As String = clsf.GetApplictionInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)
+        Dim cur_version As String = clsf.GetApplicationInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)
         Dim last_version As String = clsUpdate.GetCurrentApplicationVersion
 
         ' Any difference in the version strings triggers the prompt, including when the local
@@ -215,14 +215,14 @@ Public Class MDIMaster
         ' visible for an admin level above zero.
         AdminToolStripMenuItem.Visible = pLogin.IsAdminLevel > 0
 
-        Dim copyright As String = clsf.GetApplictionInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Copyright)
+        Dim copyright As String = clsf.GetApplicationInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Copyright)
         mToolStripStatusLblCopyright.Text = String.Format("{0} -", copyright)
 
-        Dim name As String = clsf.GetApplictionInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Name)
+        Dim name As String = clsf.GetApplicationInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Name)
         mToolStripStatusLblApplication.Text = String.Format("{0}: {1} -", My.Resources.Forms.Text_Produkt, name)
 
         ' The same version value is also compared against the server version in the Shown handler.
-        Dim version As String = clsf.GetApplictionInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)
+        Dim version As String = clsf.GetApplicationInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)
         mToolStripStatusLblRevision.Text = String.Format("{0}: {1}", My.Resources.Forms.Text_Revision, version)
     End Sub
 

@@ -4,7 +4,6 @@ Option Explicit On
 Imports System.ComponentModel
 Imports ClientTerminal.Common.Enumeration
 Imports ClientTerminal.Schnittstelle.WebService.AppService.Partner
-Imports ClientTerminal.Schnittstelle.XmlHelper
 Imports System.Xml
 Imports ClientTerminal.Schnittstelle.WebService.AppService.Login
 Public Class frmAuftragsHistorie

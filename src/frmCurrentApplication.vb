@@ -1,7 +1,4 @@
 Imports ClientTerminal.Common.Enumeration
-Imports ClientTerminal.ClientApp.Navigator
-Imports ClientTerminal.ClientApp.FormDirector
-Imports ClientTerminal.frmDirectorNDC
 Imports ClientTerminal.Standard
 Imports ClientTerminal.AppService.JobService.UpdateTool
 Public Class frmCurrentApplication
@@ -89,7 +86,7 @@ Public Class frmCurrentApplication
     Private Sub SetVersion()
         Dim version As String
         Dim myversion As String
-        myversion = clsf.GetApplictionInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)
+        myversion = clsf.GetApplicationInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)
         version = mCurrentVersion.GetCurrentApplicationVersion
 
         mLblMyAppVersionText.Text = myversion

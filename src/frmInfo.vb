@@ -18,11 +18,11 @@ Public Class frmInfo
 #Region "private Methods"
     Private Sub PrepareGui()
         Me.Icon = My.Resources.Images.AppconIcon
-        Me.Text = clsf.GetApplictionInfo(Enumeration.ApplicationInfo.Name)
-        mLblInfo.Text = String.Join(Environment.NewLine, clsf.GetApplictionInfo(Enumeration.ApplicationInfo.Name),
-                                    clsf.GetApplictionInfo(Enumeration.ApplicationInfo.Version),
-                                    clsf.GetApplictionInfo(Enumeration.ApplicationInfo.Company),
-                                    clsf.GetApplictionInfo(Enumeration.ApplicationInfo.Copyright),
+        Me.Text = clsf.GetApplicationInfo(Enumeration.ApplicationInfo.Name)
+        mLblInfo.Text = String.Join(Environment.NewLine, clsf.GetApplicationInfo(Enumeration.ApplicationInfo.Name),
+                                    clsf.GetApplicationInfo(Enumeration.ApplicationInfo.Version),
+                                    clsf.GetApplicationInfo(Enumeration.ApplicationInfo.Company),
+                                    clsf.GetApplicationInfo(Enumeration.ApplicationInfo.Copyright),
                                     pLogin.Username)
         mCmbSchliessen.Text = My.Resources.Forms.Text_Schliessen
         clsf.SetButtonImage(mCmbSchliessen, Enumeration.ButtonImages.Leave)

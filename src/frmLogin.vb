@@ -111,9 +111,9 @@ Public Class frmLogin
         clsf.SetButtonImage(Me.Cancel, Enumeration.ButtonImages.Leave)
 
 
-        Dim lAppCopy As String = clsf.GetApplictionInfo(Enumeration.ApplicationInfo.Copyright)
-        Dim lAppName As String = clsf.GetApplictionInfo(Enumeration.ApplicationInfo.Name)
-        Dim lAppVersion As String = clsf.GetApplictionInfo(Enumeration.ApplicationInfo.Version)
+        Dim lAppCopy As String = clsf.GetApplicationInfo(Enumeration.ApplicationInfo.Copyright)
+        Dim lAppName As String = clsf.GetApplicationInfo(Enumeration.ApplicationInfo.Name)
+        Dim lAppVersion As String = clsf.GetApplicationInfo(Enumeration.ApplicationInfo.Version)
 
         Me.mlblVersion.Text = String.Format("{0} - {1}: {2} {3}: {4}", lAppCopy, My.Resources.Forms.Text_Produkt, lAppName, My.Resources.Forms.Text_Revision, lAppVersion)
 

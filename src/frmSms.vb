@@ -280,7 +280,7 @@ Public Class frmSms
             _countRecipients = CStr(Me.clsSms.SmsOrder.Count())
             _recipients = "Empfänger"
         End If
-        mLblReportInfo.Text = String.Format(My.Resources.Forms.frmSms_EmfpaengerInfo, _countRecipients, _recipients)
+        mLblReportInfo.Text = String.Format(My.Resources.Forms.frmSms_EmpfaengerInfo, _countRecipients, _recipients)
     End Sub
 
     ''' <summary>
@@ -597,7 +597,7 @@ Public Class frmSms
         xmlDok.DocumentElement.AppendChild(xElemRelease)
 
         xElemRel = xmlDok.CreateElement("Rel")
-        xTextRel = xmlDok.CreateTextNode(clsf.GetApplictionInfo(Common.Enumeration.ApplicationInfo.Version))
+        xTextRel = xmlDok.CreateTextNode(clsf.GetApplicationInfo(Common.Enumeration.ApplicationInfo.Version))
 
         xElemRelease.AppendChild(xElemRel)
 

@@ -327,7 +327,7 @@ Public Class KundeTests
     <Fact>
     Public Sub Update_vergleicht_die_Versionen_und_laedt_die_Serverdatei()
         Dim lLogin As clsLogin = Testumgebung.Anmelden()
-        Dim lVersion As String = New ClientTerminal.Standard.Funktionen().GetApplictionInfo(ApplicationInfo.Version)
+        Dim lVersion As String = New ClientTerminal.Standard.Funktionen().GetApplicationInfo(ApplicationInfo.Version)
         Using lForm As New frmCurrentApplication(lLogin)
             lForm.Show()
             Assert.Equal(lVersion, lForm.mLblMyAppVersionText.Text)

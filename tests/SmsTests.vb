@@ -151,7 +151,7 @@ Public Class SmsTests
         Using lForm As frmSms = NeuesFormular()
             Empfaenger(lForm, "+491511111111")
             Empfaenger(lForm, "+491722222222")
-            Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmSms_EmfpaengerInfo, "2", "Empfänger"), lForm.mLblReportInfo.Text)
+            Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmSms_EmpfaengerInfo, "2", "Empfänger"), lForm.mLblReportInfo.Text)
 
             Empfaenger(lForm, "+491733333333", 0)
             Assert.Equal({"+491733333333", "+491722222222"}, lForm.mLvRecipients.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray())
@@ -159,7 +159,7 @@ Public Class SmsTests
             lForm.mLvRecipients.Items(1).Selected = True
             Testumgebung.MitDialogen(Sub() lForm.mBtnEntfernen.PerformClick(), DialogResult.Yes)
             Assert.Equal("+491733333333", lForm.mLvRecipients.Items.Cast(Of ListViewItem).Single().SubItems(1).Text)
-            Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmSms_EmfpaengerInfo, "1", "Empfänger"), lForm.mLblReportInfo.Text)
+            Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmSms_EmpfaengerInfo, "1", "Empfänger"), lForm.mLblReportInfo.Text)
         End Using
     End Sub
 
@@ -214,7 +214,7 @@ Public Class SmsTests
                 Assert.Equal("2", lForm.mCbSmstyp.SelectedValue)
                 Assert.Equal("Bitte zurückrufen", lForm.mTxtMessagebox.Text)
                 Assert.Equal({"+491511111111", "+491722222222"}, lForm.mLvRecipients.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray())
-                Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmSms_EmfpaengerInfo, "2", "Empfänger"), lForm.mLblReportInfo.Text)
+                Assert.Equal(String.Format(ClientTerminal.My.Resources.Forms.frmSms_EmpfaengerInfo, "2", "Empfänger"), lForm.mLblReportInfo.Text)
             End Using
         Finally
             File.Delete(lPfad)

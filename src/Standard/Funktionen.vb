@@ -11,7 +11,7 @@ Public Class Funktionen
 
 #End Region
 
-    Public Function GetApplictionInfo(ByVal aAppTyp As Common.Enumeration.ApplicationInfo) As String
+    Public Function GetApplicationInfo(ByVal aAppTyp As Common.Enumeration.ApplicationInfo) As String
         Dim lSwapname As String = String.Empty
 
         Select Case aAppTyp

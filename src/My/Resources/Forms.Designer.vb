@@ -431,9 +431,9 @@ Namespace My.Resources
             End Get
         End Property
         
-        Friend Shared ReadOnly Property frmSms_EmfpaengerInfo() As String
+        Friend Shared ReadOnly Property frmSms_EmpfaengerInfo() As String
             Get
-                Return ResourceManager.GetString("frmSms_EmfpaengerInfo", resourceCulture)
+                Return ResourceManager.GetString("frmSms_EmpfaengerInfo", resourceCulture)
             End Get
         End Property
         

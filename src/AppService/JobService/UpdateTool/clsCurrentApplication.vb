@@ -36,7 +36,7 @@ Namespace AppService.JobService.UpdateTool
             Dim isUpdated As Boolean = False
             Dim currServerAppVersion As String = GetCurrentApplicationVersion()
             ' No version from the server offers no update.
-            If currServerAppVersion.Length > 0 AndAlso currServerAppVersion.Equals(clsf.GetApplictionInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)) = False Then
+            If currServerAppVersion.Length > 0 AndAlso currServerAppVersion.Equals(clsf.GetApplicationInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)) = False Then
                 Dim userIntention As DialogResult = MessageBox.Show(String.Format(My.Resources.Messages.DownloadCenter_MsgText, Environment.NewLine, currServerAppVersion), _
                     String.Format(My.Resources.Messages.DownloadCenter_MsgTitle), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If userIntention = Windows.Forms.DialogResult.Yes Then
