@@ -46,8 +46,7 @@ Public Class FaxversandTests
     End Sub
 
     Private Shared Function FaxGuthaben() As Double
-        Dim lLogin = Testumgebung.Anmelden()
-        Return New clsFaxversand().GetCurrentBudget(lLogin)
+        Return New clsFaxversand().GetCurrentBudget(Testumgebung.Anmelden())
     End Function
 
     ''' <summary>Bestellt Fax-Guthaben nach (wie frmBudget), wenn weniger als 10 EUR übrig sind; Senden braucht mehr als MinBudget.</summary>
@@ -278,13 +277,13 @@ Public Class FaxversandTests
 
     <Fact>
     Public Sub F1_zeigt_die_Fax_Hilfe()
-        Dim lThema = GetType(frmHelper).GetField("mRequestedHelpPageEnum", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim lThemaFeld = GetType(frmHelper).GetField("mRequestedHelpPageEnum", BindingFlags.Instance Or BindingFlags.NonPublic)
         Using lForm As frmFaxversand = NeuesFormular(), lDialog As New frmFaxnummer(Testumgebung.Anmelden(), New FaxEmpfaenger)
             lDialog.Show()
             For Each lControl As Control In {lForm.mListFiles, lDialog.mTxtFaxnummer}
                 Testumgebung.Taste(lControl, Keys.F1)
                 Dim lHilfe As frmHelper = Application.OpenForms.OfType(Of frmHelper)().Single()
-                Assert.Equal(ClientTerminal.Common.Enumeration.HelpPage.Faxsenden, lThema.GetValue(lHilfe))
+                Assert.Equal(ClientTerminal.Common.Enumeration.HelpPage.Faxsenden, lThemaFeld.GetValue(lHilfe))
                 lHilfe.Close()
             Next
         End Using

@@ -64,7 +64,6 @@ Public Class KundeTests
 
     <Fact>
     Public Sub Drei_Fehlversuche_beenden_die_Anmeldung()
-        Testumgebung.StelleServerBereit()
         Dim lForm As New frmLogin
         lForm.Show()
         Dim lTexte As New List(Of String)

@@ -225,9 +225,9 @@ Public Class SmsTests
     <Fact>
     Public Sub Senden_gesperrt_ohne_Empfaenger_Text_Absender_oder_Guthaben()
         Using lForm As frmSms = NeuesFormular()
-            Dim lGuthaben = GetType(frmSms).GetField("mCurrentBudget", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Dim lGuthabenFeld = GetType(frmSms).GetField("mCurrentBudget", BindingFlags.Instance Or BindingFlags.NonPublic)
             Dim lMinimum As Double = New clsSMS(Nothing).MinBudget
-            lGuthaben.SetValue(lForm, lMinimum + 1)
+            lGuthabenFeld.SetValue(lForm, lMinimum + 1)
             lForm.mTxtMessagebox.Text = "Hallo"
             Assert.False(lForm.mBtnSenden.Enabled) ' kein Empfänger
             Assert.Equal({String.Format("{1}{0}{2}", Environment.NewLine, ClientTerminal.My.Resources.Messages.SmsAuftragVervollstaendigen_MsgText, ClientTerminal.My.Resources.Messages.JobErneutStarten_MsgText)},
@@ -244,7 +244,7 @@ Public Class SmsTests
             Assert.False(lForm.mBtnSenden.Enabled) ' kein Absender
 
             lForm.mCbAbsender.SelectedIndex = 0
-            lGuthaben.SetValue(lForm, lMinimum)
+            lGuthabenFeld.SetValue(lForm, lMinimum)
             lForm.mTxtMessagebox.Text = "Hallo!"
             Assert.False(lForm.mBtnSenden.Enabled) ' Guthaben nicht über dem Minimum
         End Using

@@ -245,9 +245,9 @@ Public Module Dienste
         Dim lAenderungen = Aenderungen(a.Element("XmlAdresse"), pPartnerfelder)
         Dim lNeu = a.Wert("CreateOrUpdate") = "1"
         Dim lPartner = If(a.Wert("CreateOrUpdate") = "2", KundeZuNummer(a.Wert("Partnernummer")), Nothing)
-        Dim lAlt = Function(aName As String) If(lAenderungen.ContainsKey(aName), lAenderungen(aName), If(lPartner Is Nothing, "", lPartner.GetAttribute(aName)))
-        Dim lUsername = lAlt("username")
-        Dim lErfolg = (lNeu OrElse lPartner IsNot Nothing) AndAlso lUsername <> "" AndAlso lAlt("passwort") <> "" AndAlso
+        Dim lFeldwert = Function(aName As String) If(lAenderungen.ContainsKey(aName), lAenderungen(aName), If(lPartner Is Nothing, "", lPartner.GetAttribute(aName)))
+        Dim lUsername = lFeldwert("username")
+        Dim lErfolg = (lNeu OrElse lPartner IsNot Nothing) AndAlso lUsername <> "" AndAlso lFeldwert("passwort") <> "" AndAlso
                       Not Elemente("Kunde").Any(Function(k) k IsNot lPartner AndAlso k.GetAttribute("username") = lUsername)
         If lErfolg Then
             If lNeu Then
