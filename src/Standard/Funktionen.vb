@@ -7,33 +7,33 @@ Public Class Funktionen
 
 #Region "Kapselung"
 
-    Private CurrentApplicationEnvironment As Common.Enumeration.ApplicationEnvironment = My.Settings.ApplicationEnvironment
+    Private mCurrentApplicationEnvironment As Common.Enumeration.ApplicationEnvironment = My.Settings.ApplicationEnvironment
 
 #End Region
 
     Public Function GetApplicationInfo(ByVal aAppTyp As Common.Enumeration.ApplicationInfo) As String
-        Dim lSwapname As String = String.Empty
+        Dim lInfo As String = String.Empty
 
         Select Case aAppTyp
             Case Common.Enumeration.ApplicationInfo.Company
-                lSwapname = My.Application.Info.CompanyName
+                lInfo = My.Application.Info.CompanyName
             Case Common.Enumeration.ApplicationInfo.Name
-                lSwapname = My.Application.Info.ProductName
+                lInfo = My.Application.Info.ProductName
             Case Common.Enumeration.ApplicationInfo.Version
                 With My.Application.Info.Version
-                    lSwapname = String.Format("{0}.{1}.{2}.{3}", .Major, .Minor, .Build, .Revision)
+                    lInfo = String.Format("{0}.{1}.{2}.{3}", .Major, .Minor, .Build, .Revision)
                 End With
             Case Common.Enumeration.ApplicationInfo.Copyright
-                lSwapname = My.Application.Info.Copyright
+                lInfo = My.Application.Info.Copyright
 
         End Select
 
-        Return lSwapname
+        Return lInfo
     End Function
 
     Public Function DataTable2XML(ByVal objTable As DataTable, ByVal ParentNodeName As String) As XmlElement
         Dim lXmlDoc As New XmlDocument
-        Dim lXmlMandant As XmlElement = lXmlDoc.CreateElement(ParentNodeName)
+        Dim lXmlParent As XmlElement = lXmlDoc.CreateElement(ParentNodeName)
 
         For Each objRow As DataRow In objTable.Rows
             Dim lXmlRow As XmlElement = lXmlDoc.CreateElement("row")
@@ -46,10 +46,10 @@ Public Class Funktionen
                 End If
             Next
 
-            lXmlMandant.AppendChild(lXmlRow)
+            lXmlParent.AppendChild(lXmlRow)
         Next
 
-        Return lXmlMandant
+        Return lXmlParent
     End Function
 
     Public Function OfficeAppInstalled(ByVal nComponent As Common.Enumeration.MSOfficeComponent)
@@ -92,19 +92,19 @@ Public Class Funktionen
         Dim objWord As Microsoft.Office.Interop.Word.Application = New Microsoft.Office.Interop.Word.ApplicationClass
         Dim lVersion As String = objWord.Build
         Select Case Convert.ToInt32(lVersion.Substring(0, 2))
-            Case 14
+            Case Common.Enumeration.MSOfficeVersion.Office2010
                 Return Common.Enumeration.MSOfficeVersion.Office2010
-            Case 12
+            Case Common.Enumeration.MSOfficeVersion.Office2007
                 Return Common.Enumeration.MSOfficeVersion.Office2007
-            Case 11
+            Case Common.Enumeration.MSOfficeVersion.Office2003
                 Return Common.Enumeration.MSOfficeVersion.Office2003
-            Case 10
+            Case Common.Enumeration.MSOfficeVersion.OfficeXP
                 Return Common.Enumeration.MSOfficeVersion.OfficeXP
-            Case 9
+            Case Common.Enumeration.MSOfficeVersion.Office2000
                 Return Common.Enumeration.MSOfficeVersion.Office2000
-            Case 8
+            Case Common.Enumeration.MSOfficeVersion.Office97
                 Return Common.Enumeration.MSOfficeVersion.Office97
-            Case 7
+            Case Common.Enumeration.MSOfficeVersion.Office95
                 Return Common.Enumeration.MSOfficeVersion.Office95
             Case Else
                 Return Common.Enumeration.MSOfficeVersion.Undefined
@@ -150,7 +150,7 @@ Public Class Funktionen
     Public Function GetWebServiceHelpUrl(ByVal aPagetyp As Common.Enumeration.HelpPage) As String
         Dim lUrl As String = String.Empty
         Dim lUrlTmp As String
-        Select Case CurrentApplicationEnvironment
+        Select Case mCurrentApplicationEnvironment
             Case Common.Enumeration.ApplicationEnvironment.Produktiv
                 lUrlTmp = "http://www.clientportal.example/Helps/index.aspx{0}"
                 lUrl = Me.SetWebServiceHelpUrl2Link(aPagetyp, lUrlTmp)
@@ -162,35 +162,35 @@ Public Class Funktionen
         Return lUrl
     End Function
 
-    Private Function SetWebServiceHelpUrl2Link(ByVal aPagetyp As Common.Enumeration.HelpPage, ByVal lUrlTmp As String) As String
+    Private Function SetWebServiceHelpUrl2Link(ByVal aPagetyp As Common.Enumeration.HelpPage, ByVal aUrlTmp As String) As String
         Dim lUrl As String = String.Empty
         Select Case aPagetyp
             Case Common.Enumeration.HelpPage.Start
-                lUrl = String.Format(lUrlTmp, "?hlpkey=index")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=index")
             Case Common.Enumeration.HelpPage.Kundendaten
-                lUrl = String.Format(lUrlTmp, "?hlpkey=customer")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=customer")
             Case Common.Enumeration.HelpPage.Briefsenden
-                lUrl = String.Format(lUrlTmp, "?hlpkey=briefsenden")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=briefsenden")
             Case Common.Enumeration.HelpPage.Faxsenden
-                lUrl = String.Format(lUrlTmp, "?hlpkey=faxsenden")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=faxsenden")
             Case Common.Enumeration.HelpPage.Smssenden
-                lUrl = String.Format(lUrlTmp, "?hlpkey=smssenden")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=smssenden")
             Case Common.Enumeration.HelpPage.Buchdrucken
-                lUrl = String.Format(lUrlTmp, "?hlpkey=buchdrucken")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=buchdrucken")
             Case Common.Enumeration.HelpPage.Export
-                lUrl = String.Format(lUrlTmp, "?hlpkey=export")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=export")
             Case Common.Enumeration.HelpPage.Auftragshistorie
-                lUrl = String.Format(lUrlTmp, "?hlpkey=auftragshistorie")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=auftragshistorie")
             Case Common.Enumeration.HelpPage.ApplicationDownload
-                lUrl = String.Format(lUrlTmp, "?hlpkey=update")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=update")
             Case Common.Enumeration.HelpPage.Budget
-                lUrl = String.Format(lUrlTmp, "?hlpkey=budget")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=budget")
             Case Common.Enumeration.HelpPage.Schriftverkehr
-                lUrl = String.Format(lUrlTmp, "?hlpkey=schriftverkehr")
+                lUrl = String.Format(aUrlTmp, "?hlpkey=schriftverkehr")
             Case Common.Enumeration.HelpPage.Undefined
-                lUrl = String.Format(lUrlTmp, String.Empty)
+                lUrl = String.Format(aUrlTmp, String.Empty)
             Case Else
-                lUrl = String.Format(lUrlTmp, String.Empty)
+                lUrl = String.Format(aUrlTmp, String.Empty)
         End Select
 
 
@@ -199,7 +199,7 @@ Public Class Funktionen
     Public Function SetWebServiceUrl(ByVal aCurrentWebService As Common.Enumeration.WebService) As String
         Dim lUrl As String = String.Empty
         Dim lUrltemp As String
-        Select Case CurrentApplicationEnvironment
+        Select Case mCurrentApplicationEnvironment
             Case Common.Enumeration.ApplicationEnvironment.Produktiv
                 lUrltemp = "https://www.clientportal.example/WebService/{0}"
                 lUrl = Me.SetWebServiceUrl2Link(aCurrentWebService, lUrltemp)
@@ -231,19 +231,19 @@ Public Class Funktionen
     End Function
 
     Public Function GetApplicationEnvironment() As Common.Enumeration.ApplicationEnvironment
-        Return CurrentApplicationEnvironment
+        Return mCurrentApplicationEnvironment
     End Function
 
     Public Function GetSeitenanzahlOfPdfFile(ByVal FullFileName As String) As Integer
         Dim lCount As Integer = 0
-        Dim SwapObjFileStream As New IO.FileStream(FullFileName, IO.FileMode.Open, IO.FileAccess.Read)
-        Dim SwapObjStreamReader As New IO.StreamReader(SwapObjFileStream)
-        Dim SwapObjString As String = SwapObjStreamReader.ReadToEnd()
-        SwapObjStreamReader.Close()
-        Dim SwapObjRegEx As New System.Text.RegularExpressions.Regex("/Type\s*/Page[^s]")
-        Dim SwapObjMatchCollection As System.Text.RegularExpressions.MatchCollection
-        SwapObjMatchCollection = SwapObjRegEx.Matches(SwapObjString)
-        lCount = SwapObjMatchCollection.Count
+        Dim lStream As New IO.FileStream(FullFileName, IO.FileMode.Open, IO.FileAccess.Read)
+        Dim lReader As New IO.StreamReader(lStream)
+        Dim lPdfText As String = lReader.ReadToEnd()
+        lReader.Close()
+        Dim lSeitenRegex As New System.Text.RegularExpressions.Regex("/Type\s*/Page[^s]")
+        Dim lTreffer As System.Text.RegularExpressions.MatchCollection
+        lTreffer = lSeitenRegex.Matches(lPdfText)
+        lCount = lTreffer.Count
         Return lCount
     End Function
 

@@ -128,33 +128,33 @@ Namespace AppService.JobService
                 table = FilesBefore
             End If
 
-            For Each kvp As String In theFiles
-                Dim pageno As Integer = GetNoOfPagesPDF(kvp)
-                Dim mpageno As String = String.Empty
+            For Each datei As String In theFiles
+                Dim pageno As Integer = GetNoOfPagesPDF(datei)
+                Dim seitenText As String = String.Empty
 
                 Select Case pageno
                     Case 1
-                        mpageno = String.Format("{0} Seite", pageno)
+                        seitenText = String.Format("{0} Seite", pageno)
                     Case Is > 1
-                        mpageno = String.Format("{0} Seiten", pageno)
+                        seitenText = String.Format("{0} Seiten", pageno)
                     Case Else
-                        mpageno = String.Format("{0}", "keine Seiten")
+                        seitenText = String.Format("{0}", "keine Seiten")
                 End Select
 
                 ' This must match the Case Else text exactly, or empty PDFs would get a row.
-                If Not mpageno.Equals("keine Seiten") Then
+                If Not seitenText.Equals("keine Seiten") Then
                     Dim row As DataRow
 
                     row = table.NewRow
-                    row.Item(0) = String.Format("{0}", kvp)
-                    row.Item(1) = String.Format("{0}", My.Computer.FileSystem.GetFileInfo(kvp).Name)
-                    row.Item(2) = String.Format("{0}", mpageno)
+                    row.Item(0) = String.Format("{0}", datei)
+                    row.Item(1) = String.Format("{0}", My.Computer.FileSystem.GetFileInfo(datei).Name)
+                    row.Item(2) = String.Format("{0}", seitenText)
                     ' The date is written in the current culture's format, so the text differs
                     ' between machines.
-                    row.Item(3) = String.Format("{0}", File.GetLastWriteTime(kvp))
+                    row.Item(3) = String.Format("{0}", File.GetLastWriteTime(datei))
                     ' Length in kilobytes, rounded to three decimals: a 10,000-byte file gives
                     ' 9.766.
-                    row.Item(4) = String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(kvp).Length / 1024, 3))
+                    row.Item(4) = String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(datei).Length / 1024, 3))
                     row.Item(5) = String.Format("{0}", 0D)
                     row.Item(6) = String.Format(" -")
 
@@ -175,7 +175,7 @@ Namespace AppService.JobService
             Dim fsPathIn As FileStream = New FileStream(FullFileName, FileMode.Open, FileAccess.Read)
             Dim PdfText As String
             Dim regex As Regex
-            Dim BildMatch As MatchCollection
+            Dim seitenTreffer As MatchCollection
             Dim srLines As System.IO.StreamReader
 
             Dim pagesCount As Integer = 0
@@ -189,8 +189,8 @@ Namespace AppService.JobService
 
             regex = New Regex("/Type\s*/Page[^s]")
 
-            BildMatch = regex.Matches(PdfText)
-            pagesCount = BildMatch.Count
+            seitenTreffer = regex.Matches(PdfText)
+            pagesCount = seitenTreffer.Count
 
             Return pagesCount
         End Function

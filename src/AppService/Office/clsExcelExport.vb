@@ -80,12 +80,12 @@ Namespace AppService.Office
 
             If Not aFormat Is Nothing Then
                 For Each format As String In aFormat
-                    Dim x As Array
+                    Dim formatTeile As Array
                     Dim column As Integer
                     Dim formatstring As String
-                    x = format.Split(";")
-                    column = Convert.ToInt32(x(0))
-                    formatstring = x(1)
+                    formatTeile = format.Split(";")
+                    column = Convert.ToInt32(formatTeile(0))
+                    formatstring = formatTeile(1)
 
                     Try
                         excelActivWorksheet.Columns(column).numberformat = formatstring
@@ -108,8 +108,8 @@ Namespace AppService.Office
             Return True
         End Function
 
-        Private Function SetExcelHeaderCellFormation(ByRef lExcelWorksheet As Excel.Worksheet, ByVal aCurRow As Integer, ByVal aCurCol As Integer) As Boolean
-            With lExcelWorksheet.Cells(aCurRow, aCurCol).Interior
+        Private Function SetExcelHeaderCellFormation(ByRef aExcelWorksheet As Excel.Worksheet, ByVal aCurRow As Integer, ByVal aCurCol As Integer) As Boolean
+            With aExcelWorksheet.Cells(aCurRow, aCurCol).Interior
                 .ColorIndex = 40
                 .Pattern = 1
             End With

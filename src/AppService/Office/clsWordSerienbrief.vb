@@ -63,7 +63,7 @@ Namespace AppService.Office
             'initialize record count 
             Dim currRecord As Integer = 0
             Dim recordCount As Integer = 0
-            Dim quit As Integer = 0
+            Dim saveChanges As Integer = 0
 
             DestinationPathOfPdf = String.Format("{0}\{1}\", Environment.GetFolderPath(Environment.SpecialFolder.Personal), System.Guid.NewGuid.ToString)
 
@@ -139,7 +139,7 @@ Namespace AppService.Office
                 docMailMerge = Nothing
 
                 ' Close the Original Document. 
-                wordApp.ActiveDocument.Close(quit)
+                wordApp.ActiveDocument.Close(saveChanges)
             Finally
                 ' Quit the WORD Aplication, also when the merge above fails.
                 wordApp.Application.Quit()

@@ -97,17 +97,17 @@ Namespace AppService.JobService.Briefversand
 
             If aFilesBefore IsNot Nothing Then theBriefOrder = aFilesBefore
 
-            For Each kvp As Data.Briefversand In aBriefOrder
-                Dim pageno As Integer = clsf.GetSeitenanzahlOfPdfFile(kvp.FullFile)
-                Dim mpageno As String = String.Empty
+            For Each eintrag As Data.Briefversand In aBriefOrder
+                Dim pageno As Integer = clsf.GetSeitenanzahlOfPdfFile(eintrag.FullFile)
+                Dim seitenText As String = String.Empty
 
                 Select Case pageno
                     Case 1
-                        mpageno = String.Format("{0} Seite", pageno)
+                        seitenText = String.Format("{0} Seite", pageno)
                     Case Is > 1
-                        mpageno = String.Format("{0} Seiten", pageno)
+                        seitenText = String.Format("{0} Seiten", pageno)
                     Case Else
-                        mpageno = String.Format("{0}", "keine Seiten")
+                        seitenText = String.Format("{0}", "keine Seiten")
                         ' -1 marks a file to skip, so the check below tests this value instead of
                         ' the label text.
                         pageno = -1
@@ -116,15 +116,15 @@ Namespace AppService.JobService.Briefversand
                 If Not pageno.Equals(-1) Then
                     Dim briefversand As New Data.Briefversand
 
-                    briefversand.FullFile = String.Format("{0}", kvp.FullFile)
-                    briefversand.Pdf = String.Format("{0}", My.Computer.FileSystem.GetFileInfo(kvp.FullFile).Name)
-                    briefversand.PdfPageCounter = String.Format("{0}", mpageno)
-                    briefversand.PdfCreated = String.Format("{0}", File.GetLastWriteTime(kvp.FullFile))
+                    briefversand.FullFile = String.Format("{0}", eintrag.FullFile)
+                    briefversand.Pdf = String.Format("{0}", My.Computer.FileSystem.GetFileInfo(eintrag.FullFile).Name)
+                    briefversand.PdfPageCounter = String.Format("{0}", seitenText)
+                    briefversand.PdfCreated = String.Format("{0}", File.GetLastWriteTime(eintrag.FullFile))
                     ' Rounded to three decimals, then formatted and parsed back with the current
                     ' culture: 10,000 bytes give 9.766.
-                    briefversand.PdfSize = CType(String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(kvp.FullFile).Length / 1024, 3)), Double)
+                    briefversand.PdfSize = CType(String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(eintrag.FullFile).Length / 1024, 3)), Double)
                     ' Sending costs start at 0 and are not computed here.
-                    briefversand.Sendekosten = CType(String.Format("{0}", 0D), Double)
+                    briefversand.Sendekosten = 0D
                     briefversand.Message = String.Format(" -")
 
                     theBriefOrder.Add(briefversand)
@@ -140,9 +140,9 @@ Namespace AppService.JobService.Briefversand
         End Function
 
         ''' <summary>
-        ''' Returns the Budget of the first entry whose KostenstelleEnum is 1, or 0 when none
-        ''' matches. Every child must carry KostenstelleEnum, ArtikelBez and Budget, with numbers
-        ''' the current culture can parse. Otherwise the conversion throws.
+        ''' Returns the Budget of the first entry whose KostenstelleEnum is BriefOnlineSenden (1), or
+        ''' 0 when none matches. Every child must carry KostenstelleEnum, ArtikelBez and Budget, with
+        ''' numbers the current culture can parse. Otherwise the conversion throws.
         ''' </summary>
         Public Function GetCurrentBudget(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin) As Double
             Dim result As Double = 0D
@@ -157,7 +157,7 @@ Namespace AppService.JobService.Briefversand
                 theKostenstelle = xmlnode.Attributes.GetNamedItem("ArtikelBez").InnerText
                 theBudget = CType(xmlnode.Attributes.GetNamedItem("Budget").InnerText, Double)
 
-                If theKostenstelleEnum.Equals(1) Then
+                If theKostenstelleEnum = Common.Enumeration.Kostenstelle.BriefOnlineSenden Then
                     result = theBudget
 
                     Exit For
@@ -190,11 +190,7 @@ Namespace AppService.JobService.Briefversand
         ''' BriefOrder to continue working with it.
         ''' </summary>
         Public Shared Function Load(ByVal aDataPathFullname As String) As List(Of Data.Briefversand)
-            Dim result As List(Of Data.Briefversand)
-
-            result = Data.Serializer.DeSerialize(Of List(Of Data.Briefversand))(aDataPathFullname)
-
-            Return result
+            Return Data.Serializer.DeSerialize(Of List(Of Data.Briefversand))(aDataPathFullname)
         End Function
 #End Region
     End Class

@@ -97,17 +97,17 @@ Namespace AppService.JobService.Faxversand
 
             If aFilesBefore IsNot Nothing Then theFaxOrder = aFilesBefore
 
-            For Each kvp As Data.Faxversand In aFaxOrder
-                Dim pageno As Integer = clsf.GetSeitenanzahlOfPdfFile(kvp.FullFile)
-                Dim mpageno As String = String.Empty
+            For Each eintrag As Data.Faxversand In aFaxOrder
+                Dim pageno As Integer = clsf.GetSeitenanzahlOfPdfFile(eintrag.FullFile)
+                Dim seitenText As String = String.Empty
 
                 Select Case pageno
                     Case 1
-                        mpageno = String.Format("{0} Seite", pageno)
+                        seitenText = String.Format("{0} Seite", pageno)
                     Case Is > 1
-                        mpageno = String.Format("{0} Seiten", pageno)
+                        seitenText = String.Format("{0} Seiten", pageno)
                     Case Else
-                        mpageno = String.Format("{0}", "keine Seiten")
+                        seitenText = String.Format("{0}", "keine Seiten")
                         ' -1 marks a file to skip, so the check below tests this value instead of
                         ' the label text.
                         pageno = -1
@@ -116,17 +116,17 @@ Namespace AppService.JobService.Faxversand
                 If Not pageno.Equals(-1) Then
                     Dim faxversand As New Data.Faxversand
 
-                    faxversand.FullFile = String.Format("{0}", kvp.FullFile)
-                    faxversand.Pdf = String.Format("{0}", My.Computer.FileSystem.GetFileInfo(kvp.FullFile).Name)
+                    faxversand.FullFile = String.Format("{0}", eintrag.FullFile)
+                    faxversand.Pdf = String.Format("{0}", My.Computer.FileSystem.GetFileInfo(eintrag.FullFile).Name)
                     ' The fax number is carried over from the input entry, while the other fields
                     ' are read from the file.
-                    faxversand.Faxnummer = String.Format("{0}", kvp.Faxnummer)
-                    faxversand.PdfPageCounter = String.Format("{0}", mpageno)
-                    faxversand.PdfCreated = String.Format("{0}", File.GetLastWriteTime(kvp.FullFile))
+                    faxversand.Faxnummer = String.Format("{0}", eintrag.Faxnummer)
+                    faxversand.PdfPageCounter = String.Format("{0}", seitenText)
+                    faxversand.PdfCreated = String.Format("{0}", File.GetLastWriteTime(eintrag.FullFile))
                     ' Rounded to three decimals, then formatted and parsed back with the current
                     ' culture: 10,000 bytes give 9.766.
-                    faxversand.PdfSize = CType(String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(kvp.FullFile).Length / 1024, 3)), Double)
-                    faxversand.Sendekosten = CType(String.Format("{0}", 0D), Double)
+                    faxversand.PdfSize = CType(String.Format("{0}", Math.Round(My.Computer.FileSystem.GetFileInfo(eintrag.FullFile).Length / 1024, 3)), Double)
+                    faxversand.Sendekosten = 0D
                     faxversand.Message = String.Format(" -")
 
                     theFaxOrder.Add(faxversand)
@@ -138,9 +138,9 @@ Namespace AppService.JobService.Faxversand
         End Function
 
         ''' <summary>
-        ''' Returns the Budget of the first entry whose KostenstelleEnum is 2, or 0 when none
-        ''' matches. Every child must carry KostenstelleEnum, ArtikelBez and Budget, with numbers
-        ''' the current culture can parse.
+        ''' Returns the Budget of the first entry whose KostenstelleEnum is FaxOnlineSenden (2), or 0
+        ''' when none matches. Every child must carry KostenstelleEnum, ArtikelBez and Budget, with
+        ''' numbers the current culture can parse.
         ''' </summary>
         Public Function GetCurrentBudget(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin) As Double
             Dim result As Double = 0D
@@ -155,8 +155,8 @@ Namespace AppService.JobService.Faxversand
                 theKostenstelle = xmlnode.Attributes.GetNamedItem("ArtikelBez").InnerText
                 theBudget = CType(xmlnode.Attributes.GetNamedItem("Budget").InnerText, Double)
 
-                ' Only entry 2 is used here, where clsBriefversand uses 1.
-                If theKostenstelleEnum.Equals(2) Then
+                ' Only FaxOnlineSenden is used here, where clsBriefversand uses BriefOnlineSenden.
+                If theKostenstelleEnum = Common.Enumeration.Kostenstelle.FaxOnlineSenden Then
                     result = theBudget
 
                     Exit For
@@ -178,11 +178,7 @@ Namespace AppService.JobService.Faxversand
         ''' to continue working with it.
         ''' </summary>
         Public Shared Function Load(ByVal aDataPathFullname As String) As List(Of Data.Faxversand)
-            Dim result As List(Of Data.Faxversand)
-
-            result = Data.Serializer.DeSerialize(Of List(Of Data.Faxversand))(aDataPathFullname)
-
-            Return result
+            Return Data.Serializer.DeSerialize(Of List(Of Data.Faxversand))(aDataPathFullname)
         End Function
 #End Region
     End Class

@@ -95,9 +95,8 @@ Namespace AppService.JobService.Partner
         ''' as text.
         ''' </summary>
         Public Function GetAllBudget(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin) As DataTable
-            Dim mKOS As Common.Enumeration.Kostenstelle = 0
             ' Requests the budget with the Kostenstelle value 0 rather than a named member.
-            Dim xmlBase As XmlElement = clsIPartner.GetCurrentBudget(aLogin, mKOS)
+            Dim xmlBase As XmlElement = clsIPartner.GetCurrentBudget(aLogin, 0)
 
             Dim drnew As DataRow
             Dim dt As New DataTable

@@ -35,17 +35,15 @@ Namespace AppService.JobService.Schrift
         ''' and returns that full path, or an empty text when the file could not be written.
         ''' </summary>
         Public Function DownloadInvoice(ByVal pLogin As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal InvoiceGuid As Guid) As String
-            Dim blnOK As Boolean = False
             'EXECUTEdateiname herausfinden
             Dim executeFileInfo As FileInfo = GetExecuteFullname()
             'Daten vom Webservice holen
-            Dim clsInvoice = clsISchrift.DownloadInvoice(pLogin, InvoiceGuid)
+            Dim invoicePdf = clsISchrift.DownloadInvoice(pLogin, InvoiceGuid)
             'Dateiname und Pfad festlegen
             Dim dirInfo As DirectoryInfo
             ' A new GUID for each call means an earlier invoice still open in a viewer is never
             ' overwritten.
-            Dim Dateiname As Guid = Guid.NewGuid
-            Dim writeFullname As String = String.Format("{0}\{1}{2}", executeFileInfo.DirectoryName & "\Invoices", Dateiname.ToString, ".pdf")
+            Dim writeFullname As String = String.Format("{0}\{1}{2}", executeFileInfo.DirectoryName & "\Invoices", Guid.NewGuid.ToString, ".pdf")
             ' Must run before GetFiles below, which throws if the folder does not exist.
             If Not Directory.Exists(executeFileInfo.DirectoryName & "\Invoices") Then
                 Directory.CreateDirectory(executeFileInfo.DirectoryName & "\Invoices")
@@ -69,12 +67,10 @@ Namespace AppService.JobService.Schrift
                 ' Append on a name that does not yet exist creates the file.
                 Using stream As New FileStream(writeFullname, FileMode.Append)
                     'Writing Infos
-                    stream.Write(clsInvoice, 0, clsInvoice.Length)
+                    stream.Write(invoicePdf, 0, invoicePdf.Length)
                 End Using
-                blnOK = True
             Catch exception As IOException
                 MsgBox(exception.ToString)
-                blnOK = False
                 ' No path is handed on for a missing or partial file.
                 writeFullname = String.Empty
             End Try
@@ -84,8 +80,7 @@ Namespace AppService.JobService.Schrift
         Private Function GetExecuteFullname() As FileInfo
             ' This is the assembly containing this code, which is not necessarily the started
             ' executable.
-            Dim executionFullname As String = Assembly.GetExecutingAssembly.Location
-            Return New FileInfo(executionFullname)
+            Return New FileInfo(Assembly.GetExecutingAssembly.Location)
         End Function
 
         Public Function GetInvoiceUeberfaellig(ByVal pLogin As Schnittstelle.WebService.AppService.Login.clsLogin) As DataTable

@@ -177,7 +177,7 @@ Namespace AppService.JobService.Sms
         ''' none.
         ''' </summary>
         Public Function GetCurrentBudget(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin) As Double
-            Dim mValue As Double = 0
+            Dim result As Double = 0
 
             Dim xmlBase As XmlElement = clsPartner.GetCurrentBudget(aLogin, Common.Enumeration.Kostenstelle.SmsOnlineSenden)
 
@@ -189,13 +189,12 @@ Namespace AppService.JobService.Sms
                 Kostenstelle = xmlnode.Attributes.GetNamedItem("ArtikelBez").InnerText
                 ' Parsed with the current culture and not divided by 100, unlike GetAllBudget.
                 BudgetWert = CDbl(xmlnode.Attributes.GetNamedItem("Budget").InnerText)
-                Dim mCompare = kostenstellenEnumID.Equals(Common.Enumeration.Kostenstelle.SmsOnlineSenden)
-                If mCompare Then
-                    mValue = BudgetWert
+                If kostenstellenEnumID.Equals(Common.Enumeration.Kostenstelle.SmsOnlineSenden) Then
+                    result = BudgetWert
                     Exit For
                 End If
             Next
-            Return mValue
+            Return result
         End Function
 
         Public Sub Save(ByVal aDataPathFullname As String)

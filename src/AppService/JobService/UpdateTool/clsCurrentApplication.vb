@@ -38,15 +38,14 @@ Namespace AppService.JobService.UpdateTool
             ' No version from the server offers no update.
             If currServerAppVersion.Length > 0 AndAlso currServerAppVersion.Equals(clsf.GetApplicationInfo(ClientTerminal.Common.Enumeration.ApplicationInfo.Version)) = False Then
                 Dim userIntention As DialogResult = MessageBox.Show(String.Format(My.Resources.Messages.DownloadCenter_MsgText, Environment.NewLine, currServerAppVersion), _
-                    String.Format(My.Resources.Messages.DownloadCenter_MsgTitle), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                    My.Resources.Messages.DownloadCenter_MsgTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If userIntention = Windows.Forms.DialogResult.Yes Then
                     isUpdated = DownloadAndInstallNewAppVersion()
                     If isUpdated = True Then
                         MessageBox.Show(String.Format(My.Resources.Messages.ErfolgreichInstalliert_MsgText, Environment.NewLine), My.Resources.Messages.ErfolgreichInstalliert_MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
 
-                        Dim fInfo As FileInfo = GetExecuteFullname()
-                        Process.Start(fInfo.FullName)
+                        Process.Start(GetExecuteFullname().FullName)
 
                     End If
                 End If
@@ -59,12 +58,9 @@ Namespace AppService.JobService.UpdateTool
                 Return Nothing
             End If
 
-            Dim currentAppVersion As Byte()
             Dim wsAdmin As New ClientTerminal.WebServiceAdministration.WebServiceAdministration
             wsAdmin.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Administration)
-            currentAppVersion = wsAdmin.DownloadCurrentApplicationVersion(pLogin.Username, pLogin.Password)
-
-            Return currentAppVersion
+            Return wsAdmin.DownloadCurrentApplicationVersion(pLogin.Username, pLogin.Password)
         End Function
 
         Private Function DownloadAndInstallNewAppVersion() As Boolean

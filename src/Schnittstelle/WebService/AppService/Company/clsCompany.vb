@@ -10,11 +10,9 @@ Public Class clsCompany
 
     Public Function GetBankverbindung(ByVal aLogin As Login.clsLogin) As Xml.XmlElement
 
-        Dim aWebServiceAdministration As New WebServiceAdministration.WebServiceAdministration
-        aWebServiceAdministration.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Administration)
-        Dim lxlmDocument As Xml.XmlElement = aWebServiceAdministration.GetBankverbindung(aLogin.Username, aLogin.Password)
-
-        Return lxlmDocument
+        Dim lWebServiceAdministration As New WebServiceAdministration.WebServiceAdministration
+        lWebServiceAdministration.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Administration)
+        Return lWebServiceAdministration.GetBankverbindung(aLogin.Username, aLogin.Password)
     End Function
 End Class
 End Namespace

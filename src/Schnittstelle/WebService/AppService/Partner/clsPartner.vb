@@ -593,29 +593,29 @@ Public Class clsPartner
         bdatasource.Rows.Add(SetNewRow(bdatasource, "IsGetNewsletter", Me.IsGetNewsletter))
         bdatasource.Rows.Add(SetNewRow(bdatasource, "bemerkung", Me.BemerkungIntern))
         Dim elementRoot As XmlElement = clsf.DataTable2XML(bdatasource, "root")
-        Dim z As String
+        Dim updateStatus As String
         Dim objAdministration As New ClientTerminal.WebServiceAdministration.WebServiceAdministration
         objAdministration.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Administration)
         ' A non-negative aPartnerId is sent with mode 2 and a negative one with mode 1. The id
         ' itself is passed unchanged, so its sign alone picks the mode.
         Dim customer As XmlElement = objAdministration.PartnerAdminManager(aLogin.Username, aLogin.Password, elementRoot, IIf((aPartnerId >= 0), 2, IIf((aPartnerId < 0), 1, 9)), aPartnerId)
         Dim elementCustomer As XmlNode
-        z = String.Empty
+        updateStatus = String.Empty
         ' Iterating the element walks its child nodes. If several come back, the "Update"
-        ' attribute of the last one decides the message. An empty response leaves z empty and
-        ' shows the error message.
+        ' attribute of the last one decides the message. An empty response leaves updateStatus
+        ' empty and shows the error message.
         For Each elementCustomer In customer
-            z = elementCustomer.Attributes.GetNamedItem("Update").InnerText
+            updateStatus = elementCustomer.Attributes.GetNamedItem("Update").InnerText
         Next
         ' Only the exact text "1" counts as success; any other value, including an empty one,
         ' shows the error dialog.
-        Select Case z
+        Select Case updateStatus
             Case "1"
                 MessageBox.Show(String.Format("Der Partner {0} wurde erfolgreich gespeichert.", Me.Kundennummer), "Erfolgreich gespeichert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Case Else
                 MessageBox.Show(String.Format("Sorry, während der Transaktion ist ein interner Fehler aufgetreten.{0}Bitte versuchen Sie es später erneut.", Environment.NewLine), "Interner Fehler aufgetreten", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Select
-        Return z = "1"
+        Return updateStatus = "1"
     End Function
 
     ''' <summary>
@@ -722,8 +722,8 @@ Public Class clsPartner
     ''' </summary>
     Public Function GetAllParameterOfCustomer(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal KeyParam As Common.Enumeration.SendenParameter) As DataTable
         Dim Row As DataRow
-        Dim bourceTable As Data.DataTable = New DataTable
-        With bourceTable.Columns
+        Dim parameterTable As Data.DataTable = New DataTable
+        With parameterTable.Columns
             .Add("id")
             .Add("value")
             .Add("default")
@@ -734,13 +734,13 @@ Public Class clsPartner
         Dim elementCustomer As XmlNode
 
         For Each elementCustomer In senderTable.ChildNodes
-            Row = bourceTable.NewRow
+            Row = parameterTable.NewRow
             Row("id") = elementCustomer.Attributes.GetNamedItem("id").InnerText
             Row("value") = elementCustomer.Attributes.GetNamedItem("value").InnerText
             Row("default") = elementCustomer.Attributes.GetNamedItem("default").InnerText
-            bourceTable.Rows.Add(Row)
+            parameterTable.Rows.Add(Row)
         Next
-        Return bourceTable
+        Return parameterTable
     End Function
 
     ''' <summary>
@@ -750,9 +750,7 @@ Public Class clsPartner
     Public Function GetAuftragshistorieOfCustomer(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal aVonDatum As Date, ByVal aBisDatum As Date) As XmlElement
         Dim objInformation As New ClientTerminal.WebServiceCustomerInformation.WebServiceCustomerInformation
         objInformation.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Kundeninformation)
-        Dim returnElement As XmlElement = objInformation.GetCustomerAuftragshistorie(aLogin.Username, aLogin.Password, aVonDatum, aBisDatum)
-        objInformation = Nothing
-        Return returnElement
+        Return objInformation.GetCustomerAuftragshistorie(aLogin.Username, aLogin.Password, aVonDatum, aBisDatum)
     End Function
 
     ''' <summary>
@@ -760,13 +758,10 @@ Public Class clsPartner
     ''' </summary>
     Public Function GetCurrentBudget(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal aKostenstelle As Common.Enumeration.Kostenstelle) As XmlElement
         Dim objInformation As ClientTerminal.WebServiceCustomerInformation.WebServiceCustomerInformation
-        Dim Budget As Double = 0
 
         objInformation = New ClientTerminal.WebServiceCustomerInformation.WebServiceCustomerInformation
         objInformation.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Kundeninformation)
-        Dim elementCustomer As XML.XmlElement = objInformation.GetCustomerBudget(aLogin.Username, aLogin.Password)
-
-        Return elementCustomer
+        Return objInformation.GetCustomerBudget(aLogin.Username, aLogin.Password)
     End Function
 
     Public Function CreateBudget(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal aBudgetList As XmlElement) As XmlElement
@@ -775,8 +770,7 @@ Public Class clsPartner
         objInformation.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Kundeninformation)
         ' Only the inner markup of aBudgetList is sent, without its own start and end tags, so
         ' aBudgetList must not be Nothing.
-        Dim reElementCustomer As XML.XmlElement = objInformation.CreateInvoice(aLogin.Username, aLogin.Password, aBudgetList.InnerXml)
-        Return reElementCustomer
+        Return objInformation.CreateInvoice(aLogin.Username, aLogin.Password, aBudgetList.InnerXml)
     End Function
 
     ''' <summary>
@@ -786,8 +780,7 @@ Public Class clsPartner
     Public Function GetSchriftverkehr(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal aSchrifttypid As Common.Enumeration.Schrifttyp, ByVal aDatumVon As Date, ByVal aDatumBis As Date) As XmlElement
         Dim objInformation As New ClientTerminal.WebServiceCustomerInformation.WebServiceCustomerInformation
         objInformation.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Kundeninformation)
-        Dim senderTable As XmlElement = objInformation.GetSchriftverkehr(aLogin.Username, aLogin.Password, aSchrifttypid, aDatumVon, aDatumBis)
-        Return senderTable
+        Return objInformation.GetSchriftverkehr(aLogin.Username, aLogin.Password, aSchrifttypid, aDatumVon, aDatumBis)
     End Function
 #End Region
 

@@ -19,15 +19,13 @@ Public Class clsSchrift
     Public Function DownloadInvoice(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal aInvoiceGuid As System.Guid) As Byte()
         Dim objInformation As New ClientTerminal.WebServiceCustomerInformation.WebServiceCustomerInformation
         objInformation.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Kundeninformation)
-        Dim reByte As Byte() = objInformation.GetInvoicePdf(aLogin.Username, aLogin.Password, aInvoiceGuid.ToString)
-        Return reByte
+        Return objInformation.GetInvoicePdf(aLogin.Username, aLogin.Password, aInvoiceGuid.ToString)
     End Function
 
     Public Function GetInvoiceUeberfaellig(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin) As XML.XmlElement
         Dim objInformation As New ClientTerminal.WebServiceCustomerInformation.WebServiceCustomerInformation
         objInformation.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Kundeninformation)
-        Dim senderTable As XML.XmlElement = objInformation.GetInvoiceVerzug(aLogin.Username, aLogin.Password)
-        Return senderTable
+        Return objInformation.GetInvoiceVerzug(aLogin.Username, aLogin.Password)
     End Function
 
     ''' <summary>
@@ -36,8 +34,7 @@ Public Class clsSchrift
     Public Function GetBestellungNotPaid(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin) As XML.XmlElement
         Dim objInformation As New ClientTerminal.WebServiceAdministration.WebServiceAdministration
         objInformation.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Administration)
-        Dim senderTable As XML.XmlElement = objInformation.GetBestellungenNichtBezahlt(aLogin.Username, aLogin.Password)
-        Return senderTable
+        Return objInformation.GetBestellungenNichtBezahlt(aLogin.Username, aLogin.Password)
     End Function
 
     Public Function SetZahlungseingang(ByVal aLogin As Schnittstelle.WebService.AppService.Login.clsLogin, ByVal aBankId As Long, ByVal aKontoauszugsnr As Integer, ByVal aSchriftId As String, ByVal aPartnerId As Long, ByVal aZahlungsbetrag As Double, ByVal aZahlungseingangsdatum As Date) As XML.XmlElement
@@ -50,9 +47,7 @@ Public Class clsSchrift
         Dim objInformation As New ClientTerminal.WebServiceAdministration.WebServiceAdministration
 
         objInformation.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Administration)
-        Dim elementCustomer As XML.XmlElement = objInformation.SetZahlungseingang(aLogin.Username, aLogin.Password, aBankId, aKontoauszugsnr, aSchriftId, aPartnerId, aZahlungsbetrag, bZahlung)
-
-        Return elementCustomer
+        Return objInformation.SetZahlungseingang(aLogin.Username, aLogin.Password, aBankId, aKontoauszugsnr, aSchriftId, aPartnerId, aZahlungsbetrag, bZahlung)
     End Function
 #End Region
 
