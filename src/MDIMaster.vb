@@ -90,11 +90,10 @@ Public Class MDIMaster
         Dim dt As DataTable = clsS.GetInvoiceUeberfaellig(pLogin)
         clsS = Nothing
 
-        ' This is a 0/1 flag, not a count. Nothing is shown when the service returns Nothing or an
-        ' empty table.
-        Dim CountOfDueInvoice As Integer = If(dt IsNot Nothing AndAlso dt.Rows.Count > 0, 1, 0)
+        ' Nothing is shown when the service returns Nothing or an empty table.
+        Dim HasDueInvoice As Integer = If(dt IsNot Nothing AndAlso dt.Rows.Count > 0, 1, 0)
 
-        If CountOfDueInvoice > 0 Then
+        If HasDueInvoice > 0 Then
             Dim ItemCount As Integer = 1
             Dim clsList As New Text.StringBuilder
 
@@ -113,13 +112,7 @@ Public Class MDIMaster
                 End If
             Next
 
-            Dim CountOfDueInvoices As Integer = dt.Rows.Count
-
-            If CountOfDueInvoices > 0 Then
-                MessageBox.Show(String.Concat("Bitte überweisen Sie noch Ihre überfälligen Bestellungen:", Environment.NewLine, clsList.ToString), "Überfällige Bestellungen", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Else
-                'Keine überfälligen Rechnungen
-            End If
+            MessageBox.Show(String.Concat("Bitte überweisen Sie noch Ihre überfälligen Bestellungen:", Environment.NewLine, clsList.ToString), "Überfällige Bestellungen", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
         ' The update prompt follows the invoice message, so both dialogs appear one after the
@@ -131,9 +124,7 @@ Public Class MDIMaster
         ' Any difference in the version strings triggers the prompt, including when the local
         ' version is newer. The comparison is ordinal, so "1.2" and "1.2.0" count as different.
         If Not cur_version.Equals(last_version) Then
-            Dim _result As System.Windows.Forms.DialogResult = MessageBox.Show(String.Format(My.Resources.Messages.DownloadCenter_MsgText, Environment.NewLine, last_version), String.Format(My.Resources.Messages.DownloadCenter_MsgTitle), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-
-            If _result = System.Windows.Forms.DialogResult.Yes Then
+            If MessageBox.Show(String.Format(My.Resources.Messages.DownloadCenter_MsgText, Environment.NewLine, last_version), String.Format(My.Resources.Messages.DownloadCenter_MsgTitle), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                 Call_MenueStart("update")
                 ' The startup picture is hidden once the update screen has been opened from this
                 ' prompt.
@@ -264,19 +255,19 @@ Public Class MDIMaster
     ''' </summary>
     Private Sub CallShortCutEvents_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mHelpToolStripShortCutItem.Click, mDeutschePostToolStripShortCutItem.Click, mFaxToolStripShortCutItem.Click, mBuchToolStripShortCutItem.Click, mAuftragshistorieStripShortCutItem.Click, mSmsStripShortCutItem.Click
         Dim calledName As String = String.Empty
-        Dim sUes As ToolStripButton = TryCast(sender, ToolStripButton)
+        Dim lButton As ToolStripButton = TryCast(sender, ToolStripButton)
 
-        If sUes IsNot Nothing Then
+        If lButton IsNot Nothing Then
             ' The test is True inside this If, so the first Case whose Equals returns True wins. A
             ' sender matching none of them leaves calledName empty, which produces the fallback
             ' message.
-            Select Case sUes IsNot Nothing
-                Case sUes.Equals(mDeutschePostToolStripShortCutItem) : calledName = "briefesenden"
-                Case sUes.Equals(mFaxToolStripShortCutItem) : calledName = "briefefaxen"
-                Case sUes.Equals(mSmsStripShortCutItem) : calledName = "smssenden"
-                Case sUes.Equals(mBuchToolStripShortCutItem) : calledName = "buchdruck"
-                Case sUes.Equals(mAuftragshistorieStripShortCutItem) : calledName = "auftragshistorie"
-                Case sUes.Equals(mHelpToolStripShortCutItem) : calledName = "help"
+            Select Case lButton IsNot Nothing
+                Case lButton.Equals(mDeutschePostToolStripShortCutItem) : calledName = "briefesenden"
+                Case lButton.Equals(mFaxToolStripShortCutItem) : calledName = "briefefaxen"
+                Case lButton.Equals(mSmsStripShortCutItem) : calledName = "smssenden"
+                Case lButton.Equals(mBuchToolStripShortCutItem) : calledName = "buchdruck"
+                Case lButton.Equals(mAuftragshistorieStripShortCutItem) : calledName = "auftragshistorie"
+                Case lButton.Equals(mHelpToolStripShortCutItem) : calledName = "help"
                 Case Else : calledName = String.Empty
             End Select
         End If
@@ -290,23 +281,23 @@ Public Class MDIMaster
     ''' </summary>
     Private Sub CallMenueEvents_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BriefeOnlineSendenToolStripMenuItem.Click, BriefeOnlineFaxenToolStripMenuItem.Click, BuchToolStripMenuItem.Click, AuftragshistorieToolStripMenuItem.Click, OnlineHilfeToolStripMenuItem.Click, UpdateOnlineToolStripMenuItem.Click, InfoToolStripMenuItem.Click, SmsOnlineSendenToolStripMenuItem.Click, GuthabenToolStripMenuItem.Click, KundeninfoToolStripMenuItem.Click, PartnerToolStripMenuItem.Click, SchriftverkehrToolStripMenuItem.Click, TestToolStripMenuItem.Click, OptionsToolStripMenuItem.Click
         Dim calledName As String = String.Empty
-        Dim sUes As ToolStripMenuItem = TryCast(sender, ToolStripMenuItem)
+        Dim lMenuItem As ToolStripMenuItem = TryCast(sender, ToolStripMenuItem)
 
-        If sUes IsNot Nothing Then
-            Select Case sUes IsNot Nothing
-                Case sUes.Equals(KundeninfoToolStripMenuItem) : calledName = "kundendaten"
-                Case sUes.Equals(BriefeOnlineSendenToolStripMenuItem) : calledName = "briefesenden"
-                Case sUes.Equals(BriefeOnlineFaxenToolStripMenuItem) : calledName = "briefefaxen"
-                Case sUes.Equals(SmsOnlineSendenToolStripMenuItem) : calledName = "smssenden"
-                Case sUes.Equals(BuchToolStripMenuItem) : calledName = "buchdruck"
-                Case sUes.Equals(AuftragshistorieToolStripMenuItem) : calledName = "auftragshistorie"
-                Case sUes.Equals(SchriftverkehrToolStripMenuItem) : calledName = "schriftverkehr"
-                Case sUes.Equals(OnlineHilfeToolStripMenuItem) : calledName = "help"
-                Case sUes.Equals(UpdateOnlineToolStripMenuItem) : calledName = "update"
-                Case sUes.Equals(InfoToolStripMenuItem) : calledName = "info"
-                Case sUes.Equals(GuthabenToolStripMenuItem) : calledName = "budget"
-                Case sUes.Equals(PartnerToolStripMenuItem) : calledName = "adminPartner"
-                Case sUes.Equals(TestToolStripMenuItem) : calledName = "dotest"
+        If lMenuItem IsNot Nothing Then
+            Select Case lMenuItem IsNot Nothing
+                Case lMenuItem.Equals(KundeninfoToolStripMenuItem) : calledName = "kundendaten"
+                Case lMenuItem.Equals(BriefeOnlineSendenToolStripMenuItem) : calledName = "briefesenden"
+                Case lMenuItem.Equals(BriefeOnlineFaxenToolStripMenuItem) : calledName = "briefefaxen"
+                Case lMenuItem.Equals(SmsOnlineSendenToolStripMenuItem) : calledName = "smssenden"
+                Case lMenuItem.Equals(BuchToolStripMenuItem) : calledName = "buchdruck"
+                Case lMenuItem.Equals(AuftragshistorieToolStripMenuItem) : calledName = "auftragshistorie"
+                Case lMenuItem.Equals(SchriftverkehrToolStripMenuItem) : calledName = "schriftverkehr"
+                Case lMenuItem.Equals(OnlineHilfeToolStripMenuItem) : calledName = "help"
+                Case lMenuItem.Equals(UpdateOnlineToolStripMenuItem) : calledName = "update"
+                Case lMenuItem.Equals(InfoToolStripMenuItem) : calledName = "info"
+                Case lMenuItem.Equals(GuthabenToolStripMenuItem) : calledName = "budget"
+                Case lMenuItem.Equals(PartnerToolStripMenuItem) : calledName = "adminPartner"
+                Case lMenuItem.Equals(TestToolStripMenuItem) : calledName = "dotest"
                 Case Else : calledName = String.Empty
             End Select
         End If
@@ -410,17 +401,17 @@ Public Class MDIMaster
     End Sub
 
     Private Sub Call_Help()
-        Dim frmsukrili As New frmHelper(ClientTerminal.Common.Enumeration.HelpPage.Start)
-        frmsukrili.Show()
-        frmsukrili.Show()
+        Dim frmHilfe As New frmHelper(ClientTerminal.Common.Enumeration.HelpPage.Start)
+        frmHilfe.Show()
+        frmHilfe.Show()
     End Sub
 
     Private Sub Call_Update()
-        Dim frmsukrili As New frmCurrentApplication(pLogin)
-        frmsukrili.Show()
-        frmsukrili.MdiParent = Me
-        frmsukrili.Show()
-        frmsukrili.BringToFront()
+        Dim frmUpdate As New frmCurrentApplication(pLogin)
+        frmUpdate.Show()
+        frmUpdate.MdiParent = Me
+        frmUpdate.Show()
+        frmUpdate.BringToFront()
     End Sub
 
     ''' <summary>

@@ -70,9 +70,7 @@ Public Class frmCurrentApplication
     Private Sub mBtnDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnDownload.Click
         ' Only a True result closes the main window (and with it this dialog), which ends the
         ' application; on False the dialog stays open.
-        Dim lngResultUpdateJob As Boolean = mCurrentVersion.DoUpdateJob
-
-        If ((lngResultUpdateJob = True)) Then
+        If ((mCurrentVersion.DoUpdateJob = True)) Then
             Call Me.MdiParent.Close()
         End If
 

@@ -82,7 +82,7 @@ Public Class frmCustomer
         clsf.SetControltyp(Common.Enumeration.Controltyp.Pflicht, mTxtAdressline2, Nothing)
         clsf.SetControltyp(Common.Enumeration.Controltyp.Pflicht, mTxtAdressline3, Nothing)
         clsf.SetControltyp(Common.Enumeration.Controltyp.Pflicht, mTxtMail, mLblMail)
-        Dim bool As Boolean = clsC.GetCustomer(pLogin)
+        clsC.GetCustomer(pLogin)
         mTxtKdnr.Text = clsC.Kundennummer
         mTxtAdressline1.Text = clsC.Kundenname
         mTxtAdressline1.Text = clsC.Adressline1
@@ -220,10 +220,8 @@ Public Class frmCustomer
             rowTmp.Item("value") = mTxtNewsletterAnrede.Text
             etCustomer.Rows.Add(rowTmp)
 
-            Dim std As XmlElement = clsf.DataTable2XML(etCustomer, "root")
-
             ' The login's user name and password travel with every update request.
-            Dim UpdateXML As XmlElement = wsCun.CustomerAdressUpdate(pLogin.Username, pLogin.Password, std)
+            Dim UpdateXML As XmlElement = wsCun.CustomerAdressUpdate(pLogin.Username, pLogin.Password, clsf.DataTable2XML(etCustomer, "root"))
             Dim strUpdate As String = String.Empty
             ' Each child node overwrites strUpdate, so only the last node's Update attribute
             ' decides the result. With no child nodes the string stays empty and the error message

@@ -11,7 +11,7 @@ Public Class frmLogin
     ''' <summary>
     ''' Counts failures for the lifetime of this form. The third failure closes it.
     ''' </summary>
-    Private lLoginFailedCounter As Integer = 0
+    Private mLoginFailedCounter As Integer = 0
 
 #End Region
 
@@ -25,12 +25,12 @@ Public Class frmLogin
         Select Case blnLogin
 
             Case False
-                lLoginFailedCounter = lLoginFailedCounter + 1
+                mLoginFailedCounter = mLoginFailedCounter + 1
 
                 ' Example: the second failure shows "2 von max. 3 Fehlversuchen" with a retry
                 ' hint, and the third shows the exit notice instead.
-                MessageBox.Show(CStr("Ups, " & CStr(lLoginFailedCounter) & " von max. 3 Fehlversuchen." _
-                                & System.Environment.NewLine & IIf(lLoginFailedCounter < 3, _
+                MessageBox.Show(CStr("Ups, " & mLoginFailedCounter & " von max. 3 Fehlversuchen." _
+                                & System.Environment.NewLine & IIf(mLoginFailedCounter < 3, _
                                         "Bitte erneut versuchen.", "Die Anwendung wird beendet.")), _
                                         "Login failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
@@ -53,7 +53,7 @@ Public Class frmLogin
 
         ' This runs after either branch. On the third failure it closes the form once the message
         ' has been acknowledged.
-        If lLoginFailedCounter >= 3 Then Me.Close()
+        If mLoginFailedCounter >= 3 Then Me.Close()
 
     End Sub
 

@@ -117,7 +117,6 @@ Public Class frmPartner
     Private Sub ListViewResize()
         With mLvPartner
             Dim total As Integer = .Width
-            Dim max As Integer = .Columns.Count
             ' Widths are percentages of the list width and add up to 91%. With a width of 756, one
             ' percent is 7.56, so column 0 gets 9 * 7.56 = 68.04, stored as 68.
             .Columns(0).Width = 9 * (total * 0.01)
@@ -133,9 +132,7 @@ Public Class frmPartner
     End Sub
 
     Private Sub mBtnSaveZahlungseingang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnSaveZahlungseingang.Click
-        Dim bCheck As Boolean = CheckData()
-
-        If bCheck = False Then
+        If CheckData() = False Then
             Exit Sub
         End If
 

@@ -48,7 +48,7 @@ Public Class frmPartnerNeu
 
 #Region "Form automations"
 
-    Private Sub frmPartner_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmPartnerNeu_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         PrepareGui()
 
@@ -73,20 +73,20 @@ Public Class frmPartnerNeu
         ' CInt in SavePartner turns them back into numbers.
         dt.Columns.Add("key")
         dt.Columns.Add("value")
-        Dim dr1 As DataRow = dt.NewRow
-        dr1.Item(0) = 1
-        dr1.Item(1) = "per Mail"
-        dt.Rows.Add(dr1)
-        dr1 = Nothing
-        Dim dr2 As DataRow = dt.NewRow
-        dr2.Item(0) = 2
-        dr2.Item(1) = "per Post"
-        dt.Rows.Add(dr2)
-        dr2 = Nothing
-        Dim dr3 As DataRow = dt.NewRow
-        dr3.Item(0) = 3
-        dr3.Item(1) = "per Fax"
-        dt.Rows.Add(dr3)
+        Dim drMail As DataRow = dt.NewRow
+        drMail.Item(0) = 1
+        drMail.Item(1) = "per Mail"
+        dt.Rows.Add(drMail)
+        drMail = Nothing
+        Dim drPost As DataRow = dt.NewRow
+        drPost.Item(0) = 2
+        drPost.Item(1) = "per Post"
+        dt.Rows.Add(drPost)
+        drPost = Nothing
+        Dim drFax As DataRow = dt.NewRow
+        drFax.Item(0) = 3
+        drFax.Item(1) = "per Fax"
+        dt.Rows.Add(drFax)
         mCbRechnungsversand.DataSource = dt
         mCbRechnungsversand.ValueMember = "key"
         mCbRechnungsversand.DisplayMember = "value"
@@ -164,7 +164,7 @@ Public Class frmPartnerNeu
         End If
 
         'Wenn Parameter OK, dann Partner selektieren und füllen
-        Dim success As Boolean = clsC.GetCustomerByCustomerId(pLogin, mPartnerId)
+        clsC.GetCustomerByCustomerId(pLogin, mPartnerId)
 
         mTxtAdressline1.Text = clsC.Kundenname
         mTxtKdnr.Text = clsC.Kundennummer
@@ -288,9 +288,7 @@ Public Class frmPartnerNeu
         clsC.BemerkungIntern = mRtbBemerkung.Text
 
         ' mPartnerId is passed unchanged. It is -1 when the dialog was opened without an id.
-        Dim success As Boolean = clsC.SetCustomerByCustomerId(pLogin, mPartnerId)
-
-        Return success
+        Return clsC.SetCustomerByCustomerId(pLogin, mPartnerId)
 
     End Function
 
@@ -327,7 +325,7 @@ Public Class frmPartnerNeu
                         & Environment.NewLine & "Die Funktion ist noch im Aufbau.", "Mailversand", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Private Sub mBtnAllgemein2Anschrift_Click(sender As Object, e As EventArgs) _
+    Private Sub mBtnNav_Click(sender As Object, e As EventArgs) _
     Handles mBtnNav12.Click _
     , mBtnNav21.Click, mBtnNav23.Click _
     , mBtnNav32.Click, mBtnNav34.Click _
@@ -344,17 +342,17 @@ Public Class frmPartnerNeu
 
             ' A button without a Tag gives CStr(Nothing) = "". Splitting that yields one element,
             ' so the length check below skips it.
-            Dim aIds As String = CStr(btn.Tag)
+            Dim lTag As String = CStr(btn.Tag)
 
-            Dim ids() As String = aIds.Split("-"c)
+            Dim ids() As String = lTag.Split("-"c)
             If ids.Length = 2 Then
 
-                Dim idTo As Integer
-                Integer.TryParse(ids(0), idTo)
                 Dim idFrom As Integer
-                Integer.TryParse(ids(1), idFrom)
+                Integer.TryParse(ids(0), idFrom)
+                Dim idTo As Integer
+                Integer.TryParse(ids(1), idTo)
 
-                SelectTapPages(idFrom)
+                SelectTabPage(idTo)
 
             End If
 
@@ -362,7 +360,7 @@ Public Class frmPartnerNeu
 
     End Sub
 
-    Private Sub SelectTapPages(aTabPageToId As Integer)
+    Private Sub SelectTabPage(aTabPageToId As Integer)
 
         ' Only 1 to TabPages.Count is accepted. Anything else leaves the current page selected.
         If aTabPageToId < 1 Then

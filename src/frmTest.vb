@@ -35,10 +35,7 @@ Public Class frmTest
 
 #End Region
 
-    ''' <summary>
-    ''' The handler name does not match the form name. The Handles clause is what ties it to Load.
-    ''' </summary>
-    Private Sub frmSerialPdfPrinter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         clsf.SetButtonImage(mBtnCreateSerialPDF, Enumeration.ButtonImages.Pdf)
     End Sub
 End Class
