@@ -45,34 +45,6 @@ Public Class frmAuftragsHistorie
             .mDtpVon.Value = DateSerial(Today.Year, Today.Month, 1)
             .mDtpBis.Value = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 1, mDtpVon.Value))
 
-            Dim dtMonate As New DataTable
-            Dim drMonat As DataRow
-            dtMonate.Columns.Add("value")
-            dtMonate.Columns.Add("text")
-
-            Dim CurColInfo As Globalization.CultureInfo
-
-            For i As Integer = 1 To 12
-                CurColInfo = System.Globalization.CultureInfo.CurrentCulture
-                drMonat = dtMonate.NewRow
-                drMonat("value") = i
-                drMonat("text") = CurColInfo.DateTimeFormat.MonthNames(i - 1)
-                dtMonate.Rows.Add(drMonat)
-            Next
-
-            Dim dtYear As New DataTable
-            Dim drYear As DataRow
-
-            dtYear.Columns.Add("value")
-            dtYear.Columns.Add("text")
-
-            For i As Integer = Today.Year - 10 To Today.Year
-                drYear = dtYear.NewRow
-                drYear("value") = i
-                drYear("text") = i
-                dtYear.Rows.Add(drYear)
-            Next
-
             clsf.SetButtonImage(mBtnSchliessen, ButtonImages.Leave)
             clsf.SetButtonImage(mBtnAktualisieren, ButtonImages.Refresh)
             clsf.SetButtonImage(mBtnExportieren, ButtonImages.Export)
@@ -95,7 +67,7 @@ Public Class frmAuftragsHistorie
         End With
     End Sub
 
-    Private Sub frmPrepareOrder__HelpButtonClicked(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.HelpButtonClicked
+    Private Sub frmAuftragsHistorie_HelpButtonClicked(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.HelpButtonClicked
         StartHelper()
     End Sub
 
@@ -190,13 +162,10 @@ Public Class frmAuftragsHistorie
     Private Sub ListViewResize()
 
         Dim iWidth As Integer
-        Dim iCols As Integer
 
         With Me.mDlvwAuftragshistorie
             iWidth = .Width
-            iCols = .Columns.Count
             ' Definiert Spaltenbreite. 
-            .Columns(0).Width = CInt(22 * (iWidth * 0.01))
             .Columns(0).Width = CInt(22 * (iWidth * 0.01))
             .Columns(1).Width = CInt(38 * (iWidth * 0.01))
             .Columns(2).Width = CInt(15 * (iWidth * 0.01))
@@ -218,15 +187,13 @@ Public Class frmAuftragsHistorie
     Private Sub mBtnExportieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnExportieren.Click
         Dim frmExport As frmExport
 
-        Dim mySubItems As Array = Split(String.Format("{0};{1};{2};{3};{4}", "Auftragstermin", "Auftragsart", "Betrag Netto", "MwSt", "Betrag inkl. MwSt"), ";")
-
-        Dim DummyArray() As String = TryCast(mySubItems, String())
+        Dim SpaltenNamen() As String = Split(String.Format("{0};{1};{2};{3};{4}", "Auftragstermin", "Auftragsart", "Betrag Netto", "MwSt", "Betrag inkl. MwSt"), ";")
 
         Dim AliasSpalten As List(Of String)
         AliasSpalten = New List(Of String)
 
-        For i As Integer = 0 To DummyArray.Length - 1
-            AliasSpalten.Add(DummyArray(i))
+        For i As Integer = 0 To SpaltenNamen.Length - 1
+            AliasSpalten.Add(SpaltenNamen(i))
         Next
 
         ' 18.02.2012 Formatierung der Spalten
@@ -283,7 +250,7 @@ Public Class frmAuftragsHistorie
             dBetragMwst = Math.Round(dBetragMwst * 0.01, 2)
 
             dRow = dTab.NewRow
-            dRow("Actiondate") = CDate(dDatum)
+            dRow("Actiondate") = dDatum
             dRow("Auftragsart") = strKostenstelleBez
             dRow("BetragNetto") = dBetragNetto
             dRow("BetragMwst") = dBetragMwst

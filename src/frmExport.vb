@@ -91,7 +91,7 @@ Public Class frmExport
     ''' The title-bar help button only appears because the designer turns off both MaximizeBox and
     ''' MinimizeBox. Without that, this event never fires.
     ''' </summary>
-    Private Sub frmFinalOrderParameter__HelpButtonClicked(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.HelpButtonClicked
+    Private Sub frmExport_HelpButtonClicked(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.HelpButtonClicked
 
         StartHelper()
 
@@ -101,8 +101,8 @@ Public Class frmExport
 #Region "Exportbox"
     Private Sub SetAndFillExportBox()
 
-        Dim mTble As New DataTable
-        With mTble
+        Dim dtExportTypen As New DataTable
+        With dtExportTypen
             .Columns.Add("value", GetType(Int32))
             .Columns.Add("text")
         End With
@@ -112,20 +112,20 @@ Public Class frmExport
             ' Undefined is never offered. Any other value the selection cannot map falls to Case
             ' Else in the click handler.
             If Not eType.Equals(Common.Enumeration.Exporttyp.Undefined) Then
-                Dim dr As DataRow = mTble.NewRow
-                ' The value is stored as Int32 so that SelectedValue at 285 and the cast at 305
-                ' compare by number. The enum name itself is the display text.
+                Dim dr As DataRow = dtExportTypen.NewRow
+                ' The value is stored as Int32 so that the SelectedValue set below and the CType in
+                ' mBtnExportieren_Click compare by number. The enum name itself is the display text.
                 dr(0) = Convert.ToInt32(eType)
                 dr(1) = eType.ToString
-                mTble.Rows.Add(dr)
+                dtExportTypen.Rows.Add(dr)
             End If
         Next
 
-        If mTble.Rows.Count > 0 Then
+        If dtExportTypen.Rows.Count > 0 Then
             With mcbExportFormat
-                .DataSource = mTble
-                .ValueMember = mTble.Columns(0).ToString
-                .DisplayMember = mTble.Columns(1).ToString
+                .DataSource = dtExportTypen
+                .ValueMember = dtExportTypen.Columns(0).ToString
+                .DisplayMember = dtExportTypen.Columns(1).ToString
             End With
 
             ' When the preset is Undefined, the combo stays on the first bound row.
@@ -149,16 +149,15 @@ Public Class frmExport
 
     Private Sub mBtnExportieren_Click(sender As System.Object, e As System.EventArgs) Handles mBtnExportieren.Click
 
-        Dim ret As Boolean = False
         Dim enumSelected As Common.Enumeration.Exporttyp = CType(mcbExportFormat.SelectedValue, Common.Enumeration.Exporttyp)
 
         Select Case enumSelected
 
             Case Common.Enumeration.Exporttyp.Excel
-                ret = ExportToExcel()
+                ExportToExcel()
 
             Case Common.Enumeration.Exporttyp.XML
-                ret = ExportToXml()
+                ExportToXml()
 
             Case Else
                 MessageBox.Show(My.Resources.Messages.FormatUngueltig_MsgText, My.Resources.Messages.FormatUngueltig_MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -246,9 +245,9 @@ Public Class frmExport
                 ' Each mFormat entry must be "number;text", for example "2;Price", which gives
                 ' iRow 2 and sHead "Price". A non-numeric first part or a missing ';' throws here,
                 ' outside the Try, and aborts the export.
-                Dim mValues As Array = item.Split(CType(";", Char))
-                Dim iRow As Integer = Convert.ToInt32(mValues(0))
-                Dim sHead As String = CStr(mValues(1))
+                Dim arrWerte As Array = item.Split(";"c)
+                Dim iRow As Integer = Convert.ToInt32(arrWerte(0))
+                Dim sHead As String = CStr(arrWerte(1))
 
                 Try
                     For Each dR As DataRow In dst.Rows
@@ -260,52 +259,52 @@ Public Class frmExport
             Next
         End If
 
-        Dim mXmlElement As XmlElement = clsf.DataTable2XML(dst, "DataExport")
+        Dim xmlExport As XmlElement = clsf.DataTable2XML(dst, "DataExport")
 
-        Dim mXmlDoc As New XmlDocument
+        Dim xmlDoc As New XmlDocument
         ' The element's children are re-rooted under a new DataExport element with a UTF-8
         ' declaration. LoadXml throws if that inner markup is not well-formed.
-        mXmlDoc.LoadXml(String.Format("{0}{1}{2}", _
-                                      "<?xml version=""1.0"" encoding=""UTF-8""?><DataExport>", _
-                                      mXmlElement.InnerXml.ToString, _
-                                      "</DataExport>"))
+        xmlDoc.LoadXml(String.Format("{0}{1}{2}", _
+                                     "<?xml version=""1.0"" encoding=""UTF-8""?><DataExport>", _
+                                     xmlExport.InnerXml, _
+                                     "</DataExport>"))
 
-        If mXmlDoc.InnerXml.ToString.Length <= 0 Then
+        If xmlDoc.InnerXml.Length <= 0 Then
             Return False
         End If
 
 
-        Dim mFilename As String = String.Empty
-        Dim mNow As Date
+        Dim sDateiname As String = String.Empty
+        Dim dJetzt As Date
 
-        mNow = Now()
+        dJetzt = Now()
 
         ' The suggested name follows the pattern year-month-day hour.minute.xml, with month and
         ' time parts zero-padded, so month 3 becomes "03". The period replaces ':', which Windows
         ' file names cannot contain. Seconds are left out, so two exports in the same minute
         ' suggest the same name.
-        mFilename &= String.Format("{0}-", mNow.Year)
-        mFilename &= String.Format("{0}-", IIf(mNow.Month < 10, String.Format("0{0}", mNow.Month), mNow.Month))
-        mFilename &= String.Format("{0} ", IIf(mNow.Day < 10, String.Format("0{0}", mNow.Day), mNow.Day))
-        mFilename &= String.Format("{0}.", IIf(mNow.Hour < 10, String.Format("0{0}", mNow.Hour), mNow.Hour))
-        mFilename &= String.Format("{0}.xml", IIf(mNow.Minute < 10, String.Format("0{0}", mNow.Minute), mNow.Minute))
+        sDateiname &= String.Format("{0}-", dJetzt.Year)
+        sDateiname &= String.Format("{0}-", IIf(dJetzt.Month < 10, String.Format("0{0}", dJetzt.Month), dJetzt.Month))
+        sDateiname &= String.Format("{0} ", IIf(dJetzt.Day < 10, String.Format("0{0}", dJetzt.Day), dJetzt.Day))
+        sDateiname &= String.Format("{0}.", IIf(dJetzt.Hour < 10, String.Format("0{0}", dJetzt.Hour), dJetzt.Hour))
+        sDateiname &= String.Format("{0}.xml", IIf(dJetzt.Minute < 10, String.Format("0{0}", dJetzt.Minute), dJetzt.Minute))
 
         With mSaveFileDialog
             .Title = "XML-Export"
             .Filter = "XML Exportdatei (*.xml) |*.xml"
-            .FileName = mFilename
+            .FileName = sDateiname
 
             ' Cancelling writes nothing and returns False.
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-                Dim mofn As String = .FileName
-                mXmlDoc.Save(mofn)
+                Dim sDateipfad As String = .FileName
+                xmlDoc.Save(sDateipfad)
 
                 Dim res As DialogResult = MessageBox.Show(My.Resources.Messages.OeffnenDatei_MsgText, My.Resources.Messages.OeffnenDatei_MsgTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
                 If res = Windows.Forms.DialogResult.Yes Then
                     ' This opens the file with whatever program Windows associates with .xml.
-                    Process.Start(mofn)
+                    Process.Start(sDateipfad)
                 End If
 
                 ret = True

@@ -164,10 +164,9 @@ Public Class frmOrder
       ' Skip everything but edits
       If mDgvBudget(e.ColumnIndex, e.RowIndex).IsInEditMode = False Then Return
 
-      Dim valueCanConvertToDouble As Double
       Try
          ' Check if New Value can convert to double
-         valueCanConvertToDouble = Convert.ToDouble(mDgvBudget(e.ColumnIndex, e.RowIndex).EditedFormattedValue)
+         Convert.ToDouble(mDgvBudget(e.ColumnIndex, e.RowIndex).EditedFormattedValue)
          mAbgelehnterWert = Nothing
       Catch ex As Exception
          ' Cancelling keeps focus in the cell until a number is entered.
@@ -213,15 +212,12 @@ Public Class frmOrder
    Private Sub CellFormatting(ByVal aFormatValue As Double, ByVal aColIndex As Integer, ByVal aRowIndex As Integer)
       ' Stores the value as text with two decimals in the current culture, for example 70 becomes
       ' "70,00" under de-DE.
-      mDgvBudget.Item(aColIndex, aRowIndex).Value = String.Format("{0}", aFormatValue.ToString("N2"))
+      mDgvBudget.Item(aColIndex, aRowIndex).Value = aFormatValue.ToString("N2")
    End Sub
 
    Private Sub ActivateButton()
-      ' Get Budget
-      Dim newBudget As Double = GetNewBudget()
-
       ' activate Oder
-      mBtnOrder.Enabled = If(newBudget > 0, True, False)
+      mBtnOrder.Enabled = If(GetNewBudget() > 0, True, False)
    End Sub
 
    Private Sub CalculateGrid()
@@ -272,7 +268,6 @@ Public Class frmOrder
          mDgvBudget.Rows.Item(iLastRow).DefaultCellStyle.BackColor = Color.DarkOrange
 
          ' Add total to Budget DataSource
-         Dim iRow As Integer = 0
          ' There is no Exit For here, so every table row with key "-1" receives the totals.
          For Each row As DataRow In mBudgetList.Rows
             If row("KostenstelleEnum").Equals(mDgvBudget.Item(0, iLastRow).Value) Then
@@ -280,22 +275,21 @@ Public Class frmOrder
                row("GrowBudget") = totalGrowBudget
                row("NewBudget") = totalNewBudget
             End If
-            iRow += 1
          Next
       End If
 
       ' Set Formated foreach row
       ' foreach row in Datasource
-      Dim iFor As Integer = 0
+      Dim iGridRow As Integer = 0
 
-      ' iFor is used as the grid row index, so this relies on the grid rows staying in the same
-      ' order as mBudgetList.
+      ' The table row number doubles as the grid row index, so this relies on the grid rows
+      ' staying in the same order as mBudgetList.
       For Each row As DataRow In mBudgetList.Rows
-         CellFormatting(CDbl(row("CurrentBudget")), 2, iFor)
-         CellFormatting(CDbl(row("GrowBudget")), 3, iFor)
-         CellFormatting(CDbl(row("NewBudget")), 4, iFor)
+         CellFormatting(CDbl(row("CurrentBudget")), 2, iGridRow)
+         CellFormatting(CDbl(row("GrowBudget")), 3, iGridRow)
+         CellFormatting(CDbl(row("NewBudget")), 4, iGridRow)
 
-         iFor += 1
+         iGridRow += 1
       Next
 
       ' Set Formated Total
@@ -355,9 +349,9 @@ Public Class frmOrder
          ' Foreach Columns
          For iColumn As Integer = 2 To mDgvBudget.ColumnCount - 1
             ' Convert to Double, in the current culture the values were written in
-            Dim dowget As Double = Double.Parse(CStr(mDgvBudget(iColumn, i).Value), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CurrentCulture)
+            Dim cellValue As Double = Double.Parse(CStr(mDgvBudget(iColumn, i).Value), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CurrentCulture)
             ' Set Formated
-            CellFormatting(dowget, iColumn, i)
+            CellFormatting(cellValue, iColumn, i)
 
          Next
       Next
@@ -385,10 +379,10 @@ Public Class frmOrder
 
    Private Function CreateOrder() As Boolean
       ' Get DataTable
-      Dim mResultDT As DataTable = clsPartner.CreateBudget(pLogin, mBudgetList)
+      Dim resultDt As DataTable = clsPartner.CreateBudget(pLogin, mBudgetList)
 
       ' Get Result
-      If mResultDT.Rows.Count >= 1 Then
+      If resultDt.Rows.Count >= 1 Then
          ' Refresh Datagrid
          SetStandards()
          SetAndFillDataGridHeadline()
@@ -397,36 +391,30 @@ Public Class frmOrder
          ' Re-evaluated against the freshly loaded balances.
          ActivateButton()
 
-         Dim resultDialog As DialogResult = DialogResult.Yes
+         Dim invoiceGuid As Guid
 
-         If resultDialog = DialogResult.Yes Then
+         For Each row As DataRow In resultDt.Rows
 
-            Dim invoiceGuid As Guid
+            ' When several rows come back, only the last row's invoice is downloaded. A value
+            ' that is not a GUID throws here.
+            invoiceGuid = New Guid(row.Item("invoiceguid").ToString)
 
-            For Each row As DataRow In mResultDT.Rows
+         Next
 
-               ' When several rows come back, only the last row's invoice is downloaded. A value
-               ' that is not a GUID throws here.
-               invoiceGuid = New Guid(row.Item("invoiceguid").ToString)
+         Dim invoicePath As String = clsSchrift.DownloadInvoice(pLogin, invoiceGuid)
+         Dim invoiceExists As Boolean = System.IO.File.Exists(invoicePath)
 
-            Next
-
-            Dim mInvoicePath As String = clsSchrift.DownloadInvoice(pLogin, invoiceGuid)
-            Dim mRenderFile As Boolean = System.IO.File.Exists(mInvoicePath)
-
-            ' The invoice view and note appear only if the downloaded file exists. Otherwise
-            ' nothing is shown.
-            If mRenderFile = True Then
-               With Me.mWebBrowserInvoice
-                  .Visible = True
-                  .Url = New Uri(mInvoicePath)
-               End With
-               Me.mGroupBoxInvoiceInfo.Visible = True
-               Me.mGroupBoxInvoiceInfo.Text = My.Resources.Forms.text_OrderGroupTitle
-               mLblInvoiceInfo.Text = String.Format(My.Resources.Forms.Text_OrderCreateInfo, Environment.NewLine)
-               mLblInvoiceInfo.Visible = True
-            End If
-
+         ' The invoice view and note appear only if the downloaded file exists. Otherwise
+         ' nothing is shown.
+         If invoiceExists = True Then
+            With Me.mWebBrowserInvoice
+               .Visible = True
+               .Url = New Uri(invoicePath)
+            End With
+            Me.mGroupBoxInvoiceInfo.Visible = True
+            Me.mGroupBoxInvoiceInfo.Text = My.Resources.Forms.text_OrderGroupTitle
+            mLblInvoiceInfo.Text = String.Format(My.Resources.Forms.Text_OrderCreateInfo, Environment.NewLine)
+            mLblInvoiceInfo.Visible = True
          End If
 
       Else
@@ -441,7 +429,7 @@ Public Class frmOrder
 
 #Region "Budget"
    Private Function GetNewBudget() As Double
-      Dim iBudget As Double = 0
+      Dim sumBudget As Double = 0
 
       ' Sums only the increases and leaves out the total row keyed "-1". Any value that won't
       ' convert resets the running sum to 0 and the loop goes on, so increases of 10, "x" and 5
@@ -450,15 +438,15 @@ Public Class frmOrder
          For Each row As DataRow In mBudgetList.Rows
             If Not row("KostenstelleEnum").Equals("-1") Then
                Try
-                  iBudget += Convert.ToDouble(row("GrowBudget").ToString)
+                  sumBudget += Convert.ToDouble(row("GrowBudget").ToString)
                Catch ex As Exception
-                  iBudget = 0
+                  sumBudget = 0
                End Try
             End If
          Next
       End If
 
-      Return iBudget
+      Return sumBudget
    End Function
 
    Private Sub EditItem()

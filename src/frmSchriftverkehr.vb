@@ -31,7 +31,7 @@ Public Class frmSchriftverkehr
 
     End Sub
 
-    Private Sub frmSms_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSchriftverkehr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         PrepareGui()
 
@@ -121,7 +121,7 @@ Public Class frmSchriftverkehr
     ''' selection.
     ''' </summary>
     Private Sub mLvOrder_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles mLvOrder.DoubleClick
-        Dim ret As Boolean = GetSchriftGuidAndShow(Me.mLvOrder)
+        GetSchriftGuidAndShow(Me.mLvOrder)
     End Sub
 
     ''' <summary>
@@ -129,7 +129,7 @@ Public Class frmSchriftverkehr
     ''' GetSchriftGuidAndShow then returns without loading anything.
     ''' </summary>
     Private Sub mLvInvoice_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mLvInvoice.SelectedIndexChanged
-        Dim ret As Boolean = GetSchriftGuidAndShow(Me.mLvInvoice)
+        GetSchriftGuidAndShow(Me.mLvInvoice)
     End Sub
 
 #End Region
@@ -154,27 +154,25 @@ Public Class frmSchriftverkehr
     End Sub
 
     Private Sub FillOrder()
-        Dim ret As Boolean = False
         ' DateAdd clamps to the last valid day, so 31 August goes back to 28 or 29 February.
         Dim dtFrom As DateTime = DateAdd(DateInterval.Month, -6, Now)
         Dim dtTo As DateTime = Now()
 
         Dim dtOrder As DataTable = clsPartner.GetSchriftverkehr(pLogin, Common.Enumeration.Schrifttyp.Bestellung, dtFrom, dtTo)
 
-        ret = FillListView(Me.mLvOrder, dtOrder)
+        FillListView(Me.mLvOrder, dtOrder)
     End Sub
 
     Private Sub FillInvoice()
-        Dim ret As Boolean = False
         Dim dtFrom As DateTime = DateAdd(DateInterval.Month, -6, Now)
         Dim dtTo As DateTime = Now()
 
-        Dim dtOrder As DataTable = clsPartner.GetSchriftverkehr(pLogin, Common.Enumeration.Schrifttyp.Rechnung, dtFrom, dtTo)
+        Dim dtInvoice As DataTable = clsPartner.GetSchriftverkehr(pLogin, Common.Enumeration.Schrifttyp.Rechnung, dtFrom, dtTo)
 
-        ret = FillListView(Me.mLvInvoice, dtOrder)
+        FillListView(Me.mLvInvoice, dtInvoice)
     End Sub
 
-    Private Function FillListView(ByVal aListviewFilling As ListView, ByVal lData As DataTable) As Boolean
+    Private Function FillListView(ByVal aListviewFilling As ListView, ByVal aData As DataTable) As Boolean
         With aListviewFilling
             ' Clear removes both the items and the columns, so the list is rebuilt from scratch on
             ' every fill.
@@ -198,7 +196,7 @@ Public Class frmSchriftverkehr
         Dim betragBrutto As Double
 
         Dim lvItem As ListViewItem
-        For Each r As DataRow In lData.Rows
+        For Each r As DataRow In aData.Rows
             ' Amounts are parsed with German number rules, so "1.234,50" becomes 1234.5.
             ' ToString("N2") then formats them with the current culture, which gives "1,234.50"
             ' under en-US.
@@ -206,10 +204,10 @@ Public Class frmSchriftverkehr
             betragMwSt = Double.Parse(r("BetragMwSt"), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CreateSpecificCulture("de-DE"))
             betragBrutto = Double.Parse(r("BetragBrutto"), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CreateSpecificCulture("de-DE"))
 
-            Dim Description As String = "{0};{1};{2};{3};{4};{5}"
+            Dim lineFormat As String = "{0};{1};{2};{3};{4};{5}"
             ' Fields are joined with ";" and then split again. A ";" inside any value would give
             ' the row extra subitems and shift the later columns.
-            Dim arryStr() As String = Split(String.Format(Description, _
+            Dim arryStr() As String = Split(String.Format(lineFormat, _
                                                           r("sid").ToString, _
                                                           r("schriftverkehrnummer").ToString, _
                                                           r("erstelltam").ToString, _
@@ -236,7 +234,6 @@ Public Class frmSchriftverkehr
     Private Sub ListViewResize(ByVal aListviewFilling As ListView)
         With aListviewFilling
             Dim w As Integer = .Width
-            Dim iCol As Integer = .Columns.Count
 
             .Columns(0).Width = 0
             ' Widths are percentages of the list width and add up to 215%, so the list scrolls
@@ -252,15 +249,14 @@ Public Class frmSchriftverkehr
     
     Private Function GetSchriftAsPdf(ByVal aSchriftverkehrGuid As Guid) As Boolean
         Dim clsS As New ClientTerminal.AppService.JobService.Schrift.clsSchrift(pLogin)
-        Dim f As String = clsS.DownloadInvoice(pLogin, aSchriftverkehrGuid)
+        Dim invoicePath As String = clsS.DownloadInvoice(pLogin, aSchriftverkehrGuid)
         ' If the download gives no existing file, the browser stays hidden and True is still
         ' returned.
-        If IO.File.Exists(f) Then
+        If IO.File.Exists(invoicePath) Then
             With Me.mWebBrowserSchriftverkehr
                 .Visible = True
-                .Url = New Uri(f)
+                .Url = New Uri(invoicePath)
             End With
-            Me.mWebBrowserSchriftverkehr.Visible = True
         End If
 
 
@@ -277,10 +273,9 @@ Public Class frmSchriftverkehr
         If index < 0 Then Exit Function
 
         ' Throws FormatException if the sid text is not a GUID.
-        Dim s As Guid = New Guid(aSelectedListview.Items(index).Text)
+        Dim schriftGuid As Guid = New Guid(aSelectedListview.Items(index).Text)
 
-        Dim ret As Boolean = GetSchriftAsPdf(s)
-        Return ret
+        Return GetSchriftAsPdf(schriftGuid)
     End Function
 
 #End Region
