@@ -38,14 +38,13 @@ Public Class frmBriefversand
         StartHelper()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBriefversand_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PrepareGui()
     End Sub
 
     Private Sub frmPrepareOrder_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' A True result from doClose cancels the close.
-        Dim aFlg As Boolean = doClose()
-        e.Cancel = aFlg
+        e.Cancel = doClose()
     End Sub
 
     Private Sub mBtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnSave.Click
@@ -125,7 +124,7 @@ Public Class frmBriefversand
                                                         bItem.Pdf, _
                                                         bItem.PdfPageCounter, _
                                                         bItem.PdfCreated, _
-                                                        Math.Round(Convert.ToDouble(bItem.PdfSize) * 1, 3) & " KB", _
+                                                        Math.Round(bItem.PdfSize, 3) & " KB", _
                                                         String.Format(My.Resources.Forms.Text_Euroformat, bItem.Sendekosten * 0.01), _
                                                         bItem.Message}
 
@@ -165,20 +164,20 @@ Public Class frmBriefversand
         If mListFiles.SelectedItems.Count > 0 Then
             Dim aDialogResult As DialogResult = MessageBox.Show(My.Resources.Messages.Entfernen_MsgText, My.Resources.Messages.Entfernen_MsgTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If aDialogResult.Equals(DialogResult.Yes) Then
-                Dim aFlagCounter As Integer = 0
+                Dim aAnzahlEntfernt As Integer = 0
                 For Each item As ListViewItem In mListFiles.SelectedItems
                     '.....pos merker
-                    Dim aFlagIndex As Integer = item.Index
+                    Dim aIndex As Integer = item.Index
                     'Nach dem ersten löschen wird index geändert.....wegen 
                     'rechnen um immer auf den richtigen Eintrag zu kommen
-                    If 0 <= aFlagIndex - aFlagCounter AndAlso clsBrief.BriefOrder.Count >= aFlagIndex - aFlagCounter Then
+                    If 0 <= aIndex - aAnzahlEntfernt AndAlso clsBrief.BriefOrder.Count >= aIndex - aAnzahlEntfernt Then
                         ' SelectedItems is walked in index order, and each RemoveAt moves later
                         ' entries down by one, so the number already removed is subtracted.
                         ' Example: with rows 2 and 5 selected, index 2 is removed, then 5 - 1 = 4.
                         ' The ListView itself is not touched here; it is rebuilt from BriefOrder
                         ' below.
-                        clsBrief.BriefOrder.RemoveAt(aFlagIndex - aFlagCounter)
-                        aFlagCounter += 1
+                        clsBrief.BriefOrder.RemoveAt(aIndex - aAnzahlEntfernt)
+                        aAnzahlEntfernt += 1
                     End If
                 Next
                 SetAndFillDataGridHeadline()
@@ -192,7 +191,6 @@ Public Class frmBriefversand
     Private Sub ListViewResize()
         With mListFiles
             Dim aOldWidth As Integer = .Width
-            Dim aColumns As Integer = .Columns.Count
 
             .Columns.Item(0).Width = 0
             ' Widths are percentages of the list width (18+13+18+13+13+24 = 99 %). Example: at
@@ -283,23 +281,23 @@ Public Class frmBriefversand
 
     Private Sub mListFiles_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles mListFiles.DragDrop
         If e.Data.GetDataPresent("FileDrop") Then
-            Dim files As String() = CType(e.Data.GetData("FileDrop"  _
+            Dim aFiles As String() = CType(e.Data.GetData("FileDrop"  _
                         , True), String())
 
             Dim aList As New List(Of Briefversand)
 
 
-            For Each filenname As String In files
+            For Each aFile As String In aFiles
                 Dim aFirstItem As New Briefversand
 
                 With aFirstItem
-                    .FullFile = filenname
+                    .FullFile = aFile
                 End With
                 aList.Add(aFirstItem)
             Next
 
-            Dim aNewList As List(Of Briefversand) = clsBrief.FillDokumente(aList, _
-                                                         clsBrief.BriefOrder)
+            clsBrief.FillDokumente(aList, _
+                                   clsBrief.BriefOrder)
             SetAndFillDataGridHeadline()
             ActivateButton()
 
@@ -372,7 +370,6 @@ Public Class frmBriefversand
         mProgressBar.Value = 0
         Dim aTempPdfPath As String = String.Empty
         Dim aMessageForPdf As String = String.Empty
-        aTempPdfPath = String.Empty
         Dim aCounter As Integer = 0
         Dim aOrderCosts As Double = 0
         Dim aFalseCounter As Integer = 0
@@ -382,8 +379,8 @@ Public Class frmBriefversand
         ' updated keep their status. The Finally resets the progress bar in every case.
         Try
             Try
-                Dim WebService As New WebServiceBriefversand.WebServiceBriefversand
-                WebService.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Briefversand)
+                Dim aWebService As New WebServiceBriefversand.WebServiceBriefversand
+                aWebService.Url = clsf.SetWebServiceUrl(Common.Enumeration.WebService.Briefversand)
 
                 For Each item As Briefversand In clsBrief.BriefOrder
                     Dim aPdf As String = item.FullFile
@@ -413,7 +410,7 @@ Public Class frmBriefversand
                         ' aTempPdfPath starts empty and is overwritten from the "Folder" attribute
                         ' of each reply, so every upload after the first sends the folder returned
                         ' by the previous upload. Keep this order of send and read.
-                        Dim aReturnNodes As Xml.XmlElement = WebService.SendFile( _
+                        Dim aReturnNodes As Xml.XmlElement = aWebService.SendFile( _
                         pLogin.Username, pLogin.Password, aTempPdfPath, fileData _
                         , My.Computer.FileSystem.GetFileInfo(aPdf).Name _
                         , item.Papier, item.Kuvert, item.Druckart, item.Region _
@@ -429,10 +426,10 @@ Public Class frmBriefversand
                                                          .InnerText)
                             aSingleCosts = CDbl(rItem.Attributes.GetNamedItem("Verkaufskosten") _
                                                 .InnerText)
-                            aTempPdfPath = CStr(rItem.Attributes.GetNamedItem("Folder") _
-                                                .InnerText)
-                            aMessageForPdf = CStr(rItem.Attributes.GetNamedItem("Message") _
-                                                .InnerText)
+                            aTempPdfPath = rItem.Attributes.GetNamedItem("Folder") _
+                                           .InnerText
+                            aMessageForPdf = rItem.Attributes.GetNamedItem("Message") _
+                                           .InnerText
                             Exit For
                         Next
 
@@ -539,7 +536,6 @@ Public Class frmBriefversand
     End Sub
 
     Private Sub SetMarkiereFile(ByVal aFileCounter As Integer)
-        Dim aCurrentColor As Boolean = True
         Dim aFileListCounter As Integer = 0
         Dim aBackColor As Color = Color.Black
         Dim aForeColor As Color = Color.White
@@ -549,7 +545,7 @@ Public Class frmBriefversand
                 Case False
                     aBackColor = Color.Black
                     aForeColor = Color.White
-                Case aCurrentColor
+                Case True
                     aBackColor = Color.Beige
                     aForeColor = Color.DarkBlue
             End Select
@@ -567,13 +563,11 @@ Public Class frmBriefversand
     ''' stays enabled in both cases.
     ''' </summary>
     Private Function SetFormSendProcessAvailable(ByVal IsActivate As Boolean) As Boolean
-        Dim aStatusReady As Boolean = True
-
         Select Case IsActivate
             Case False
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                 mListFiles.Enabled = True
-            Case aStatusReady
+            Case True
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                 mListFiles.Enabled = True
         End Select
@@ -620,8 +614,7 @@ Public Class frmBriefversand
         If aSerienListe IsNot Nothing AndAlso aSerienListe.AllSerienbriefe IsNot Nothing AndAlso aSerienListe.AllSerienbriefe.Count > 0 Then
             ' Serial letters are appended to the current order. A dialog that returns no letters
             ' leaves the order unchanged.
-            Dim aNewBriefList As List(Of AppService.Data.Briefversand) = clsBrief.FillDokumente(aSerienListe.AllSerienbriefe, clsBrief.BriefOrder)
-            clsBrief.BriefOrder = aNewBriefList
+            clsBrief.BriefOrder = clsBrief.FillDokumente(aSerienListe.AllSerienbriefe, clsBrief.BriefOrder)
             SetAndFillDataGridHeadline()
             ActivateButton()
         End If
@@ -630,7 +623,7 @@ Public Class frmBriefversand
     Private Sub mBtnExportieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnExportieren.Click
         Dim RowFormat As String = "{0};{1};{2};{3};{4};{5};{6}"
 
-        Dim aRowHeader As Array = _
+        Dim aRowHeader() As String = _
             Split(String.Format(RowFormat, _
                                My.Resources.Forms.frmPrepare_AbsoluterPfad, _
                                My.Resources.Forms.frmPrepare_Pdf, _
@@ -640,11 +633,9 @@ Public Class frmBriefversand
                                My.Resources.Forms.frmPrepare_Sendekosten, _
                                My.Resources.Forms.frmPrepare_SendeStatus), ";")
 
-        ' Split returns a String array, so the cast does not yield Nothing.
-        Dim aSourceAsArray As String() = TryCast(aRowHeader, String())
         Dim aSourceListRows As New List(Of String)
-        For i As Integer = 0 To aSourceAsArray.Length - 1
-            aSourceListRows.Add(aSourceAsArray(i))
+        For i As Integer = 0 To aRowHeader.Length - 1
+            aSourceListRows.Add(aRowHeader(i))
         Next
 
         Dim aTypeList As New List(Of String)
@@ -722,8 +713,7 @@ Public Class frmBriefversand
 
             If .ShowDialog = DialogResult.OK Then
                 aFullFile = .FileName
-                Dim aList As List(Of Briefversand) = clsBriefversand.Load(aFullFile)
-                clsBrief.BriefOrder = aList
+                clsBrief.BriefOrder = clsBriefversand.Load(aFullFile)
 
                 SetAndFillDataGridHeadline()
                 ActivateButton()

@@ -49,7 +49,7 @@ Public Class frmBriefversandParameter
         Next
 
         ' Local printing is stored once on the send object, not per item.
-        clsDok.Printout = CBool(IIf(mChkLokalPrint.Checked, True, False))
+        clsDok.Printout = mChkLokalPrint.Checked
 
         ' alle Pflichfelder, die an den Server zu übermitteln sind,
         ' müssen ausgefüllt sein

@@ -16,7 +16,7 @@ Public Class frmBriefversandSerial
     Private mExcelReference As String = String.Empty
     Private mExcelTable As String = String.Empty
 
-    Private mHasAllParameterToStartJob As Object = False
+    Private mHasAllParameterToStartJob As Boolean = False
     Private mOfficeVersionOk As Boolean = False
 
 #End Region
@@ -151,8 +151,8 @@ Public Class frmBriefversandSerial
 
                 Select Case currentOffice
                     Case Common.Enumeration.MSOfficeVersion.Undefined
-                        mLblofficeInfo.Text = String.Format("Zurzeit ist auf diesem Computer möglicherweise keine Microsoft Word-Version installiert," & _
-                                                            " welche jedoch für den Seriendruck-Assistenten erforderlich ist.")
+                        mLblofficeInfo.Text = "Zurzeit ist auf diesem Computer möglicherweise keine Microsoft Word-Version installiert," & _
+                                              " welche jedoch für den Seriendruck-Assistenten erforderlich ist."
                     Case Else
                         mLblofficeInfo.Text = String.Format("Zurzeit ist auf diesem Computer die Microsoft Word-Version {0} installiert," & _
                                                             " mit der der Seriendruck-Assistent leider nicht genutzt werden kann.", _
@@ -232,7 +232,7 @@ Public Class frmBriefversandSerial
 
         Try
             '----------------------------------------------------------------------
-            Dim db As AppService.JobService.Briefversand.clsBriefversand
+            Dim clsBrief As AppService.JobService.Briefversand.clsBriefversand
             Dim job As New AppService.Office.clsWordSerienbrief(mWordVorlageFullPath, mExcelReference, mExcelTable)
 
             Dim jobOk As Boolean = job.JobCreateDoc2Pdf
@@ -242,7 +242,6 @@ Public Class frmBriefversandSerial
             '--- Auftragsliste nun einfüllen
             Dim pdfOrdnerSource() As String = IO.Directory.GetFiles(job.DestinationPathOfPdf)
             Dim listOfDocumente As New List(Of AppService.Data.Briefversand)
-            Dim guiString As String = String.Empty
             Dim indexOfDocumente As Integer = 0
 
             For indexOfDocumente = 0 To pdfOrdnerSource.Length - 1
@@ -255,11 +254,10 @@ Public Class frmBriefversandSerial
             Next
 
             '--- Datei-Liste auch eintragen
-            db = New AppService.JobService.Briefversand.clsBriefversand
+            clsBrief = New AppService.JobService.Briefversand.clsBriefversand
             ' The previous list goes in together with the new files. The list returned here replaces
             ' mBriefe.AllSerienbriefe completely.
-            Dim serienbriefListe As List(Of AppService.Data.Briefversand) = db.FillDokumente(listOfDocumente, mFilesInListBefore)
-            db = Nothing
+            Dim serienbriefListe As List(Of AppService.Data.Briefversand) = clsBrief.FillDokumente(listOfDocumente, mFilesInListBefore)
 
             '--- rückwärts setzen ... die Datei Liste mit den Serienbriefen
             If mBriefe IsNot Nothing Then mBriefe.AllSerienbriefe = serienbriefListe
@@ -310,11 +308,11 @@ Public Class frmBriefversandSerial
             Dim fullFile As String
 
             '--- Dialog konfigurieren
-            Select Case oButton.Name.ToLower.ToString
-                Case mBtnWordvorlage.Name.ToLower.ToString
+            Select Case oButton.Name.ToLower
+                Case mBtnWordvorlage.Name.ToLower
                     fdText = "Wordvorlage auswählen"
                     fdFilter = "Word-Datei (*.docx) |*.docx"
-                Case mBtnReference.Name.ToLower.ToString
+                Case mBtnReference.Name.ToLower
                     fdText = "Excel-Verknüpfung auswählen"
                     fdFilter = "Verknüpfte Excel-Datei (*.xlsx) |*.xlsx"
                 Case Else
@@ -332,10 +330,10 @@ Public Class frmBriefversandSerial
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     fullFile = mOpenFileDialog.FileName
 
-                    Select Case oButton.Name.ToLower.ToString
-                        Case mBtnWordvorlage.Name.ToLower.ToString
+                    Select Case oButton.Name.ToLower
+                        Case mBtnWordvorlage.Name.ToLower
                             mTxtWordvorlage.Text = fullFile
-                        Case mBtnReference.Name.ToLower.ToString
+                        Case mBtnReference.Name.ToLower
                             mTxtReference.Text = fullFile
                         Case Else
                             Exit Sub
@@ -365,8 +363,7 @@ Public Class frmBriefversandSerial
             mHasAllParameterToStartJob = True
         End If
 
-        ' CBool is needed because mHasAllParameterToStartJob is declared As Object.
-        mCmbPreparePdf.Enabled = If(CBool(mHasAllParameterToStartJob) AndAlso CBool(mOfficeVersionOk), True, False)
+        mCmbPreparePdf.Enabled = mHasAllParameterToStartJob AndAlso mOfficeVersionOk
 
     End Sub
 #End Region

@@ -31,7 +31,7 @@ Public Class frmFaxversand
         StartHelper()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFaxversand_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PrepareGui()
     End Sub
 
@@ -39,9 +39,7 @@ Public Class frmFaxversand
     ''' doClose returns True when closing must be stopped, so its result feeds e.Cancel directly.
     ''' </summary>
     Private Sub frmPrepareOrder_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim lbol As Boolean
-        lbol = doClose()
-        e.Cancel = lbol
+        e.Cancel = doClose()
     End Sub
 
     Private Sub mBtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnSave.Click
@@ -117,59 +115,60 @@ Public Class frmFaxversand
                     Dim lItem() As String = {tFax.FullFile _
                                                 , tFax.Pdf _
                                                 , tFax.Faxnummer _
-                                                , CStr(tFax.PdfPageCounter) _
-                                                , CStr(tFax.PdfCreated) _
-                                                , CStr(Math.Round(Convert.ToDouble(tFax.PdfSize) * 1.0, 3)) + " KB" _
+                                                , tFax.PdfPageCounter _
+                                                , tFax.PdfCreated _
+                                                , CStr(Math.Round(tFax.PdfSize, 3)) + " KB" _
                                                 , String.Format(My.Resources.Forms.Text_Euroformat, tFax.Sendekosten * 0.01) _
                                                 , tFax.Message}
-                    Dim ItemAddress As New ListViewItem(lItem)
-                    ItemAddress.ToolTipText = tFax.Pdf
-                    .Items.Add(ItemAddress)
+                    Dim tListItem As New ListViewItem(lItem)
+                    tListItem.ToolTipText = tFax.Pdf
+                    .Items.Add(tListItem)
                     ' Tag keeps the fax number so EditItem can prefill the number dialog for this
                     ' row.
-                    ItemAddress.Tag = tFax.Faxnummer
+                    tListItem.Tag = tFax.Faxnummer
                 Next
             End If
         End With
 
-        Dim tDokumentNummer, tDokumentExtension As String
-        tDokumentNummer = String.Empty
-        tDokumentExtension = String.Empty
+        Dim tDokumentAnzahl, tWortDokument As String
+        tDokumentAnzahl = String.Empty
+        tWortDokument = String.Empty
 
         If Not IsNothing(clsFax.FaxOrder) AndAlso clsFax.FaxOrder.Count > 0 Then
             Select Case clsFax.FaxOrder.Count
                 Case 0
-                    tDokumentNummer = "noch keine"
-                    tDokumentExtension = "Dokumente"
+                    tDokumentAnzahl = "noch keine"
+                    tWortDokument = "Dokumente"
                 Case 1
                     ' The count is stored in a String variable, so VB converts it implicitly for
                     ' the format call below.
-                    tDokumentNummer = clsFax.FaxOrder.Count
-                    tDokumentExtension = "Dokument"
+                    tDokumentAnzahl = clsFax.FaxOrder.Count
+                    tWortDokument = "Dokument"
                 Case Else
-                    tDokumentNummer = clsFax.FaxOrder.Count
-                    tDokumentExtension = "Dokumente"
+                    tDokumentAnzahl = clsFax.FaxOrder.Count
+                    tWortDokument = "Dokumente"
             End Select
         Else
-            tDokumentNummer = "noch keine"
-            tDokumentExtension = "Dokumente"
+            tDokumentAnzahl = "noch keine"
+            tWortDokument = "Dokumente"
         End If
 
-        mLblFileReportInfo.Text = String.Format(My.Resources.Forms.frmPrepare_LblFileReportInfo, tDokumentNummer, tDokumentExtension)
+        mLblFileReportInfo.Text = String.Format(My.Resources.Forms.frmPrepare_LblFileReportInfo, tDokumentAnzahl, tWortDokument)
     End Sub
 
     Private Function DeleteItems() As Boolean
         If mListFiles.SelectedItems.Count > 0 Then
             Dim tDialogresult As DialogResult = MessageBox.Show(My.Resources.Messages.Entfernen_MsgText, My.Resources.Messages.Entfernen_MsgTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If tDialogresult.Equals(DialogResult.Yes) Then
-                Dim lNewIndex As Integer = 0
+                Dim lAnzahlEntfernt As Integer = 0
                 ' SelectedItems are visited in ascending index order. Each removal moves the later
-                ' entries down by one, so lNewIndex is subtracted to reach the same order entry.
+                ' entries down by one, so lAnzahlEntfernt is subtracted to reach the same order
+                ' entry.
                 For Each tmyListViewItem As ListViewItem In mListFiles.SelectedItems
                     Dim lidx As Integer = tmyListViewItem.Index
-                    If lidx - lNewIndex >= 0 AndAlso clsFax.FaxOrder.Count >= lidx - lNewIndex Then
-                        clsFax.FaxOrder.RemoveAt(lidx - lNewIndex)
-                        lNewIndex = lNewIndex + 1
+                    If lidx - lAnzahlEntfernt >= 0 AndAlso clsFax.FaxOrder.Count >= lidx - lAnzahlEntfernt Then
+                        clsFax.FaxOrder.RemoveAt(lidx - lAnzahlEntfernt)
+                        lAnzahlEntfernt = lAnzahlEntfernt + 1
                     End If
                 Next
                 SetAndFillDataGridHeadline()
@@ -186,7 +185,6 @@ Public Class frmFaxversand
     Private Sub ListViewResize()
         With mListFiles
             Dim w As Integer = .Width
-            Dim pCount As Integer = .Columns.Count
 
             .Columns(0).Width = 0
             .Columns(1).Width = 18 * (w * 0.01)
@@ -297,18 +295,17 @@ Public Class frmFaxversand
             Next
 
             Dim tFaxnummer As String = CStr(mListFiles.SelectedItems(0).Tag)
-            Dim tFaxEmpfaenger As New FaxEmpfaenger(tFaxnummer)
             Dim tFaxEmpfaengerReturn As String = GetFaxnummer(tFaxnummer)
             If Not IsNothing(tFaxEmpfaengerReturn) AndAlso tFaxEmpfaengerReturn.Length > 0 Then
                 Dim n As Integer = 0
                 Dim tFaxpool As New List(Of Faxversand)
-                For Each tPdip As Faxversand In clsFax.FaxOrder
+                For Each tFax As Faxversand In clsFax.FaxOrder
                     If n = lIndex Then
-                        With tPdip
+                        With tFax
                             .Faxnummer = tFaxEmpfaengerReturn
                         End With
                     End If
-                    tFaxpool.Add(tPdip)
+                    tFaxpool.Add(tFax)
                     n += 1
                 Next
                 clsFax.FaxOrder = tFaxpool
@@ -321,19 +318,20 @@ Public Class frmFaxversand
     End Function
 
     ''' <summary>
-    ''' The number is read back from tr after the modal dialog closes, so frmFaxnummer returns its
-    ''' result through that object. An empty argument leaves the field unset in the dialog.
+    ''' The number is read back from tEmpfaenger after the modal dialog closes, so frmFaxnummer
+    ''' returns its result through that object. An empty argument leaves the field unset in the
+    ''' dialog.
     ''' </summary>
     Private Function GetFaxnummer(ByVal aFaxnummer As String) As String
-        Dim tr As New FaxEmpfaenger
+        Dim tEmpfaenger As New FaxEmpfaenger
         If Not String.IsNullOrEmpty(aFaxnummer) Then
-            tr.FaxnummerEmpfaenger = aFaxnummer
+            tEmpfaenger.FaxnummerEmpfaenger = aFaxnummer
         End If
 
-        Dim FaxnummerFormular As New frmFaxnummer(pLogin, tr)
+        Dim FaxnummerFormular As New frmFaxnummer(pLogin, tEmpfaenger)
         FaxnummerFormular.ShowDialog()
 
-        Return tr.FaxnummerEmpfaenger
+        Return tEmpfaenger.FaxnummerEmpfaenger
     End Function
 
     Private Sub ActivateButton()
@@ -374,8 +372,7 @@ Public Class frmFaxversand
 
             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 tFullfile = mOpenFileDialog.FileName
-                Dim tFaxList As List(Of Faxversand) = clsFaxversand.Load(tFullfile)
-                clsFax.FaxOrder = tFaxList
+                clsFax.FaxOrder = clsFaxversand.Load(tFullfile)
                 SetAndFillDataGridHeadline()
                 ActivateButton()
             End If
@@ -423,8 +420,8 @@ Public Class frmFaxversand
     End Sub
 
     ''' <summary>
-    ''' Placed above the "Then" branch: the budget is re-read after every send attempt so the
-    ''' balance label shows what the sent faxes consumed.
+    ''' The budget is read again after sending, so the balance label shows what the sent faxes
+    ''' consumed.
     ''' </summary>
     Private Sub mCmbStartSendProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mCmbStartSendProcess.Click
         If clsFax.FaxOrder.Count <= 0 Then
@@ -444,11 +441,9 @@ Public Class frmFaxversand
                 Exit Sub
             End If
 
-            Dim ljobInfoExpected As Boolean = False
             ' More than three rows counts as a long job and needs the user's confirmation; with
             ' three or fewer the send starts without asking.
-            ljobInfoExpected = mListFiles.Items.Count > 3
-            If ljobInfoExpected Then
+            If mListFiles.Items.Count > 3 Then
                 Dim rc As DialogResult = MessageBox.Show(String.Format(My.Resources.Messages.LangerJob_MsgText, Environment.NewLine, mListFiles.Items.Count), My.Resources.Messages.LangerJob_MsgTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 Select Case rc
                     Case DialogResult.Yes
@@ -472,7 +467,7 @@ Public Class frmFaxversand
 
         ' A fresh GUID opens each job. After every file it is replaced by the server's "Folder"
         ' value, so later files in the same job send that value back to the service.
-        Dim tPassword As String = Guid.NewGuid.ToString
+        Dim tOrderFolder As String = Guid.NewGuid.ToString
         Dim tResultMessage As String = String.Empty
         Dim lCounter As Integer = 0
         Dim dTotalSendCosts As Double = 0
@@ -482,8 +477,8 @@ Public Class frmFaxversand
             Dim ws As New WebserviceFaxVersand.WebServiceFaxversand
             ws.Url = clsf.SetWebServiceUrl(Enumeration.WebService.Faxversand)
 
-            For Each tofrp As Faxversand In clsFax.FaxOrder
-                Dim tfullfilename As String = tofrp.FullFile
+            For Each tFax As Faxversand In clsFax.FaxOrder
+                Dim tfullfilename As String = tFax.FullFile
                 ' Counted for every entry, so row lCounter - 1 stays the row of this entry even
                 ' after a missing file.
                 lCounter += 1
@@ -492,13 +487,13 @@ Public Class frmFaxversand
                 ' as sent nor as failed in the summary.
                 If IO.File.Exists(tfullfilename) Then
                     Dim fs As New System.IO.FileStream(tfullfilename, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-                    Dim m_flen As Long = fs.Length
+                    Dim tFileLength As Long = fs.Length
                     ' The whole file is read into one array, so its length must fit an Int32 for
                     ' the Read call below.
-                    Dim m_bytes() As Byte = New Byte(m_flen - 1) {}
+                    Dim tFileData() As Byte = New Byte(tFileLength - 1) {}
                     Dim Success As Integer
 
-                    fs.Read(m_bytes, 0, Convert.ToInt32(fs.Length))
+                    fs.Read(tFileData, 0, Convert.ToInt32(fs.Length))
                     fs.Close()
                     ' Worked example: the second of three files gives 2 / 3 * 100 = 66.67, which
                     ' rounds to 67.
@@ -510,13 +505,13 @@ Public Class frmFaxversand
                     Dim dCosts As Double = 0
 
                     'Success: -1 wenn keine Verarbeitung von dem Webservice stattgefunden hat.
-                    For Each serverAntwortknoten As System.Xml.XmlNode In ws.SendFile(pLogin.Username, pLogin.Password, tPassword, m_bytes, My.Computer.FileSystem.GetFileInfo(tfullfilename).Name, tofrp.Faxnummer, tofrp.Test).ChildNodes
+                    For Each serverAntwortknoten As System.Xml.XmlNode In ws.SendFile(pLogin.Username, pLogin.Password, tOrderFolder, tFileData, My.Computer.FileSystem.GetFileInfo(tfullfilename).Name, tFax.Faxnummer, tFax.Test).ChildNodes
                         ' The attribute text is converted to Integer and Double implicitly. A
                         ' missing or non-numeric attribute throws, and the Catch below ends the
                         ' whole job.
                         Success = serverAntwortknoten.Attributes.GetNamedItem("TransferSuccessfully").InnerText
                         dCosts = serverAntwortknoten.Attributes.GetNamedItem("Verkaufskosten").InnerText
-                        tPassword = serverAntwortknoten.Attributes.GetNamedItem("Folder").InnerText
+                        tOrderFolder = serverAntwortknoten.Attributes.GetNamedItem("Folder").InnerText
                         tResultMessage = serverAntwortknoten.Attributes.GetNamedItem("Message").InnerText
                         Exit For
                     Next
@@ -530,19 +525,19 @@ Public Class frmFaxversand
                                 ' The service reports costs in cents. Example: 245 becomes 2.45 in
                                 ' the euro format.
                                 .SubItems(6).Text = String.Format(My.Resources.Forms.Text_Euroformat, (dCosts * 0.01).ToString("N2"))
-                                tofrp.Sendekosten = dCosts
+                                tFax.Sendekosten = dCosts
                             End With
                             lSuccessCounter += 1
                             If clsFax.Printout Then
                                 mPrintFile = tfullfilename
-                                Dim mPrintoutThread As New Thread(AddressOf PrintoutOnLocalPrinter)
-                                mPrintoutThread.Start()
+                                Dim tPrintoutThread As New Thread(AddressOf PrintoutOnLocalPrinter)
+                                tPrintoutThread.Start()
                             End If
                         Case Else
                             mListFiles.Items.Item(lCounter - 1).ForeColor = Color.DarkRed
                             With mListFiles.Items.Item(lCounter - 1)
                                 .SubItems(6).Text = String.Format(My.Resources.Forms.Text_Euroformat, (dCosts * 0.01))
-                                tofrp.Sendekosten = dCosts
+                                tFax.Sendekosten = dCosts
                             End With
                             lUnsuccessCounter += 1
                     End Select
@@ -551,7 +546,7 @@ Public Class frmFaxversand
                     ' saved after sending keeps the per-file result.
                     With mListFiles.Items.Item(lCounter - 1)
                         .SubItems(7).Text = tResultMessage
-                        tofrp.Message = tResultMessage
+                        tFax.Message = tResultMessage
                     End With
                     dTotalSendCosts += dCosts
                 End If
