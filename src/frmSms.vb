@@ -140,44 +140,44 @@ Public Class frmSms
     End Sub
 
     Private Sub mBtnHinzufuegen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnHinzufuegen.Click
-        Dim hEst As New ClientTerminal.AppService.Forms.SmsVersand.Transporter.HandyEmpfaenger
-        Dim fHan As New frmSmsVersandHandyNummer(Me.pLogin, hEst)
-        fHan.ShowDialog()
+        Dim hEmpfaenger As New ClientTerminal.AppService.Forms.SmsVersand.Transporter.HandyEmpfaenger
+        Dim fHandynummer As New frmSmsVersandHandyNummer(Me.pLogin, hEmpfaenger)
+        fHandynummer.ShowDialog()
 
         'check if smstransporter is set 
-        If hEst IsNot Nothing AndAlso hEst.Recipients IsNot Nothing AndAlso hEst.Recipients.Length > 0 Then
-            Dim Tmp As List(Of ClientTerminal.AppService.Data.Sms) = New List(Of ClientTerminal.AppService.Data.Sms)()
+        If hEmpfaenger IsNot Nothing AndAlso hEmpfaenger.Recipients IsNot Nothing AndAlso hEmpfaenger.Recipients.Length > 0 Then
+            Dim neueSmsOrder As List(Of ClientTerminal.AppService.Data.Sms) = New List(Of ClientTerminal.AppService.Data.Sms)()
             ' Every existing entry is overwritten with the current sender, type, schedule and
             ' text, so all entries share the form values at the time of the last add.
-            For Each Su As ClientTerminal.AppService.Data.Sms In Me.clsSms.SmsOrder
-                With Su
+            For Each eintrag As ClientTerminal.AppService.Data.Sms In Me.clsSms.SmsOrder
+                With eintrag
                     .Absender = mCbAbsender.SelectedValue
                     .Typ = mCbSmstyp.SelectedValue
                     .SheduleDate = mDtpShedulerDate.Text
                     .SheduleTime = mDtpShedulerTime.Text
                     .Messagebody = mTxtMessagebox.Text
                 End With
-                Tmp.Add(Su)
+                neueSmsOrder.Add(eintrag)
             Next
 
-            Dim Anhng As New ClientTerminal.AppService.Data.Sms()
-            With Anhng
+            Dim neuerEintrag As New ClientTerminal.AppService.Data.Sms()
+            With neuerEintrag
                 .Absender = mCbAbsender.SelectedValue
                 .Typ = mCbSmstyp.SelectedValue
                 .SheduleDate = mDtpShedulerDate.Text
                 .SheduleTime = mDtpShedulerTime.Text
                 .Messagebody = mTxtMessagebox.Text
-                .RecListnummer = hEst.Recipients
-                .RecListnummerinfo = hEst.Recipients
+                .RecListnummer = hEmpfaenger.Recipients
+                .RecListnummerinfo = hEmpfaenger.Recipients
                 ' A new entry starts with cost 0 and status -1, which the list shows uncoloured as
                 ' not yet sent.
-                .RecListSendekosten = String.Format("{0}", 0)
-                .RecListSuccessfully = String.Format("{0}", -1)
-                .RecListMessage = String.Format("{0}", String.Empty)
+                .RecListSendekosten = "0"
+                .RecListSuccessfully = "-1"
+                .RecListMessage = String.Empty
             End With
-            Tmp.Add(Anhng)
+            neueSmsOrder.Add(neuerEintrag)
 
-            Me.clsSms.SmsOrder = Tmp
+            Me.clsSms.SmsOrder = neueSmsOrder
 
             Call SetAndFillDataGridHeadline()
             'Check Sendebutton
@@ -226,7 +226,7 @@ Public Class frmSms
     ''' DeleteItems depends on this.
     ''' </summary>
     Private Sub SetAndFillDataGridHeadline()
-        Dim headlines() As String
+        Dim zeilenWerte() As String
         With mLvRecipients
             .Clear()
             .Items.Clear()
@@ -238,18 +238,14 @@ Public Class frmSms
             ' From here We Fill the Form
             Call ListViewResize()
 
-            Dim _index As Integer, _indexValueArray As Integer, _indexColumnNumber As Integer, _maxColumnNumber As Integer
             If Me.clsSms.SmsOrder IsNot Nothing AndAlso Me.clsSms.SmsOrder.Count > 0 Then
-                _indexValueArray = 1
-                _indexColumnNumber = 0
-                _maxColumnNumber = 0
                 For Each Sm As ClientTerminal.AppService.Data.Sms In Me.clsSms.SmsOrder
                     ' Joining with ";" and splitting again gives number, number, cost rounded to
                     ' two places plus " EUR", and message, plus a trailing empty element from the
                     ' final ";". A number or message containing ";" shifts the columns. The cost
                     ' string is parsed with the current culture, so cost "0" gives "0 EUR".
-                    headlines = Split(Sm.RecListnummer & ";" & Sm.RecListnummer & ";" & Math.Round(Convert.ToDouble(Sm.RecListSendekosten), 2) & " EUR;" & Sm.RecListMessage & ";", ";")
-                    Dim lvi As New Windows.Forms.ListViewItem(headlines)
+                    zeilenWerte = Split(Sm.RecListnummer & ";" & Sm.RecListnummer & ";" & Math.Round(Convert.ToDouble(Sm.RecListSendekosten), 2) & " EUR;" & Sm.RecListMessage & ";", ";")
+                    Dim lvi As New Windows.Forms.ListViewItem(zeilenWerte)
 
                     lvi.ToolTipText = String.Format("SMS an: {0}", Sm.RecListnummerinfo)
 
@@ -292,18 +288,18 @@ Public Class frmSms
 
             ' The selected row's Text is the hidden first column, which holds the number used to
             ' find the entry in SmsOrder.
-            Dim spalteInListView As String = mLvRecipients.SelectedItems.Item(0).Text
+            Dim ausgewaehlteNummer As String = mLvRecipients.SelectedItems.Item(0).Text
             'Instanz fuer Instanzen klassen anlegen
-            Dim hEst As New ClientTerminal.AppService.Forms.SmsVersand.Transporter.HandyEmpfaenger(spalteInListView)
+            Dim hEmpfaenger As New ClientTerminal.AppService.Forms.SmsVersand.Transporter.HandyEmpfaenger(ausgewaehlteNummer)
             'Anzahang Instanzen an Instanz Klasse eines Tempaltes eines Forms senden 
-            Dim fHan As New frmSmsVersandHandyNummer(Me.pLogin, hEst)
+            Dim fHandynummer As New frmSmsVersandHandyNummer(Me.pLogin, hEmpfaenger)
             'Form aufrufen
-            fHan.ShowDialog()
+            fHandynummer.ShowDialog()
             'check if smstransporter is set 
-            If hEst IsNot Nothing AndAlso hEst.Recipients IsNot Nothing AndAlso hEst.Recipients.Length > 0 Then
-                Dim Tmp As List(Of ClientTerminal.AppService.Data.Sms) = New List(Of ClientTerminal.AppService.Data.Sms)()
-                For Each Su As ClientTerminal.AppService.Data.Sms In Me.clsSms.SmsOrder
-                    With Su
+            If hEmpfaenger IsNot Nothing AndAlso hEmpfaenger.Recipients IsNot Nothing AndAlso hEmpfaenger.Recipients.Length > 0 Then
+                Dim neueSmsOrder As List(Of ClientTerminal.AppService.Data.Sms) = New List(Of ClientTerminal.AppService.Data.Sms)()
+                For Each eintrag As ClientTerminal.AppService.Data.Sms In Me.clsSms.SmsOrder
+                    With eintrag
                         .Absender = mCbAbsender.SelectedValue
                         .Typ = mCbSmstyp.SelectedValue
                         .SheduleDate = mDtpShedulerDate.Text
@@ -312,18 +308,17 @@ Public Class frmSms
                         ' Every entry whose number equals the selected row's number gets the new
                         ' number, with cost, status and message reset. All other entries keep
                         ' their recipient data but still take the current form values above.
-                        Dim findeErstePositionMussBearbeitetWerden As Boolean = Su.RecListnummer.Equals(spalteInListView)
-                        If findeErstePositionMussBearbeitetWerden Then
-                            .RecListnummer = hEst.Recipients
-                            .RecListnummerinfo = hEst.Recipients
-                            .RecListSendekosten = String.Format("{0}", 0)
-                            .RecListSuccessfully = String.Format("{0}", -1)
-                            .RecListMessage = String.Format("{0}", String.Empty)
+                        If eintrag.RecListnummer.Equals(ausgewaehlteNummer) Then
+                            .RecListnummer = hEmpfaenger.Recipients
+                            .RecListnummerinfo = hEmpfaenger.Recipients
+                            .RecListSendekosten = "0"
+                            .RecListSuccessfully = "-1"
+                            .RecListMessage = String.Empty
                         End If
                     End With
-                    Tmp.Add(Su)
+                    neueSmsOrder.Add(eintrag)
                 Next
-                Me.clsSms.SmsOrder = Tmp
+                Me.clsSms.SmsOrder = neueSmsOrder
                 Call SetAndFillDataGridHeadline()
                 'Check Sendebutton
                 Call ActivateButton()
@@ -338,16 +333,16 @@ Public Class frmSms
         If mLvRecipients.SelectedItems.Count() > 0 Then
             Dim info As DialogResult = System.Windows.Forms.MessageBox.Show(My.Resources.Messages.Entfernen_MsgText, My.Resources.Messages.Entfernen_MsgTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If info.Equals(DialogResult.Yes) Then
-                Dim _itemSubValue As Integer = 0
+                Dim _anzahlEntfernt As Integer = 0
                 ' The selected items come in ascending index order, and each RemoveAt shifts later
                 ' entries down by one, so the offset grows with each removal. Selecting rows 2 and
                 ' 5 removes index 2, then index 4. This relies on list rows and SmsOrder sharing
                 ' one order.
                 For Each itm As Windows.Forms.ListViewItem In mLvRecipients.SelectedItems
-                    Dim _itmFullValue As Integer = itm.Index
-                    If _itmFullValue - _itemSubValue >= 0 AndAlso Me.clsSms.SmsOrder.Count >= _itmFullValue - _itemSubValue Then
-                        Me.clsSms.SmsOrder.RemoveAt(_itmFullValue - _itemSubValue)
-                        _itemSubValue += 1
+                    Dim _itemIndex As Integer = itm.Index
+                    If _itemIndex - _anzahlEntfernt >= 0 AndAlso Me.clsSms.SmsOrder.Count >= _itemIndex - _anzahlEntfernt Then
+                        Me.clsSms.SmsOrder.RemoveAt(_itemIndex - _anzahlEntfernt)
+                        _anzahlEntfernt += 1
                     End If
                 Next
                 Call SetAndFillDataGridHeadline()
@@ -361,14 +356,13 @@ Public Class frmSms
     ''' than 100 in total; for width 291 that gives 96, 96 and 259.
     ''' </summary>
     Private Sub ListViewResize()
-        Dim _width As Integer, _wColumn As Integer
+        Dim _width As Integer
         With mLvRecipients
-            _wColumn = .Width
-            _width = .Columns.Count()
+            _width = .Width
             .Columns(0).Width = 0
-            .Columns(1).Width = 33 * (_wColumn * 0.01)
-            .Columns(2).Width = 33 * (_wColumn * 0.01)
-            .Columns(3).Width = 89 * (_wColumn * 0.01)
+            .Columns(1).Width = 33 * (_width * 0.01)
+            .Columns(2).Width = 33 * (_width * 0.01)
+            .Columns(3).Width = 89 * (_width * 0.01)
         End With
     End Sub
 
@@ -505,13 +499,13 @@ Public Class frmSms
         Dim xmlDok As New XmlDocument
 
         'Dokumentvariablen
-        Dim xElem As XmlElement, xElem2 As XmlElement, xElemInfo As XmlElement, xElemData As XmlElement, xElemRecipients As XmlElement, xElemFile As XmlElement, xElemRelease As XmlElement, xElemRel As XmlElement
-        Dim xText As XmlText, xText2 As XmlText, xTextInfo As XmlText
+        Dim xElem As XmlElement, xElemMessage As XmlElement, xElemInfo As XmlElement, xElemData As XmlElement, xElemRecipients As XmlElement, xElemFile As XmlElement, xElemRelease As XmlElement, xElemRel As XmlElement
+        Dim xText As XmlText, xTextMessage As XmlText, xTextInfo As XmlText
         Dim xTextLastSend As XmlText
         Dim xTextRel As XmlText
         Dim xDec As XmlDeclaration
-        'Receiver
-        Dim xElem4 As XmlElement, xText4 As XmlText
+        'Auftragstyp
+        Dim xElemAuftragstyp As XmlElement, xTextAuftragstyp As XmlText
 
         'Erstellen des ersten Knotens im Dokument
         xDec = xmlDok.CreateXmlDeclaration("1.0", "UTF-8", Nothing)
@@ -535,39 +529,39 @@ Public Class frmSms
         xmlDok.DocumentElement.AppendChild(xElemData)
         'weitere Knoten (Felder) in der die zu speichernden Daten eingetragen werden
         xElem = xmlDok.CreateElement("Absender")
-        xElem2 = xmlDok.CreateElement("Message")
-        xElem4 = xmlDok.CreateElement("Auftragstyp")
+        xElemMessage = xmlDok.CreateElement("Message")
+        xElemAuftragstyp = xmlDok.CreateElement("Auftragstyp")
         ' xElemInfo is reused here for Shedule, and later xElem, xElemInfo and xElemData are
         ' reused for the File children. After this point they no longer refer to the root or the
         ' Data node.
         xElemInfo = xmlDok.CreateElement("Shedule")
         'Die zu speichernden Daten selbst werden aus der Arbeitsfläche ausgelesen 
         xText = xmlDok.CreateTextNode(mCbAbsender.SelectedValue)
-        xText2 = xmlDok.CreateTextNode(mTxtMessagebox.Text)
-        xText4 = xmlDok.CreateTextNode(mCbSmstyp.SelectedValue)
+        xTextMessage = xmlDok.CreateTextNode(mTxtMessagebox.Text)
+        xTextAuftragstyp = xmlDok.CreateTextNode(mCbSmstyp.SelectedValue)
         xTextInfo = xmlDok.CreateTextNode(String.Format("{0} {1}", mDtpShedulerDate.Text, mDtpShedulerTime.Text))
         'AppendChild: „Ich häng dich als Kind hinten dran“ oder „Du bist mein Kindknoten“
         xElemData.AppendChild(xElem)
-        xElemData.AppendChild(xElem2)
-        xElemData.AppendChild(xElem4)
+        xElemData.AppendChild(xElemMessage)
+        xElemData.AppendChild(xElemAuftragstyp)
         xElemData.AppendChild(xElemInfo)
         '
         xElem.AppendChild(xText)
-        xElem2.AppendChild(xText2)
-        xElem4.AppendChild(xText4)
+        xElemMessage.AppendChild(xTextMessage)
+        xElemAuftragstyp.AppendChild(xTextAuftragstyp)
         xElemInfo.AppendChild(xTextInfo)
 
         'Empfänger hinzufügen
         xElemRecipients = xmlDok.CreateElement("Recipients")
         ' Item finds the root's first child named Data, which is the xElemData created above, so
         ' Recipients lands inside Data.
-        xmlDok.DocumentElement.Item(xElemData.Name.ToString).AppendChild(xElemRecipients)
+        xmlDok.DocumentElement.Item(xElemData.Name).AppendChild(xElemRecipients)
         '
         For Each Su As DataRow In Me.mRecipient.Rows
-            Dim xElemK0 As XmlElement = xmlDok.CreateElement("nummer")
-            Dim xTextK0 As XmlText = xmlDok.CreateTextNode(Su.Item(0).ToString)
-            xElemRecipients.AppendChild(xElemK0)
-            xElemK0.AppendChild(xTextK0)
+            Dim xElemNummer As XmlElement = xmlDok.CreateElement("nummer")
+            Dim xTextNummer As XmlText = xmlDok.CreateTextNode(Su.Item(0).ToString)
+            xElemRecipients.AppendChild(xElemNummer)
+            xElemNummer.AppendChild(xTextNummer)
         Next
         ' Sichern der Daten als Zugabe zum eigentlichen Sichern
         xElemFile = xmlDok.CreateElement("File")
@@ -662,8 +656,8 @@ Public Class frmSms
 
         Dim _recipients As New System.Text.StringBuilder()
         ' Each number is followed by ";", so two entries give "a;b;" with a trailing separator.
-        For Each m As ClientTerminal.AppService.Data.Sms In Me.clsSms.SmsOrder
-            _recipients.Append(String.Format("{0};", m.RecListnummer))
+        For Each sms As ClientTerminal.AppService.Data.Sms In Me.clsSms.SmsOrder
+            _recipients.Append(String.Format("{0};", sms.RecListnummer))
         Next
 
         Dim hServ As New WebServiceSmsVersand.WebServiceSmsVersand
@@ -689,7 +683,7 @@ Public Class frmSms
             For Each s As ClientTerminal.AppService.Data.Sms In Me.clsSms.SmsOrder
                 ' Numbers match by exact string, and Exit For means only the first entry with that
                 ' number is updated.
-                If s.RecListnummer.ToString().Equals(_recipient) Then
+                If s.RecListnummer.Equals(_recipient) Then
                     ' The service reports the cost in hundredths, so 9 becomes 0.09. The list then
                     ' shows it rounded to two places with " EUR".
                     s.RecListSendekosten = CDbl(_sendcosts) * 0.01

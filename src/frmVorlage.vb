@@ -31,7 +31,7 @@ Public Class frmVorlage
 	''' <summary>
 	''' Loading the form is the only place the resource texts and button images are applied.
 	''' </summary>
-	Private Sub frmSms_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmVorlage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		PrepareGui()
 	End Sub
 	Private Sub FormKeyboard_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
