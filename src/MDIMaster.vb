@@ -91,9 +91,9 @@ Public Class MDIMaster
         clsS = Nothing
 
         ' Nothing is shown when the service returns Nothing or an empty table.
-        Dim HasDueInvoice As Integer = If(dt IsNot Nothing AndAlso dt.Rows.Count > 0, 1, 0)
+        Dim HasDueInvoice As Boolean = dt IsNot Nothing AndAlso dt.Rows.Count > 0
 
-        If HasDueInvoice > 0 Then
+        If HasDueInvoice Then
             Dim ItemCount As Integer = 1
             Dim clsList As New Text.StringBuilder
 
